@@ -1,0 +1,56 @@
+Partial Class FormatSettings
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chartsPositionandSizePanel As Panel
+    Friend WithEvents PosAndSizeChart As Button
+    Friend WithEvents elementChangeChk As RadioButton
+    Friend WithEvents OtherChart As Button
+    Friend WithEvents chartsOtherPanel As Panel
+    Friend WithEvents TableLayoutPanel39 As TableLayoutPanel
+    Friend WithEvents chartsLockAspectRatioChk As CheckBox
+    Friend WithEvents chartsPlacementChk As CheckBox
+    Friend WithEvents RemoveElement As RadioButton
+    Friend WithEvents chartsAddElementPanel As Panel
+    Friend WithEvents ChangeIfExistsFillChartRB As RadioButton
+    Friend WithEvents ChangeIfExistsOutlineChartRB As RadioButton
+    Friend WithEvents chartsLockAspect As CheckBox
+    Friend WithEvents chartsPlacementStyles As ComboBox
+    Friend WithEvents chartsTextPanel As Panel
+    Friend WithEvents Panel46 As Panel
+    Friend WithEvents TableLayoutPanel40 As TableLayoutPanel
+    Friend WithEvents chartsLabelPosCB As ComboBox
+    Friend WithEvents chartsTickMarkMajorCB As ComboBox
+    Friend WithEvents chartsMajorTickMarkChk As CheckBox
+    Friend WithEvents chartsMinorTickMarkChk As CheckBox
+    Friend WithEvents chartsTickMarkMinorCB As ComboBox
+    Friend WithEvents chartsLabelChk As CheckBox
+    Friend WithEvents chartsNumberFormatChk As CheckBox
+    Friend WithEvents TickmarkChart As Button
+    Friend WithEvents ToolStripDropDownButton1 As ToolStripDropDownButton
+    Friend WithEvents verticalPrimaryTitleButton As ToolStripMenuItem
+    Friend WithEvents verticalSecondaryTitleButton As ToolStripMenuItem
+    Friend WithEvents horzintalSecondaryTitleButton As ToolStripMenuItem
+    Friend WithEvents horizontalPrimaryTitleButton As ToolStripMenuItem
+    Friend WithEvents ToolStripDropDownButton2 As ToolStripDropDownButton
+    Friend WithEvents verticalPrimary As ToolStripMenuItem
+    Friend WithEvents verticalSecondaryButton As ToolStripMenuItem
+    Friend WithEvents horizontalSecondaryButton As ToolStripMenuItem
+    Friend WithEvents horizontalPrimaryButton As ToolStripMenuItem
+    Friend WithEvents ToolStripDropDownButton3 As ToolStripDropDownButton
+    Friend WithEvents gridlinesPrimaryVertical As ToolStripMenuItem
+    Friend WithEvents gridlinesSecondaryVertical As ToolStripMenuItem
+    Friend WithEvents MajorGridChart As Button
+    Friend WithEvents chartsGridPanel As Panel
+    Friend WithEvents Panel48 As Panel
+    Friend WithEvents TableLayoutPanel43 As TableLayoutPanel
+    Friend WithEvents minorGridlinesDashstyleCB As ComboBox
+    Friend WithEvents minorGridlinesWidthNB As NumericUpDown
+    Friend WithEvents minorGridlinesDashstyleChk As CheckBox
+    Friend WithEvents minorGridlinesWidthChk As CheckBox
+    Friend WithEvents minorGridlinesColorChk As CheckBox
+    Friend WithEvents chartsMinorGridlinesColorCB As ComboBox
+    Friend WithEvents minorGridlinesTransparencyChk As CheckBox
+    Friend WithEvents minorGridlinesTransparencyNB As NumericUpDown
+    Friend WithEvents RadioButton18 As RadioButton
+    Friend WithEvents RadioButton19 As RadioButton
+End Class
