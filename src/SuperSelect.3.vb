@@ -485,7 +485,7 @@ Partial Public Class SuperSelect
 
     End Sub
 
-    Function DetermineSearchType(fontColorSelected As Boolean, cellColorSelected As Boolean, indentationSelected As Boolean) As SearchType
+    Friend Function DetermineSearchType(fontColorSelected As Boolean, cellColorSelected As Boolean, indentationSelected As Boolean) As SearchType
         ' All three options are tested before the pairs, and the pairs before the singles, so the
         ' most specific combination wins. Reordering these branches would pick a smaller
         ' combination.

@@ -1,0 +1,13 @@
+' Temporary placeholders until the missing panes are written; removed then.
+Public Class Worksheets
+    Inherits UserControl
+End Class
+Public Class SortCols
+    Inherits UserControl
+End Class
+Public Class CompareCols
+    Inherits UserControl
+End Class
+Public Class AddSimilarItems
+    Inherits UserControl
+End Class
