@@ -11,7 +11,7 @@ Namespace Microsoft.Office.Interop.Excel
     Public Delegate Sub AppEvents_WindowActivateEventHandler(Wb As Workbook, Wn As Window)
     Public Delegate Sub AppEvents_WorkbookBeforeCloseEventHandler(Wb As Workbook, ByRef Cancel As Boolean)
 
-    Public Class Application
+    Partial Public Class Application
         Public ReadOnly Property Workbooks As Workbooks
         Private _activeWorkbook As Workbook
 

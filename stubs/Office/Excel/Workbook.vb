@@ -72,7 +72,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
     End Class
 
-    Public Class Workbook
+    Partial Public Class Workbook
         Private ReadOnly _app As Application
         Public ReadOnly Property XL As XLWorkbook
         Private _name As String
