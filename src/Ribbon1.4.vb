@@ -125,22 +125,22 @@ Partial Public Class Ribbon1
     ''' added when the pane opened.
     ''' </summary>
     Private Sub Worksheets_RequestClose()
-        GenericRequestClose(worksheetsTaskpane, worksheetsCTRL, AddressOf Worksheets_VisibleChanged, AddressOf [bc])
+        GenericRequestClose(worksheetsTaskpane, worksheetsCTRL, AddressOf Worksheets_VisibleChanged, AddressOf Worksheets_RequestClose)
     End Sub
 
     Private Sub ModifySelect_RequestClose()
-        GenericRequestClose(modifySelectTaskpane, modifySelectCTRL, AddressOf ModifySelect_VisibleChanged, AddressOf [bd])
+        GenericRequestClose(modifySelectTaskpane, modifySelectCTRL, AddressOf ModifySelect_VisibleChanged, AddressOf ModifySelect_RequestClose)
     End Sub
 
     Private Sub Objects_RequestClose()
-        GenericRequestClose(objectsTaskpane, objectsCTRL, AddressOf objects_VisibleChanged, AddressOf [be])
+        GenericRequestClose(objectsTaskpane, objectsCTRL, AddressOf objects_VisibleChanged, AddressOf Objects_RequestClose)
     End Sub
 
     Private Sub copyPaste_RequestClose()
-        GenericRequestClose(copyPasteTaskpane, copyPasteCTRL, AddressOf copyPaste_VisibleChanged, AddressOf [bf])
+        GenericRequestClose(copyPasteTaskpane, copyPasteCTRL, AddressOf copyPaste_VisibleChanged, AddressOf copyPaste_RequestClose)
     End Sub
 
     Private Sub SheetLinks_RequestClose()
-        GenericRequestClose(sheetLinksTaskpane, sheetLinksCTRL, AddressOf sheetLinks_VisibleChanged, AddressOf bg)
+        GenericRequestClose(sheetLinksTaskpane, sheetLinksCTRL, AddressOf sheetLinks_VisibleChanged, AddressOf SheetLinks_RequestClose)
     End Sub
 End Class

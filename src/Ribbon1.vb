@@ -77,6 +77,19 @@ Partial Public Class Ribbon1
     Public SortColumnsCTRL As SortCols
     Public sheetDependentsCTRL As SheetD
     Public sheetPrecedentsCTRL As SheetP
+    Public worksheetsTaskpane As Microsoft.Office.Tools.CustomTaskPane
+    Public modifySelectTaskpane As Microsoft.Office.Tools.CustomTaskPane
+    Public superSelectTaskpane As Microsoft.Office.Tools.CustomTaskPane
+    Public objectsTaskpane As Microsoft.Office.Tools.CustomTaskPane
+    Public copyPasteTaskpane As Microsoft.Office.Tools.CustomTaskPane
+    Public sheetLinksTaskpane As Microsoft.Office.Tools.CustomTaskPane
+    Public convertPivotTaskpane As Microsoft.Office.Tools.CustomTaskPane
+    Public AddSimilarItemsTaskpane As Microsoft.Office.Tools.CustomTaskPane
+    Public CompareColsTaskpane As Microsoft.Office.Tools.CustomTaskPane
+    Public SortRowsTaskpane As Microsoft.Office.Tools.CustomTaskPane
+    Public SortColumnsTaskpane As Microsoft.Office.Tools.CustomTaskPane
+    Public sheetDependentsTaskpane As Microsoft.Office.Tools.CustomTaskPane
+    Public sheetPrecedentsTaskpane As Microsoft.Office.Tools.CustomTaskPane
 
     ''' <summary>
     ''' Holds the last action run from the tab, so it can be remembered across clicks.

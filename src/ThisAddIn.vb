@@ -19,6 +19,25 @@ Partial Public Class ThisAddIn
         Globals.Ribbons.GetRibbon(Of Ribbon1).LoadCustomFormatNames()
     End Sub
 
+    ''' <summary>
+    ''' Runs the start-up pieces in order: profiles first, since the ribbon labels read the
+    ''' active profile; then the licence and update checks; then the Excel events.
+    ''' </summary>
+    Private Sub ThisAddIn_Startup(sender As Object, e As EventArgs)
+        UserProfileStuff()
+        LoadSymbolsAndCustomNames()
+        CheckLicense()
+        CheckForUpdateIfNeeded()
+        aApp = Application
+        AddHandler aApp.WindowActivate, AddressOf myWindow_SheetActivate
+        AddHandler aApp.WorkbookBeforeClose, AddressOf mywb_WorkbookClose
+    End Sub
+
+    Private Sub ThisAddIn_Shutdown(sender As Object, e As EventArgs)
+        RemoveHandler aApp.WindowActivate, AddressOf myWindow_SheetActivate
+        RemoveHandler aApp.WorkbookBeforeClose, AddressOf mywb_WorkbookClose
+    End Sub
+
     Public UserProfiles As New Dictionary(Of String, UserProfileFormat)
     Public activeProfileName As String = "Default"
     Public activeProfileCustomFormats As Dictionary(Of String, CustomFormat)

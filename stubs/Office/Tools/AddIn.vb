@@ -65,9 +65,14 @@ Namespace Microsoft.Office.Tools
             Return CType(_factory.HostItem(cookie), T)
         End Function
 
-        ''' <summary>The runtime's start sequence, as the Office runtime drives it.</summary>
-        Public Sub RunStartup()
+        ''' <summary>
+        ''' The runtime's start sequence, as the Office runtime drives it: Initialize, then Office
+        ''' asks for the ribbons (createRibbons), then data bindings and FinishInitialization,
+        ''' which raises Startup.
+        ''' </summary>
+        Public Sub RunStartup(createRibbons As Action)
             Initialize()
+            createRibbons?.Invoke()
             InitializeDataBindings()
             FinishInitialization()
         End Sub

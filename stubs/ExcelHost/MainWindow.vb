@@ -1,0 +1,234 @@
+' The start (stub): the one window Excel would show. The ribbon's tabs, groups, buttons and
+' menus (a click raises the control's Click; Enabled and Label follow the control), the task
+' panes docked at the side, and the active sheet as a grid: type a value or an =formula, the
+' cells selected become Application.Selection, Ctrl+V pastes clipboard text, sheet tabs switch
+' the active sheet.
+Imports Microsoft.Office.Tools.Ribbon
+Imports Excel = Microsoft.Office.Interop.Excel
+
+Public Class MainWindow
+    Inherits Form
+
+    Private ReadOnly _host As AddInHost
+    Private ReadOnly _ribbon As New TabControl() With {.Dock = DockStyle.Top, .Height = 150}
+    Private ReadOnly _grid As New DataGridView() With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False,
+        .SelectionMode = DataGridViewSelectionMode.CellSelect, .RowHeadersWidth = 60}
+    Private ReadOnly _sheetTabs As New TabControl() With {.Dock = DockStyle.Bottom, .Height = 24, .Alignment = TabAlignment.Bottom}
+    Private ReadOnly _panes As New Panel() With {.Dock = DockStyle.Left, .Width = 0}
+    Private _syncing As Boolean
+    Private Const GridRows As Integer = 60, GridCols As Integer = 20
+
+    Public Sub New(host As AddInHost)
+        _host = host
+        Text = "Excel stand-in"
+        Size = New Size(1280, 800)
+        Controls.Add(_grid)
+        Controls.Add(_panes)
+        Controls.Add(_sheetTabs)
+        Controls.Add(_ribbon)
+        For Each rb In host.Ribbons
+            For Each tab In rb.Tabs
+                If tab.Groups.Count > 0 Then _ribbon.TabPages.Add(BuildTab(tab))
+            Next
+        Next
+        _grid.ColumnCount = GridCols
+        For c = 1 To GridCols
+            _grid.Columns(c - 1).HeaderText = Excel.RangeAddress.ColumnLetter(c)
+            _grid.Columns(c - 1).SortMode = DataGridViewColumnSortMode.NotSortable
+        Next
+        _grid.RowCount = GridRows
+        For r = 1 To GridRows
+            _grid.Rows(r - 1).HeaderCell.Value = r.ToString()
+        Next
+        AddHandler _grid.CellEndEdit, AddressOf Grid_CellEndEdit
+        AddHandler _grid.CellBeginEdit, AddressOf Grid_CellBeginEdit
+        AddHandler _grid.SelectionChanged, AddressOf Grid_SelectionChanged
+        AddHandler _grid.KeyDown, AddressOf Grid_KeyDown
+        AddHandler _sheetTabs.SelectedIndexChanged, AddressOf SheetTabs_SelectedIndexChanged
+        AddHandler host.Application.SheetActivate, Sub(sh) BeginInvokeIfReady(AddressOf RefreshAll)
+        AddHandler host.Application.SheetSelectionChange, Sub(sh, t) BeginInvokeIfReady(AddressOf ShowSelection)
+        AddHandler host.Application.WindowActivate, Sub(wb, wn) BeginInvokeIfReady(AddressOf RefreshAll)
+        If host.Factory.TaskPanes IsNot Nothing Then AddHandler host.Factory.TaskPanes.Changed, Sub(s, e) DockPanes()
+        AddHandler HandleCreated, Sub(s, e) host.Application.Hwnd = CInt(Handle)
+        RefreshAll()
+    End Sub
+
+    Private Sub BeginInvokeIfReady(a As Action)
+        If IsHandleCreated Then BeginInvoke(a) Else a()
+    End Sub
+
+    ' ---- ribbon --------------------------------------------------------------------------------
+
+    Private Function BuildTab(tab As RibbonTab) As TabPage
+        Dim page As New TabPage(tab.Label.Replace("&", ""))
+        Dim flow As New FlowLayoutPanel() With {.Dock = DockStyle.Fill, .AutoScroll = True}
+        For Each g In tab.Groups
+            Dim box As New GroupBox() With {.Text = g.Label.Replace("&&", "&"), .AutoSize = True}
+            Dim inner As New FlowLayoutPanel() With {.Dock = DockStyle.Fill, .AutoSize = True, .FlowDirection = FlowDirection.TopDown, .Height = 100, .WrapContents = True}
+            For Each item In g.Items
+                Dim b = BuildControl(item)
+                If b IsNot Nothing Then inner.Controls.Add(b)
+            Next
+            box.Controls.Add(inner)
+            flow.Controls.Add(box)
+        Next
+        page.Controls.Add(flow)
+        Return page
+    End Function
+
+    Private Function BuildControl(item As RibbonControl) As Control
+        Dim rb = TryCast(item, RibbonButton)
+        If rb IsNot Nothing Then
+            Dim b As New Button() With {.AutoSize = True, .Text = rb.Label, .Enabled = rb.Enabled, .Tag = rb}
+            AddHandler b.Click, Sub(s, e) ClickRibbon(rb)
+            AddHandler rb.PropertyChanged, Sub(s, e)
+                                               b.Text = rb.Label
+                                               b.Enabled = rb.Enabled
+                                           End Sub
+            Return b
+        End If
+        Dim menu = TryCast(item, RibbonMenu)
+        If menu IsNot Nothing Then
+            Dim b As New Button() With {.AutoSize = True, .Text = menu.Label & " ▾", .Tag = menu}
+            Dim strip As New ContextMenuStrip()
+            FillMenu(strip.Items, menu)
+            AddHandler b.Click, Sub(s, e) strip.Show(b, New Point(0, b.Height))
+            Return b
+        End If
+        Return Nothing
+    End Function
+
+    Private Sub FillMenu(items As ToolStripItemCollection, menu As RibbonMenu)
+        For Each sub_ In menu.Items
+            If TypeOf sub_ Is RibbonSeparator Then
+                Dim sep = DirectCast(sub_, RibbonSeparator)
+                If String.IsNullOrEmpty(sep.Title) Then items.Add(New ToolStripSeparator()) Else items.Add(New ToolStripLabel(sep.Title) With {.Font = New Font(Font, FontStyle.Bold)})
+            ElseIf TypeOf sub_ Is RibbonMenu Then
+                Dim m = DirectCast(sub_, RibbonMenu)
+                Dim mi As New ToolStripMenuItem(m.Label)
+                FillMenu(mi.DropDownItems, m)
+                items.Add(mi)
+            ElseIf TypeOf sub_ Is RibbonButton Then
+                Dim rb = DirectCast(sub_, RibbonButton)
+                Dim mi As New ToolStripMenuItem(rb.Label) With {.Enabled = rb.Enabled, .Tag = rb}
+                AddHandler mi.Click, Sub(s, e) ClickRibbon(rb)
+                AddHandler rb.PropertyChanged, Sub(s, e)
+                                                   mi.Text = rb.Label
+                                                   mi.Enabled = rb.Enabled
+                                               End Sub
+                items.Add(mi)
+            End If
+        Next
+    End Sub
+
+    Private Sub ClickRibbon(rb As RibbonButton)
+        rb.PerformClick()
+        RefreshAll()
+    End Sub
+
+    ' ---- task panes ----------------------------------------------------------------------------
+
+    Private Sub DockPanes()
+        Dim panes = _host.Factory.TaskPanes
+        _panes.Controls.Clear()
+        Dim width = 0
+        For Each p In panes
+            If Not p.Visible Then Continue For
+            p.Control.Dock = DockStyle.Fill
+            _panes.Controls.Add(p.Control)
+            width = Math.Max(width, Math.Min(p.Width, 450))
+        Next
+        _panes.Width = width
+    End Sub
+
+    ' ---- grid ----------------------------------------------------------------------------------
+
+    Private ReadOnly Property Sheet As Excel.Worksheet
+        Get
+            Return TryCast(_host.Application.ActiveSheet, Excel.Worksheet)
+        End Get
+    End Property
+
+    Public Sub RefreshAll()
+        If Sheet Is Nothing Then Return
+        _syncing = True
+        Try
+            _sheetTabs.TabPages.Clear()
+            For Each ws As Excel.Worksheet In _host.Application.ActiveWorkbook.Worksheets
+                _sheetTabs.TabPages.Add(New TabPage(ws.Name) With {.Tag = ws})
+                If ws Is Sheet Then _sheetTabs.SelectedIndex = _sheetTabs.TabPages.Count - 1
+            Next
+            Text = _host.Application.ActiveWorkbook.Name & " - Excel stand-in"
+            For r = 1 To GridRows
+                For c = 1 To GridCols
+                    _grid.Rows(r - 1).Cells(c - 1).Value = Sheet.Cells(r, c).Text
+                Next
+            Next
+        Finally
+            _syncing = False
+        End Try
+        ShowSelection()
+    End Sub
+
+    Private Sub ShowSelection()
+        Dim sel = TryCast(_host.Application.Selection, Excel.Range)
+        If sel Is Nothing OrElse sel.Worksheet IsNot Sheet Then Return
+        _syncing = True
+        Try
+            _grid.ClearSelection()
+            For Each area As Excel.Range In sel.Areas
+                For r = area.Row To Math.Min(area.Row + area.Rows.Count - 1, GridRows)
+                    For c = area.Column To Math.Min(area.Column + area.Columns.Count - 1, GridCols)
+                        _grid.Rows(r - 1).Cells(c - 1).Selected = True
+                    Next
+                Next
+            Next
+        Finally
+            _syncing = False
+        End Try
+    End Sub
+
+    Private Sub Grid_SelectionChanged(sender As Object, e As EventArgs)
+        If _syncing OrElse Sheet Is Nothing OrElse _grid.SelectedCells.Count = 0 Then Return
+        Dim addresses = _grid.SelectedCells.Cast(Of DataGridViewCell).
+            Select(Function(c) Excel.RangeAddress.ColumnLetter(c.ColumnIndex + 1) & (c.RowIndex + 1)).ToList()
+        addresses.Reverse()
+        If addresses.Count > 200 Then
+            Dim rows = _grid.SelectedCells.Cast(Of DataGridViewCell).Select(Function(c) c.RowIndex + 1).ToList()
+            Dim cols = _grid.SelectedCells.Cast(Of DataGridViewCell).Select(Function(c) c.ColumnIndex + 1).ToList()
+            addresses = New List(Of String) From {Excel.RangeAddress.ColumnLetter(cols.Min()) & rows.Min() & ":" & Excel.RangeAddress.ColumnLetter(cols.Max()) & rows.Max()}
+        End If
+        _syncing = True
+        Try
+            Sheet.Range(String.Join(",", addresses)).Select()
+        Finally
+            _syncing = False
+        End Try
+    End Sub
+
+    Private Sub Grid_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs)
+        _grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Sheet.Cells(e.RowIndex + 1, e.ColumnIndex + 1).Formula
+    End Sub
+
+    Private Sub Grid_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs)
+        Dim typed = CStr(If(_grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, ""))
+        Sheet.Cells(e.RowIndex + 1, e.ColumnIndex + 1).Value = typed
+        RefreshAll()
+    End Sub
+
+    ''' <summary>Ctrl+V pastes clipboard text into the active cell, as Excel does.</summary>
+    Private Sub Grid_KeyDown(sender As Object, e As KeyEventArgs)
+        If e.Control AndAlso e.KeyCode = Keys.V AndAlso Clipboard.ContainsText() Then
+            Dim cell = _host.Application.ActiveCell
+            If cell IsNot Nothing Then cell.Value = Clipboard.GetText()
+            e.Handled = True
+            RefreshAll()
+        End If
+    End Sub
+
+    Private Sub SheetTabs_SelectedIndexChanged(sender As Object, e As EventArgs)
+        If _syncing OrElse _sheetTabs.SelectedTab Is Nothing Then Return
+        DirectCast(_sheetTabs.SelectedTab.Tag, Excel.Worksheet).Activate()
+        RefreshAll()
+    End Sub
+End Class
