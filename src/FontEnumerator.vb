@@ -36,7 +36,8 @@ Public Class FontEnumerator
     Public Shared Function EnumFonts() As List(Of String)
         Dim fonts As New HashSet(Of String)()
 
-        Dim hdc As IntPtr = Graphics.FromHwnd(IntPtr.Zero).GetHdc()
+        Dim g As Graphics = Graphics.FromHwnd(IntPtr.Zero)
+        Dim hdc As IntPtr = g.GetHdc()
 
         Dim logFont As New LOGFONT()
         ' 1 is DEFAULT_CHARSET; with an empty face name the call lists every font in every
@@ -49,6 +50,8 @@ Public Class FontEnumerator
                                              ' stop after the first font.
                                              Return 1
                                          End Function, IntPtr.Zero, 0)
+        g.ReleaseHdc(hdc)
+        g.Dispose()
 
         Return fonts.ToList()
     End Function
