@@ -74,9 +74,12 @@ Public Class AddIndirect
                         Else
                             nameCell = ws.Cells(destinationRng.Row + k, sourceRng.Column + j)
                         End If
-                        nameCell.Value2 = sheetName
+                        ' The apostrophe keeps names such as 2024 or Mar-24 as text.
+                        nameCell.Value2 = "'" & sheetName
                         ' Fixed on the name column (or row), so the formulas can be copied along it.
                         Dim nameRef As String = nameCell.Address(RowAbsolute:=Not sideways, ColumnAbsolute:=sideways)
+                        ' A quote in the name must be doubled inside the quoted reference: Bob's -> 'Bob''s'!
+                        If sheetName.Contains("'") Then nameRef = $"SUBSTITUTE({nameRef},""'"",""''"")"
 
                         formulas(i, j) = Regex.Replace(formulaStr, pattern,
                             Function(m As Match)
