@@ -75,13 +75,15 @@ Partial Class ChartColorPainter
         Me.TableLayoutPanel2.Controls.Add(Me.ComboBox1, 1, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.Label2, 0, 1)
         Me.TableLayoutPanel2.Controls.Add(Me.CheckedListBox1, 1, 1)
+        Me.TableLayoutPanel2.Controls.Add(Me.updateFromSelection, 1, 2)
         Me.TableLayoutPanel2.Dock = System.Windows.Forms.DockStyle.Top
         Me.TableLayoutPanel2.Location = New System.Drawing.Point(10, 91)
         Me.TableLayoutPanel2.Name = "TableLayoutPanel2"
-        Me.TableLayoutPanel2.RowCount = 2
+        Me.TableLayoutPanel2.RowCount = 3
         Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle())
         Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle())
-        Me.TableLayoutPanel2.Size = New System.Drawing.Size(518, 141)
+        Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle())
+        Me.TableLayoutPanel2.Size = New System.Drawing.Size(518, 187)
         Me.TableLayoutPanel2.TabIndex = 1
         '
         'Label1
@@ -129,7 +131,7 @@ Partial Class ChartColorPainter
         Me.ClosePanel.Controls.Add(Me.CloseTLP)
         Me.ClosePanel.Controls.Add(Me.Label7)
         Me.ClosePanel.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.ClosePanel.Location = New System.Drawing.Point(10, 246)
+        Me.ClosePanel.Location = New System.Drawing.Point(10, 292)
         Me.ClosePanel.Name = "ClosePanel"
         Me.ClosePanel.Padding = New System.Windows.Forms.Padding(0, 15, 0, 0)
         Me.ClosePanel.Size = New System.Drawing.Size(518, 72)
@@ -139,7 +141,7 @@ Partial Class ChartColorPainter
         '
         Me.CloseTLP.AutoSize = True
         Me.CloseTLP.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
-        Me.CloseTLP.ColumnCount = 8
+        Me.CloseTLP.ColumnCount = 7
         Me.CloseTLP.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.CloseTLP.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.CloseTLP.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
@@ -147,14 +149,12 @@ Partial Class ChartColorPainter
         Me.CloseTLP.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.CloseTLP.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.CloseTLP.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
-        Me.CloseTLP.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.CloseTLP.Controls.Add(Me.ExplainButton, 0, 0)
         Me.CloseTLP.Controls.Add(Me.GoToWSButton, 1, 0)
         Me.CloseTLP.Controls.Add(Me.ShowShortcutsButton, 2, 0)
-        Me.CloseTLP.Controls.Add(Me.updateFromSelection, 4, 0)
-        Me.CloseTLP.Controls.Add(Me.CopyButton, 5, 0)
-        Me.CloseTLP.Controls.Add(Me.PasteButton, 6, 0)
-        Me.CloseTLP.Controls.Add(Me.cancel_Button, 7, 0)
+        Me.CloseTLP.Controls.Add(Me.CopyButton, 4, 0)
+        Me.CloseTLP.Controls.Add(Me.PasteButton, 5, 0)
+        Me.CloseTLP.Controls.Add(Me.cancel_Button, 6, 0)
         Me.CloseTLP.Dock = System.Windows.Forms.DockStyle.Top
         Me.CloseTLP.Location = New System.Drawing.Point(0, 17)
         Me.CloseTLP.Name = "CloseTLP"
@@ -206,12 +206,12 @@ Partial Class ChartColorPainter
         'updateFromSelection
         '
         Me.updateFromSelection.BackColor = System.Drawing.SystemColors.Window
-        Me.updateFromSelection.Dock = System.Windows.Forms.DockStyle.Top
-        Me.updateFromSelection.Location = New System.Drawing.Point(151, 12)
+        Me.updateFromSelection.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.updateFromSelection.Location = New System.Drawing.Point(184, 144)
         Me.updateFromSelection.Name = "updateFromSelection"
-        Me.updateFromSelection.Size = New System.Drawing.Size(85, 40)
-        Me.updateFromSelection.TabIndex = 0
-        Me.updateFromSelection.Text = "Selected Chart"
+        Me.updateFromSelection.Size = New System.Drawing.Size(331, 40)
+        Me.updateFromSelection.TabIndex = 4
+        Me.updateFromSelection.Text = "Use Selected Chart"
         Me.updateFromSelection.UseVisualStyleBackColor = False
         '
         'CopyButton
@@ -221,7 +221,7 @@ Partial Class ChartColorPainter
         Me.CopyButton.Location = New System.Drawing.Point(242, 12)
         Me.CopyButton.Name = "CopyButton"
         Me.CopyButton.Size = New System.Drawing.Size(85, 40)
-        Me.CopyButton.TabIndex = 1
+        Me.CopyButton.TabIndex = 0
         Me.CopyButton.Text = "Copy"
         Me.CopyButton.UseVisualStyleBackColor = False
         '
@@ -233,7 +233,7 @@ Partial Class ChartColorPainter
         Me.PasteButton.Enabled = False
         Me.PasteButton.Name = "PasteButton"
         Me.PasteButton.Size = New System.Drawing.Size(85, 40)
-        Me.PasteButton.TabIndex = 2
+        Me.PasteButton.TabIndex = 1
         Me.PasteButton.Text = "Paste"
         Me.PasteButton.UseVisualStyleBackColor = False
         '
@@ -244,7 +244,7 @@ Partial Class ChartColorPainter
         Me.cancel_Button.Location = New System.Drawing.Point(430, 12)
         Me.cancel_Button.Name = "cancel_Button"
         Me.cancel_Button.Size = New System.Drawing.Size(85, 40)
-        Me.cancel_Button.TabIndex = 3
+        Me.cancel_Button.TabIndex = 2
         Me.cancel_Button.Text = "Cancel"
         Me.cancel_Button.UseVisualStyleBackColor = True
         '
@@ -265,7 +265,7 @@ Partial Class ChartColorPainter
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
         Me.AutoSize = True
         Me.CancelButton = Me.cancel_Button
-        Me.ClientSize = New System.Drawing.Size(538, 328)
+        Me.ClientSize = New System.Drawing.Size(538, 374)
         Me.Controls.Add(Me.ClosePanel)
         Me.Controls.Add(Me.TableLayoutPanel2)
         Me.Controls.Add(Me.Panel1)

@@ -154,6 +154,7 @@ Partial Class ZZ_License_NewKey
         Me.AcceptButton = Me.StartButton
         Me.AutoScaleDimensions = New System.Drawing.SizeF(144.0!, 144.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
+        Me.AutoSize = True
         Me.CancelButton = Me.cancel_Button
         Me.ClientSize = New System.Drawing.Size(549, 155)
         Me.Controls.Add(Me.Panel1)
