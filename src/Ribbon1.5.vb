@@ -744,7 +744,7 @@ Partial Public Class Ribbon1
 #Region "ChartNavigation"
     Private Sub chartNavigationSub()
         If Not ChkIfLicenseValid() Then Return
-        If TryFocusForm(Of ChartColorPainter)() Then Return
+        If TryFocusForm(Of ChartNavigation)() Then Return
 
         Dim sel As Object
         sel = Globals.ThisAddIn.Application.Selection
