@@ -378,6 +378,8 @@ Namespace Microsoft.Office.Interop.Excel
             Dim sr = If(transpose, s.Cols, s.Rows), sc = If(transpose, s.Rows, s.Cols)
             Dim tilesR = 1, tilesC = 1
             If t.Rows Mod sr = 0 AndAlso t.Cols Mod sc = 0 Then tilesR = t.Rows \ sr : tilesC = t.Cols \ sc
+            If s.Rows < src.First.Rows Then tilesR = 1
+            If s.Cols < src.First.Cols Then tilesC = 1
             Dim formats = paste = XlPasteType.xlPasteAll OrElse paste = XlPasteType.xlPasteFormats OrElse paste = XlPasteType.xlPasteAllExceptBorders
             Dim contents = paste <> XlPasteType.xlPasteFormats
             Dim snap = src.TakeSnapshot(s, formats)
@@ -585,16 +587,16 @@ Namespace Microsoft.Office.Interop.Excel
             Dim col = af.Column(CInt(Field))
             col.Clear(False)
             Dim isOr = Not IsMissingArg([Operator]) AndAlso CInt([Operator]) = XlAutoFilterOperator.xlOr
-            Dim connector = AddCriterion(col, Criteria1, Nothing, False)
+            Dim connector = AddCriterion(col, Criteria1)
             If Not IsMissingArg(Criteria2) AndAlso connector IsNot Nothing Then
-                AddCriterion(If(isOr, connector.Or, connector.And), Criteria2, Nothing, True)
+                AddCriterion(If(isOr, connector.Or, connector.And), Criteria2)
             End If
             af.Reapply()
             Return True
         End Function
 
         ''' <summary>One criterion ("=x", "&lt;&gt;x", "&gt;=x", "&lt;x"…; plain text means equal) on a filter column.</summary>
-        Private Shared Function AddCriterion(col As IXLFilterColumn, criteria As Object, dummy As Object, second As Boolean) As IXLFilterConnector
+        Private Shared Function AddCriterion(col As IXLFilterColumn, criteria As Object) As IXLFilterConnector
             If IsMissingArg(criteria) Then Return Nothing
             Dim text = CStr(criteria)
             Dim m = Regex.Match(text, "^(<>|>=|<=|=|>|<)?(.*)$", RegexOptions.Singleline)
