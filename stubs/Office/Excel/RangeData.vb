@@ -11,13 +11,14 @@ Namespace Microsoft.Office.Interop.Excel
 
         ' ---- Find / Replace ------------------------------------------------------------------
 
-        ''' <summary>The areas a Find, Replace or SpecialCells looks at: the range, or the whole sheet for one cell, as Excel.</summary>
+        ''' <summary>One cell: Find, Replace and SpecialCells then look at the whole sheet (its used range), as Excel.</summary>
         Private ReadOnly Property IsOneCell As Boolean
             Get
                 Return AreaList.Count = 1 AndAlso First.Rows = 1 AndAlso First.Cols = 1
             End Get
         End Property
 
+        ''' <summary>The areas a Find or Replace looks at.</summary>
         Private Function SearchAreas() As List(Of RangeArea)
             If IsOneCell Then Return New List(Of RangeArea) From {New RangeArea(1, 1, RangeAddress.MaxRows, RangeAddress.MaxColumns)}
             Return AreaList
