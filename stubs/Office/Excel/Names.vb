@@ -130,6 +130,11 @@ Namespace Microsoft.Office.Interop.Excel
                 DN.Visible = value
             End Set
         End Property
+        Public ReadOnly Property WorkbookParameter As Boolean
+            Get
+                Return False
+            End Get
+        End Property
         Public ReadOnly Property RefersToRange As Range
             Get
                 Dim r = _wb.Application.ResolveReference(DN.RefersTo, If(Scope, TryCast(_wb.ActiveSheet, Worksheet)))
