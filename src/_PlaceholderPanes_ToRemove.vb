@@ -2,9 +2,6 @@
 Public Class Worksheets
     Inherits UserControl
 End Class
-Public Class SortCols
-    Inherits UserControl
-End Class
 Public Class CompareCols
     Inherits UserControl
 End Class
