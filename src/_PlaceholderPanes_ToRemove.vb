@@ -5,6 +5,3 @@ End Class
 Public Class CompareCols
     Inherits UserControl
 End Class
-Public Class AddSimilarItems
-    Inherits UserControl
-End Class
