@@ -2,6 +2,3 @@
 Public Class Worksheets
     Inherits UserControl
 End Class
-Public Class CompareCols
-    Inherits UserControl
-End Class
