@@ -66,7 +66,7 @@ Public Class AddTextToWorksheet_WF
     Private Sub YourFormName_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' DESCRIPTION: If the user closes the form with a task pane open, then refresh the task pane
         CommonClosingProceduresWF(Me, controlTooltips)
-        RefocusCustomTaskPane("Worksheets")
+        RefocusCustomTaskPane("Sheets")
     End Sub
 
     Private Sub cancel_Button_Click(sender As Object, e As EventArgs) Handles cancel_Button.Click

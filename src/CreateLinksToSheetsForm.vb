@@ -148,7 +148,7 @@ Public Class CreateLinksToSheetsForm
     ''' </summary>
     Private Sub YourFormName_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         CommonClosingProceduresWF(Me, controlTooltips)
-        RefocusCustomTaskPane("Worksheets")
+        RefocusCustomTaskPane("Sheets")
     End Sub
     Private Sub cancel_Button_Click(sender As Object, e As EventArgs) Handles cancel_Button.Click
         Me.Close()
