@@ -166,7 +166,7 @@ Namespace Microsoft.Office.Interop.Excel
         Private _legend As Legend
         Private ReadOnly _axes As New Dictionary(Of String, Axis)
         Private ReadOnly _hasAxis As New Dictionary(Of String, Boolean)
-        Public Property ChartType As XlChartType = XlChartType.xlColumnClustered
+        Private _type As XlChartType = XlChartType.xlColumnClustered
         Public ReadOnly Property ChartArea As ChartArea
         Public ReadOnly Property PlotArea As PlotArea
         Public Property PlotVisibleOnly As Boolean = True
@@ -199,6 +199,19 @@ Namespace Microsoft.Office.Interop.Excel
             Get
                 Return Sheet.Name & " " & _obj.Name
             End Get
+        End Property
+
+        ''' <summary>The chart's type; setting it gives every series that type, as Excel does.</summary>
+        Public Property ChartType As XlChartType
+            Get
+                Return _type
+            End Get
+            Set(value As XlChartType)
+                _type = value
+                For Each s In SeriesList
+                    s.ChartType = value
+                Next
+            End Set
         End Property
 
         ''' <summary>SeriesCollection() gives the collection, SeriesCollection(number or name) one series.</summary>
@@ -506,9 +519,9 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        ''' <summary>A Range or "=reference" becomes a reference, an array or "={…}" an array constant.</summary>
+        ''' <summary>A Range or "=reference" becomes a reference, an array or "={…}" an array constant, "=" nothing.</summary>
         Private Function SourceText(value As Object) As String
-            If value Is Nothing Then Return ""
+            If value Is Nothing OrElse (TypeOf value Is String AndAlso CStr(value).Trim().TrimStart("="c) = "") Then Return ""
             If TypeOf value Is Array Then
                 Return "{" & String.Join(",", DirectCast(value, Array).Cast(Of Object).Select(Function(o) If(TypeOf o Is String, """" & CStr(o) & """", Convert.ToString(o, Globalization.CultureInfo.InvariantCulture)))) & "}"
             End If

@@ -860,6 +860,7 @@ Namespace Microsoft.Office.Interop.Excel
         Private Sub Walk(fields As List(Of PivotField), level As Integer, recs As List(Of Object()), path As List(Of Object), lines As List(Of Line), rowAxis As Boolean)
             Dim f = fields(level)
             Dim valuesBelow = fields.Skip(level + 1).Contains(_values)
+            Dim subtotal = f.HasSubtotal AndAlso fields.Skip(level + 1).Any(Function(x) Not x.IsValues)
             For Each v In ItemsOf(f, recs)
                 Dim subRecs = If(f.IsValues, recs, recs.Where(Function(r) String.Equals(ItemKey(r(f.SourceIndex)), ItemKey(v), StringComparison.OrdinalIgnoreCase)).ToList())
                 Dim p As New List(Of Object)(path) From {v}
@@ -867,10 +868,10 @@ Namespace Microsoft.Office.Interop.Excel
                     lines.Add(New Line With {.Kind = LineKind.Item, .Level = level, .Path = p})
                     Continue For
                 End If
-                Dim atTop = f.HasSubtotal AndAlso rowAxis AndAlso _subtotalsAtTop AndAlso _rowLayout <> XlLayoutRowType.xlTabularRow AndAlso Not valuesBelow
+                Dim atTop = subtotal AndAlso rowAxis AndAlso _subtotalsAtTop AndAlso _rowLayout <> XlLayoutRowType.xlTabularRow AndAlso Not valuesBelow
                 If rowAxis Then lines.Add(New Line With {.Kind = If(atTop, LineKind.TopTotal, LineKind.Header), .Level = level, .Path = p})
                 Walk(fields, level + 1, subRecs, p, lines, rowAxis)
-                If f.HasSubtotal AndAlso Not atTop Then
+                If subtotal AndAlso Not atTop Then
                     For Each d In If(valuesBelow, Enumerable.Range(0, _data.Count), {-1})
                         lines.Add(New Line With {.Kind = LineKind.Subtotal, .Level = level, .Path = p, .Data = d})
                     Next
