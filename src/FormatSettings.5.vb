@@ -187,8 +187,8 @@ Partial Public Class FormatSettings
             majorGridlinesTransparencyNB.Value = Math.Max(.Transparency, minorGridlinesTransparencyNB.Minimum)  'my way of ensuring that the transparency is always atleast 0. So anything less than 0 becomes 0.
             majorGridlinesDashstyleCB.Text = .DashStyle
             majorGridlinesColorChk.Checked = .ColorBool
-            majorGridlinesTransparencyChk.Checked = .widthBool
-            majorGridlinesWidthChk.Checked = .transparencyBool
+            majorGridlinesTransparencyChk.Checked = .transparencyBool
+            majorGridlinesWidthChk.Checked = .widthBool
             majorGridlinesDashstyleChk.Checked = .dashstyleBool
 
         End With
@@ -214,8 +214,8 @@ Partial Public Class FormatSettings
             minorGridlinesTransparencyNB.Value = Math.Max(.Transparency, minorGridlinesTransparencyNB.Minimum)  'my way of ensuring that the transparency is always atleast 0. So anything less than 0 becomes 0.
             minorGridlinesDashstyleCB.Text = .DashStyle
             minorGridlinesColorChk.Checked = .ColorBool
-            minorGridlinesTransparencyChk.Checked = .widthBool
-            minorGridlinesWidthChk.Checked = .transparencyBool
+            minorGridlinesTransparencyChk.Checked = .transparencyBool
+            minorGridlinesWidthChk.Checked = .widthBool
             minorGridlinesDashstyleChk.Checked = .dashstyleBool
         End With
     End Sub
@@ -244,8 +244,8 @@ Partial Public Class FormatSettings
             .DashStyle = majorGridlinesDashstyleCB.Text
 
             .ColorBool = majorGridlinesColorChk.Checked
-            .widthBool = majorGridlinesTransparencyChk.Checked
-            .transparencyBool = majorGridlinesWidthChk.Checked
+            .widthBool = majorGridlinesWidthChk.Checked
+            .transparencyBool = majorGridlinesTransparencyChk.Checked
             .dashstyleBool = majorGridlinesDashstyleChk.Checked
         End With
 

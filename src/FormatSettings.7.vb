@@ -409,7 +409,7 @@ Partial Public Class FormatSettings
 
 
     End Function
-    Private Sub gotoWSButton_Click(sender As Object, e As EventArgs)
+    Private Sub gotoWSButton_Click(sender As Object, e As EventArgs) Handles GoToWSButton.Click
         ChangeFocustoWS_WindowsForm()
     End Sub
     Private Sub ShowShortcutButtonClick(sender As Object, e As EventArgs) Handles ShowShortcutsButton.Click

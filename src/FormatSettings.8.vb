@@ -8,7 +8,7 @@ Partial Public Class FormatSettings
 
 
 #Region "Other buttons"
-    Private Sub Button3_Click_3(sender As Object, e As EventArgs)
+    Private Sub Button3_Click_3(sender As Object, e As EventArgs) Handles Button3.Click
 
         Dim New_name As String
         New_name = GetUserInput("Specify the name", 50)
@@ -74,7 +74,7 @@ Partial Public Class FormatSettings
         End If
     End Sub
 
-    Private Sub Button4_Click_3(sender As Object, e As EventArgs)
+    Private Sub Button4_Click_3(sender As Object, e As EventArgs) Handles RenameCustomChartFormat.Click
         Dim New_name As String
         New_name = GetUserInput("Specify the name.", 50)
 
@@ -102,7 +102,7 @@ Partial Public Class FormatSettings
 
     End Sub
 
-    Private Sub Button4_Click_4(sender As Object, e As EventArgs)
+    Private Sub Button4_Click_4(sender As Object, e As EventArgs) Handles SymbolsSaveButton.Click
 
         ' The Default profile is refused, ignoring case, before any input is asked for, so nothing
         ' in the list changes.

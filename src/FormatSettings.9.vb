@@ -65,7 +65,7 @@ Partial Public Class FormatSettings
 
     End Sub
 
-    Private Sub Button5_Click_3(sender As Object, e As EventArgs)
+    Private Sub Button5_Click_3(sender As Object, e As EventArgs) Handles Button5.Click
         Dim selectedRange As Excel.Range = Nothing
 
         Try
@@ -110,7 +110,7 @@ Partial Public Class FormatSettings
 
     End Sub
 
-    Private Sub Button6_Click_3(sender As Object, e As EventArgs)
+    Private Sub Button6_Click_3(sender As Object, e As EventArgs) Handles Button6.Click
         Try
             ' Index 0 is never removed, so the first range always stays.
             If NewSheetCB.SelectedIndex <> 0 Then
