@@ -163,14 +163,14 @@ Module ZZ_ChartFormats_Apply
             If F.BoldBool Then .Bold = ToTriState(F.Bold)
             If F.ItalicBool Then .Italic = ToTriState(F.Italic)
             If F.UnderlineBool Then .UnderlineStyle = ChartunderlineStyles(F.Underline)
-            If F.ColorBool Then .Fill.ForeColor.RGB = ColorTranslator.ToOle(F.Color)
+            If F.ColorBool Then .Fill.ForeColor.RGB = ToRGB(F.Color)
         End With
     End Sub
 
     Private Sub ApplyFill(ByVal F As ChartFill, ByVal fillFormat As Object)
         If F Is Nothing OrElse Not F.change Then Exit Sub
         If SetPresence(F.FillYes, F.changeIfExists, fillFormat.Visible = MsoTriState.msoTrue, Sub(v) fillFormat.Visible = ToTriState(v)) Then
-            If F.ColorBool Then fillFormat.ForeColor.RGB = ColorTranslator.ToOle(F.Color)
+            If F.ColorBool Then fillFormat.ForeColor.RGB = ToRGB(F.Color)
             If F.TransparencyBool Then fillFormat.Transparency = F.Transparency
         End If
     End Sub
@@ -187,7 +187,7 @@ Module ZZ_ChartFormats_Apply
     ''' names, read late-bound.
     ''' </summary>
     Private Sub SetLineProperties(ByVal lineSettings As Object, ByVal lineFormat As Object)
-        If lineSettings.ColorBool Then lineFormat.ForeColor.RGB = ColorTranslator.ToOle(lineSettings.Color)
+        If lineSettings.ColorBool Then lineFormat.ForeColor.RGB = ToRGB(lineSettings.Color)
         If lineSettings.TransparencyBool Then lineFormat.Transparency = lineSettings.Transparency
         If lineSettings.WidthBool Then lineFormat.Weight = lineSettings.Width
         If lineSettings.DashStyleBool Then lineFormat.DashStyle = dashLineStyles(lineSettings.DashStyle)
@@ -207,6 +207,14 @@ Module ZZ_ChartFormats_Apply
         End If
         If exists Then setExists(False)
         Return False
+    End Function
+
+    ''' <summary>
+    ''' The colour as Excel's RGB number (red + green * 256 + blue * 65536). A system colour, such
+    ''' as a control's default BackColor, gives its current RGB rather than a system-colour code.
+    ''' </summary>
+    Private Function ToRGB(ByVal c As System.Drawing.Color) As Integer
+        Return RGB(c.R, c.G, c.B)
     End Function
 
     Private Function ToTriState(ByVal value As Boolean) As MsoTriState
