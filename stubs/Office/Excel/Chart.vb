@@ -105,6 +105,12 @@ Namespace Microsoft.Office.Interop.Excel
                 Return _ws
             End Get
         End Property
+        ''' <summary>The chart's frame as a shape (Excel gives a ShapeRange of it).</summary>
+        Public ReadOnly Property ShapeRange As Shape
+            Get
+                Return New Shape(Me, Nothing)
+            End Get
+        End Property
         Public ReadOnly Property Application As Application
             Get
                 Return _ws.Application
