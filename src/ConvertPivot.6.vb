@@ -43,7 +43,7 @@ Partial Public Class ConvertPivot
         ' Fixed progress checkpoints, set no matter how far the previous loop counted.
         loopCt = 10
         For Each cf As PivotField In pt.RowFields()
-            cf(1) = True
+            cf.Subtotals(1) = True
             cf.LayoutBlankLine = False
             If UpdateProgressBar(progressForm, stopwatch, loopCt, totalNumber, process) Then
                 Throw New OperationCanceledException()

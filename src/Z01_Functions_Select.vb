@@ -135,7 +135,7 @@ Module Z01_Functions_Select
                 cButton.PerformClick()
             Finally
                 ReleaseComObjects(combinedRng)
-                ReleaseRangeList(combinedRng)
+                ReleaseRangeList(rangeList)
                 rangeList = Nothing
             End Try
         End If

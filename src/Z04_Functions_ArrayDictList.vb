@@ -75,7 +75,7 @@ Module Z04_Functions_ArrayDictList
 
     End Function
 
-    Public Function GetValuesArrayFromArea(area As Excel.Range, useFormula As Boolean) As Object(,)
+    Public Function GetValuesArrayFromArea(area As Excel.Range, Optional useFormula As Boolean = True) As Object(,)
 
         Dim resultArray As Object
 
@@ -205,7 +205,7 @@ Module Z04_Functions_ArrayDictList
         End If
 
         ' Sort the column or row indices in the dictionary
-        For Each colIndex As String In (From str In columnDict.Keys Select (Int32.Parse(str)) Order By str).ToList
+        For Each colIndex As String In (From str In columnDict.Keys Order By str Select (Int32.Parse(str))).ToList
 
             columnDict(colIndex) = lfdCount
             lfdCount += 1

@@ -62,7 +62,7 @@ Module Z04_Functions_Ranges
     End Sub
     'In c# I can just overload the add an additional argument of formulabool. So its just kinda annoying that vb.net only deals with optional arguments from the end. 
     'I could simple overload it. But I consider overloads inherently worse than simply having optional args.
-    Public Sub OutputFromArrayToRng(rng As Excel.Range, harray As Object, formulaBool As Boolean)
+    Public Sub OutputFromArrayToRng(rng As Excel.Range, harray As Object, Optional formulaBool As Boolean = True)
         ' Decimals are converted before the month check, and both steps change the array the
         ' caller passed in.
         CulterReplaceArray(harray)

@@ -620,11 +620,11 @@ Module Z04_Functions_Specific
             ' If the first cell is itself marked, the whole range counts as data. Otherwise row 1
             ' is treated as a header and left out of the deletion.
             If rng.Cells(1, 1).value2.ToString = "PivotTransform_row_to_be_deleted" Then
-                rng = ws.Range(rngAdd).TryVisibleCells()
+                rng = TryVisibleCells(ws.Range(rngAdd))
                 rng.EntireRow.Delete()
             Else
                 rng = rng.Offset(1, 0).Resize(rng.Rows.Count - 1, rng.Columns.Count)
-                rng = rng.TryVisibleCells()
+                rng = TryVisibleCells(rng)
                 rng.EntireRow.Delete()
             End If
         End If

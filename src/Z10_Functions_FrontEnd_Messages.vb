@@ -24,7 +24,7 @@ Module Z10_Functions_FrontEnd_Messages
     End Sub
 
     Public Sub ShowCompletedMessageBox(ByVal message As String,
-                                       ByVal title As String,
+                                       Optional ByVal title As String = "Completed",
                                        Optional owner As Object = Nothing)
         If owner Is Nothing Then
             MessageBox.Show(message,

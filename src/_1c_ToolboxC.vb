@@ -526,4 +526,88 @@ Module _1c_ToolboxC
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Fills every selected cell whose value occurs more than once in the selection, without
+    ''' conditional formatting. Values are compared as text, ignoring case, as Excel does.
+    ''' </summary>
+    Public Sub CheckDup()
+        Dim rng As Excel.Range = GetSelectedRange(Globals.ThisAddIn.Application)
+        Try
+            Dim cells As List(Of KeyValuePair(Of String, Excel.Range)) = NonEmptyCells(rng)
+            Dim counts As Dictionary(Of String, Integer) = cells.GroupBy(Function(c) c.Key, StringComparer.OrdinalIgnoreCase).ToDictionary(Function(g) g.Key, Function(g) g.Count(), StringComparer.OrdinalIgnoreCase)
+            Dim highlighted As Integer = HighlightCells(cells.Where(Function(c) counts(c.Key) > 1))
+
+            If highlighted = 0 Then
+                ShowWarningBox("No duplicates have been found in the selected cells.", "No Duplicates Found")
+            Else
+                ShowCompletedMessageBox($"Completed! {highlighted} duplicate cell{SHaveHas(highlighted)} been highlighted.", "Completed")
+            End If
+        Catch ex As Exception
+            OptimizedMode(False)
+            GeneralErrorBox(ex)
+        Finally
+            ReleaseComObjects(rng)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Fills the cells of each of two ranges whose value does not occur in the other range.
+    ''' </summary>
+    Public Sub CheckDifferences()
+        Dim rng1 As Excel.Range = uInputSelection("Select the first range to compare.", "Input Range: Range A", Globals.ThisAddIn.Application)
+        If rng1 Is Nothing Then Exit Sub
+        Dim rng2 As Excel.Range = uInputSelectionWithOutInitialRange("Select the second range to compare.", "Input Range: Range B")
+        If rng2 Is Nothing Then Exit Sub
+
+        Try
+            Dim cells1 As List(Of KeyValuePair(Of String, Excel.Range)) = NonEmptyCells(rng1)
+            Dim cells2 As List(Of KeyValuePair(Of String, Excel.Range)) = NonEmptyCells(rng2)
+            Dim values1 As New HashSet(Of String)(cells1.Select(Function(c) c.Key), StringComparer.OrdinalIgnoreCase)
+            Dim values2 As New HashSet(Of String)(cells2.Select(Function(c) c.Key), StringComparer.OrdinalIgnoreCase)
+            Dim highlighted As Integer = HighlightCells(cells1.Where(Function(c) Not values2.Contains(c.Key)).Concat(cells2.Where(Function(c) Not values1.Contains(c.Key))))
+
+            If highlighted = 0 Then
+                ShowWarningBox("No differences have been found. Both ranges contain the same items.", "No Differences Found")
+            Else
+                ShowCompletedMessageBox($"Completed! {highlighted} cell{SHaveHas(highlighted)} with items missing in the other range {haveHasFlag(highlighted)} been highlighted.", "Completed")
+            End If
+        Catch ex As Exception
+            OptimizedMode(False)
+            GeneralErrorBox(ex)
+        Finally
+            ReleaseComObjects(rng1)
+            ReleaseComObjects(rng2)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The non-empty cells of every area with their value as text. Each area is first cut down to
+    ''' the part holding values, so whole columns can be selected.
+    ''' </summary>
+    Private Function NonEmptyCells(rng As Excel.Range) As List(Of KeyValuePair(Of String, Excel.Range))
+        Dim cells As New List(Of KeyValuePair(Of String, Excel.Range))
+        For Each area As Excel.Range In rng.Areas
+            For Each cell As Excel.Range In GetRangeWithValues(area, "*").Cells
+                Dim cellText As String = CStr(cell.Value2)
+                If String.IsNullOrEmpty(cellText) Then Continue For
+                cells.Add(New KeyValuePair(Of String, Excel.Range)(cellText, cell))
+            Next
+        Next
+        Return cells
+    End Function
+
+    ''' <summary>
+    ''' Gives the cells the light red fill Excel uses for duplicates and returns how many were filled.
+    ''' </summary>
+    Private Function HighlightCells(cells As IEnumerable(Of KeyValuePair(Of String, Excel.Range))) As Integer
+        Dim highlighted As Integer = 0
+        OptimizedMode(True)
+        For Each item As KeyValuePair(Of String, Excel.Range) In cells
+            item.Value.Interior.Color = ColorTranslator.ToOle(Color.FromArgb(255, 199, 206))
+            highlighted += 1
+        Next
+        OptimizedMode(False)
+        Return highlighted
+    End Function
+
 End Module
