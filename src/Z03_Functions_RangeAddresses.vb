@@ -75,7 +75,7 @@ Module Z03_Functions_RangeAddresses
 
     ''' <summary>
     ''' Pieces of the text outside double quotes, keyed by the index where each piece starts.
-    ''' "=A1&""x""&B2" gives {0: "=A1&", 8: "&B2"}.
+    ''' "=A1&""x""&B2" gives {0: "=A1&", 7: "&B2"}.
     ''' </summary>
     Public Function SplitQuotedString(inputString As String) As Dictionary(Of Integer, String)
         Dim pieces As New Dictionary(Of Integer, String)
