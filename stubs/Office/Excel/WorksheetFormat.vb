@@ -26,15 +26,21 @@ Namespace Microsoft.Office.Interop.Excel
             Return XL.Range(a.Row1, a.Col1, a.Row2, a.Col2).Style
         End Function
 
+        ''' <summary>Clears a block; cleared formats go back to the workbook's default style, also for whole rows, columns or the sheet.</summary>
         Friend Sub BlockClear(a As RangeArea, options As XLClearOptions)
+            Dim formats = options.HasFlag(XLClearOptions.NormalFormats)
             If a.IsWholeRows AndAlso a.IsWholeColumns Then
                 XL.Clear(options)
+                If formats Then XL.Style = XL.Workbook.Style
             ElseIf a.IsWholeColumns Then
                 XL.Columns(a.Col1, a.Col2).Clear(options)
+                If formats Then XL.Columns(a.Col1, a.Col2).Style = XL.Workbook.Style
             ElseIf a.IsWholeRows Then
                 XL.Rows(a.Row1, a.Row2).Clear(options)
+                If formats Then XL.Rows(a.Row1, a.Row2).Style = XL.Workbook.Style
             Else
                 XL.Range(a.Row1, a.Col1, a.Row2, a.Col2).Clear(options)
+                If formats Then XL.Range(a.Row1, a.Col1, a.Row2, a.Col2).Style = XL.Workbook.Style
             End If
         End Sub
 
