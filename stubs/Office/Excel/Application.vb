@@ -280,10 +280,14 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Friend Sub OnSheetSelectionChange(sh As Worksheet, target As Range)
-            If EnableEvents Then RaiseEvent SheetSelectionChange(sh, target)
+            If Not EnableEvents Then Return
+            sh.Parent.OnSheetSelectionChange(sh, target)
+            RaiseEvent SheetSelectionChange(sh, target)
         End Sub
-        Friend Sub OnSheetActivate(sh As Object)
-            If EnableEvents Then RaiseEvent SheetActivate(sh)
+        Friend Sub OnSheetActivate(sh As Worksheet)
+            If Not EnableEvents Then Return
+            sh.Parent.OnSheetActivate(sh)
+            RaiseEvent SheetActivate(sh)
         End Sub
         Friend Function OnWorkbookBeforeClose(wb As Workbook) As Boolean
             Dim cancel As Boolean = False

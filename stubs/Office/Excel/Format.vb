@@ -654,5 +654,32 @@ Namespace Microsoft.Office.Interop.Excel
             End If
             Return True
         End Function
+
+        Public Property SummaryRow As XlSummaryRow
+            Get
+                Return If(_ws.XL.Outline.SummaryVLocation = ClosedXML.Excel.XLOutlineSummaryVLocation.Top, XlSummaryRow.xlSummaryAbove, XlSummaryRow.xlSummaryBelow)
+            End Get
+            Set(value As XlSummaryRow)
+                _ws.XL.Outline.SummaryVLocation = If(value = XlSummaryRow.xlSummaryAbove, ClosedXML.Excel.XLOutlineSummaryVLocation.Top, ClosedXML.Excel.XLOutlineSummaryVLocation.Bottom)
+            End Set
+        End Property
+
+        Public Property SummaryColumn As XlSummaryColumn
+            Get
+                Return If(_ws.XL.Outline.SummaryHLocation = ClosedXML.Excel.XLOutlineSummaryHLocation.Left, XlSummaryColumn.xlSummaryOnLeft, XlSummaryColumn.xlSummaryOnRight)
+            End Get
+            Set(value As XlSummaryColumn)
+                _ws.XL.Outline.SummaryHLocation = If(value = XlSummaryColumn.xlSummaryOnLeft, ClosedXML.Excel.XLOutlineSummaryHLocation.Left, ClosedXML.Excel.XLOutlineSummaryHLocation.Right)
+            End Set
+        End Property
     End Class
+
+    Public Enum XlSummaryRow
+        xlSummaryAbove = 0
+        xlSummaryBelow = 1
+    End Enum
+    Public Enum XlSummaryColumn
+        xlSummaryOnLeft = -4131
+        xlSummaryOnRight = -4152
+    End Enum
 End Namespace

@@ -72,8 +72,13 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
     End Class
 
+    Public Delegate Sub WorkbookEvents_SheetSelectionChangeEventHandler(Sh As Object, Target As Range)
+    Public Delegate Sub WorkbookEvents_SheetActivateEventHandler(Sh As Object)
+
     Partial Public Class Workbook
         Private ReadOnly _app As Application
+        Public Event SheetSelectionChange As WorkbookEvents_SheetSelectionChangeEventHandler
+        Public Event SheetActivate As WorkbookEvents_SheetActivateEventHandler
         Public ReadOnly Property XL As XLWorkbook
         Private _name As String
         Private _path As String
@@ -180,6 +185,13 @@ Namespace Microsoft.Office.Interop.Excel
                 If Filename IsNot Nothing Then SaveAs(Filename) Else Save()
             End If
             _app.Workbooks.Remove(Me)
+        End Sub
+
+        Friend Sub OnSheetSelectionChange(sh As Worksheet, target As Range)
+            RaiseEvent SheetSelectionChange(sh, target)
+        End Sub
+        Friend Sub OnSheetActivate(sh As Worksheet)
+            RaiseEvent SheetActivate(sh)
         End Sub
 
         Friend Sub Recalculate()
