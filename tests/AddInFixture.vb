@@ -13,20 +13,34 @@ Public Class AddInFixture
     Private ReadOnly _ready As New ManualResetEventSlim()
     Private _context As ApplicationContext
     Private _invoker As Control
+    Private _startFailure As Exception
     Public Host As ExcelHost.AddInHost
+    ''' <summary>The host's window, created but not shown: Application.Hwnd is its handle.</summary>
+    Public Window As ExcelHost.MainWindow
+    ''' <summary>The dialogs start-up showed (the update check's), answered with OK.</summary>
+    Public StartupDialogs As New List(Of String)
 
     Public Sub New()
         _thread = New Thread(AddressOf UiLoop) With {.IsBackground = True}
         _thread.SetApartmentState(ApartmentState.STA)
         _thread.Start()
         _ready.Wait()
+        If _startFailure IsNot Nothing Then Throw New Exception("The add-in did not start: " & _startFailure.ToString(), _startFailure)
     End Sub
 
     Private Sub UiLoop()
         _invoker = New Control()
         _invoker.CreateControl()
         Dim h = _invoker.Handle
-        Host = New ExcelHost.AddInHost()
+        Try
+            StartupDialogs = AnswerDialogsWhile(Sub(d) ClickButton(d, "OK"), Sub() Host = New ExcelHost.AddInHost())
+        Catch ex As Exception
+            _startFailure = ex
+            _ready.Set()
+            Return
+        End Try
+        Window = New ExcelHost.MainWindow(Host)
+        h = Window.Handle
         _context = New ApplicationContext()
         _ready.Set()
         Application.Run(_context)
@@ -65,33 +79,37 @@ Public Class AddInFixture
     ''' form), which fills it and closes it; the texts of the dialogs seen are returned.
     ''' </summary>
     Public Function WithDialogs(answer As Action(Of Form), work As Action) As List(Of String)
+        Return OnUi(Function() AnswerDialogsWhile(answer, work))
+    End Function
+
+    Private Shared Function AnswerDialogsWhile(answer As Action(Of Form), work As Action) As List(Of String)
         Dim seen As New List(Of String)
-        OnUi(Sub()
-                 Dim before = Application.OpenForms.Cast(Of Form).ToList()
-                 Dim handled As New HashSet(Of Form)
-                 Dim timer As New System.Windows.Forms.Timer() With {.Interval = 50}
-                 AddHandler timer.Tick, Sub()
-                                            For Each f In Application.OpenForms.Cast(Of Form).ToList()
-                                                If before.Contains(f) OrElse handled.Contains(f) OrElse Not f.Visible Then Continue For
-                                                handled.Add(f)
-                                                seen.Add(DialogText(f))
-                                                answer(f)
-                                            Next
-                                        End Sub
-                 timer.Start()
-                 Try
-                     work()
-                 Finally
-                     timer.Stop()
-                     timer.Dispose()
-                 End Try
-             End Sub)
+        Dim before = Application.OpenForms.Cast(Of Form).ToList()
+        Dim handled As New HashSet(Of Form)
+        Dim timer As New System.Windows.Forms.Timer() With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                                       If before.Contains(f) OrElse handled.Contains(f) OrElse Not f.Visible Then Continue For
+                                       handled.Add(f)
+                                       seen.Add(DialogText(f))
+                                       answer(f)
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            work()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
         Return seen
     End Function
 
-    ''' <summary>The title and every label's text of a dialog.</summary>
+    ''' <summary>The title and every label's text of a dialog (Mono's message box draws its text itself).</summary>
     Public Shared Function DialogText(f As Form) As String
         Dim texts As New List(Of String) From {f.Text}
+        Dim drawn = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If drawn IsNot Nothing Then texts.Add(CStr(drawn.GetValue(f)))
         Dim walk As Action(Of Control) = Nothing
         walk = Sub(c)
                    For Each child As Control In c.Controls
@@ -103,7 +121,7 @@ Public Class AddInFixture
         Return String.Join(" | ", texts)
     End Function
 
-    ''' <summary>Closes a dialog with its button whose text is given (OK, Yes…).</summary>
+    ''' <summary>Closes a dialog with its button whose text is given (OK, Yes…), else closes it.</summary>
     Public Shared Sub ClickButton(f As Form, text As String)
         Dim walk As Func(Of Control, Button) = Nothing
         walk = Function(c)

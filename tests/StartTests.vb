@@ -31,6 +31,11 @@ Public Class StartTests
                    Assert.False(addIn.validLicense)
                    Assert.True(ribbon.CopyExactFormulaButton.Enabled)
 
+                   ' The update check ran (its placeholder connection string fails into the error
+                   ' box) and the date of the check was stored.
+                   Assert.Contains(F.StartupDialogs, Function(t) t.Contains("Error"))
+                   Assert.True((Date.Now - Project_Sloth.My.MySettings.Default.LastCheckedDate).TotalHours < 1)
+
                    ' WorkbookBeforeClose is joined: closing a workbook closes the open forms.
                    Dim form As New Form()
                    form.Show()

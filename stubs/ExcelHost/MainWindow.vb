@@ -27,8 +27,8 @@ Public Class MainWindow
         Controls.Add(_sheetTabs)
         Controls.Add(_ribbon)
         For Each rb In host.Ribbons
-            For Each tab In rb.Tabs
-                If tab.Groups.Count > 0 Then _ribbon.TabPages.Add(BuildTab(tab))
+            For Each ribbonTab In rb.Tabs
+                If ribbonTab.Groups.Count > 0 Then _ribbon.TabPages.Add(BuildTab(ribbonTab))
             Next
         Next
         _grid.ColumnCount = GridCols
