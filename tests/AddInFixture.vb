@@ -52,6 +52,34 @@ Public Class AddInFixture
         End Get
     End Property
 
+    Public ReadOnly Property Ribbon As Project_Sloth.Ribbon1
+        Get
+            Return DirectCast(Host.Ribbons.Single(), Project_Sloth.Ribbon1)
+        End Get
+    End Property
+
+    Public ReadOnly Property AddIn As Project_Sloth.ThisAddIn
+        Get
+            Return DirectCast(Host.AddIn, Project_Sloth.ThisAddIn)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' On the UI thread: a new workbook whose first sheet is filled row by row from the given
+    ''' rows (a value, or a string starting with "=" for a formula; Nothing leaves a cell empty),
+    ''' starting at A1; the sheet is returned, active.
+    ''' </summary>
+    Public Function NewSheet(ParamArray rows As Object()()) As Excel.Worksheet
+        Dim ws = DirectCast(App.Workbooks.Add().Worksheets(1), Excel.Worksheet)
+        For r = 0 To rows.Length - 1
+            For c = 0 To rows(r).Length - 1
+                If rows(r)(c) IsNot Nothing Then ws.Cells(r + 1, c + 1).Value = rows(r)(c)
+            Next
+        Next
+        ws.Activate()
+        Return ws
+    End Function
+
     ''' <summary>Runs work on the UI thread and returns its result (exceptions come back here).</summary>
     Public Function OnUi(Of T)(work As Func(Of T)) As T
         Dim result As T = Nothing

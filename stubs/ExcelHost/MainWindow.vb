@@ -10,7 +10,7 @@ Public Class MainWindow
     Inherits Form
 
     Private ReadOnly _host As AddInHost
-    Private ReadOnly _ribbon As New TabControl() With {.Dock = DockStyle.Top, .Height = 150}
+    Private ReadOnly _ribbon As New TabControl() With {.Dock = DockStyle.Top, .Height = 175}
     Private ReadOnly _grid As New DataGridView() With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False,
         .SelectionMode = DataGridViewSelectionMode.CellSelect, .RowHeadersWidth = 60}
     Private ReadOnly _sheetTabs As New TabControl() With {.Dock = DockStyle.Bottom, .Height = 24, .Alignment = TabAlignment.Bottom}
@@ -61,10 +61,11 @@ Public Class MainWindow
 
     Private Function BuildTab(tab As RibbonTab) As TabPage
         Dim page As New TabPage(tab.Label.Replace("&", ""))
-        Dim flow As New FlowLayoutPanel() With {.Dock = DockStyle.Fill, .AutoScroll = True}
+        Dim flow As New FlowLayoutPanel() With {.Dock = DockStyle.Fill, .AutoScroll = True, .WrapContents = False}
         For Each g In tab.Groups
-            Dim box As New GroupBox() With {.Text = g.Label.Replace("&&", "&"), .AutoSize = True}
-            Dim inner As New FlowLayoutPanel() With {.Dock = DockStyle.Fill, .AutoSize = True, .FlowDirection = FlowDirection.TopDown, .Height = 100, .WrapContents = True}
+            Dim box As New GroupBox() With {.Text = g.Label, .AutoSize = True}
+            Dim inner As New FlowLayoutPanel() With {.Dock = DockStyle.Fill, .AutoSize = True, .FlowDirection = FlowDirection.TopDown,
+                .WrapContents = True, .MaximumSize = New Size(0, 115)}
             For Each item In g.Items
                 Dim b = BuildControl(item)
                 If b IsNot Nothing Then inner.Controls.Add(b)
