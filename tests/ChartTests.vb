@@ -1,0 +1,82 @@
+Imports Project_Sloth
+Imports Syncfusion.Windows.Forms.Tools.MultiColumnTreeView
+
+''' <summary>J40 Explore chart, J64 custom chart formats, J65 copy chart colors, J66 bridge chart.</summary>
+<Collection("AddIn")>
+Public Class ChartTests
+    Private ReadOnly F As AddInFixture
+
+    Public Sub New(fixture As AddInFixture)
+        F = fixture
+    End Sub
+
+    ''' <summary>Months in A2:A4, Sales (B) and Cost (C) below their names in row 1.</summary>
+    Private Function SalesSheet() As Excel.Worksheet
+        Return F.NewSheet({"Month", "Sales", "Cost"}, {"Jan", 10, 4}, {"Feb", 20, 5}, {"Mar", 30, 6})
+    End Function
+
+    ''' <summary>A chart with one series per given column of the sheet, selected.</summary>
+    Private Function NewChart(ws As Excel.Worksheet, ParamArray cols As String()) As Excel.Chart
+        Dim cht As Excel.Chart = ws.ChartObjects().Add(200, 20, 300, 200).Chart
+        For Each c In cols
+            Dim s = cht.SeriesCollection.NewSeries()
+            s.Name = $"='{ws.Name}'!${c}$1"
+            s.Values = $"='{ws.Name}'!${c}$2:${c}$4"
+            s.XValues = $"='{ws.Name}'!$A$2:$A$4"
+        Next
+        cht.Parent.Select()
+        Return cht
+    End Function
+
+    Private Function OpenForm(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().SingleOrDefault()
+    End Function
+
+    <Fact>
+    Public Sub ExploreChartListsSeriesSelectsRangesAndRewritesReferences()
+        F.OnUi(Sub()
+                   Dim ws = SalesSheet()
+                   Dim cht = NewChart(ws, "B", "C")
+                   cht.HasTitle = True
+                   cht.ChartTitle.Formula = "=Sheet1!$B$1"
+                   F.Ribbon.navigateButton.PerformClick()
+                   Dim form = OpenForm(Of ChartNavigation)()
+                   Try
+                       Dim tree = DirectCast(form.Controls.Find("MultiColumnTreeView1", True).Single(), MultiColumnTreeView)
+                       Dim series = tree.Nodes(0).Nodes(0)
+                       Assert.Equal({"Sales", "Cost"}, series.Nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text))
+                       Dim sales = series.Nodes(0)
+                       Assert.Equal({"Values", "Axis Labels", "Name"}, sales.Nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text))
+                       Assert.Equal({"Sheet1!$B$2:$B$4", "Sheet1!$A$2:$A$4", "Sheet1!$B$1"}, sales.Nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.SubItems(0).Text))
+                       Dim title = tree.Nodes(0).Nodes(1).Nodes(0)
+                       Assert.Equal("Title: Sales", title.Text)
+                       Assert.Equal("Sheet1!$B$1", title.SubItems(0).Text)
+
+                       ' Selecting the values of Cost selects their cells.
+                       tree.SelectedNode = series.Nodes(1).Nodes(0)
+                       Assert.Equal("$C$2:$C$4", F.App.Selection.Address)
+
+                       ' Grouped by parameter: Values, Axis Labels and Name, one child per series.
+                       DirectCast(form.Controls.Find("ComboBox1", True).Single(), ComboBox).SelectedIndex = 1
+                       Assert.Equal({"Values", "Axis Labels", "Name"}, series.Nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text))
+                       Assert.Equal("Sheet1!$C$2:$C$4", series.Nodes(0).Nodes(1).SubItems(0).Text)
+
+                       ' Behind the licence check of the modify buttons: extend, change, relink.
+                       Dim s1 = cht.SeriesCollection(1)
+                       s1.Formula = form.ExtendOrReduceRangeChartSeriesFormula(1, 1, s1.Formula, 2)
+                       Assert.Equal("=SERIES(Sheet1!$B$1,Sheet1!$A$2:$A$4,Sheet1!$B$2:$B$5,1)", s1.Formula)
+                       Dim s2 = cht.SeriesCollection(2)
+                       s2.Formula = form.ChangeChartSeriesFormula(2, "'Sheet1'!$A$1", s2.Formula, 0)
+                       Assert.Equal("Month", s2.Name)
+                       Dim other = DirectCast(ws.Parent.Worksheets.Add(), Excel.Worksheet)
+                       other.Name = "Next Year"
+                       s2.Formula = form.ChangeSheetInChartSeriesFormula(2, other.Name, s2.Formula, 2)
+                       Assert.Equal("=SERIES(Sheet1!$A$1,Sheet1!$A$2:$A$4,'Next Year'!$C$2:$C$4,2)", s2.Formula)
+                       form.CompareProp()
+                       Assert.Equal("'Next Year'!$C$2:$C$4", series.Nodes(0).Nodes(1).SubItems(0).Text)
+                   Finally
+                       form.Close()
+                   End Try
+               End Sub)
+    End Sub
+End Class
