@@ -1,4 +1,6 @@
 Imports Project_Sloth
+Imports Project_Sloth.Z01_Functions_Select
+Imports Project_Sloth.ZZ_ChartFormats_Apply
 Imports Syncfusion.Windows.Forms.Tools.MultiColumnTreeView
 
 ''' <summary>J40 Explore chart, J64 custom chart formats, J65 copy chart colors, J66 bridge chart.</summary>
@@ -78,5 +80,61 @@ Public Class ChartTests
                        form.Close()
                    End Try
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CustomChartFormatsApplyTheProfilesElementsToTheSelectedChart()
+        F.OnUi(Sub()
+                   Dim cht = NewChart(SalesSheet(), "B", "C")
+                   cht.HasTitle = True
+                   Dim formats = F.AddIn.activeProfileChartFormats
+                   ' What each format button runs behind the licence check.
+                   Dim apply = Sub(i As Integer) ApplyChartFormat(formats(i), ReturnChart(F.App))
+
+                   apply(0)  ' Base Format - 50%
+                   Dim co As Excel.ChartObject = cht.Parent
+                   Assert.Equal({444.0, 222.0, 200.0}, {co.Width, co.Height, co.Left})
+                   Assert.Equal(Excel.XlPlacement.xlMove, co.Placement)
+                   Assert.False(cht.PlotVisibleOnly)
+                   Assert.Equal({15.0, 5.0, 400.0, 205.0}, {cht.PlotArea.Left, cht.PlotArea.Top, cht.PlotArea.Width, cht.PlotArea.Height})
+                   Assert.Equal(Microsoft.Office.Core.MsoTriState.msoFalse, cht.ChartArea.Format.Fill.Visible)
+                   Assert.Equal(Microsoft.Office.Core.MsoTriState.msoFalse, cht.PlotArea.Format.Line.Visible)
+                   Assert.False(cht.HasTitle)
+                   Dim valueAxis = cht.Axes(Excel.XlAxisType.xlValue, Excel.XlAxisGroup.xlPrimary)
+                   Assert.False(valueAxis.HasMajorGridlines)
+                   Assert.Equal("CHF'000", valueAxis.AxisTitle.Text)
+                   Dim font = valueAxis.AxisTitle.Format.TextFrame2.TextRange.Font
+                   Assert.Equal({"Arial", "8", "True"}, {font.Name, CStr(font.Size), CStr(font.Bold = Microsoft.Office.Core.MsoTriState.msoTrue)})
+                   Assert.False(cht.Axes(Excel.XlAxisType.xlCategory, Excel.XlAxisGroup.xlPrimary).HasTitle)
+                   Assert.Equal(215.0, cht.Legend.Top)
+                   Assert.Equal("Arial", cht.Legend.Format.TextFrame2.TextRange.Font.Name)
+                   Assert.Equal(Microsoft.Office.Core.MsoTriState.msoFalse, cht.Legend.Format.Line.Visible)
+
+                   apply(2)  ' Add Value Axis
+                   Assert.True(cht.HasAxis(Excel.XlAxisType.xlValue, Excel.XlAxisGroup.xlSecondary))
+                   Assert.Equal(Excel.XlTickLabelPosition.xlTickLabelPositionLow, valueAxis.TickLabelPosition)
+                   Assert.Equal(Excel.XlTickLabelPosition.xlTickLabelPositionNextToAxis, cht.Axes(Excel.XlAxisType.xlValue, Excel.XlAxisGroup.xlSecondary).TickLabelPosition)
+                   apply(3)  ' Remove Value Axis: the axes stay (changed where they exist) but show nothing
+                   Assert.Equal(Excel.XlTickLabelPosition.xlTickLabelPositionNone, valueAxis.TickLabelPosition)
+                   Assert.Equal(Excel.XlTickMark.xlTickMarkNone, valueAxis.MajorTickMark)
+                   Assert.Equal(Microsoft.Office.Core.MsoTriState.msoFalse, valueAxis.Format.Line.Visible)
+                   Assert.False(cht.Axes(Excel.XlAxisType.xlValue, Excel.XlAxisGroup.xlSecondary).HasTitle)
+                   apply(4)  ' Position Left
+                   Assert.Equal(15.0, co.Left)
+                   apply(1)  ' Base Format - 100%
+                   Assert.Equal(888.0, co.Width)
+                   Assert.Equal(208.0, cht.Legend.Top)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ChartJobsWithoutASelectedChartWarn()
+        Dim seen = F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"),
+                                 Sub()
+                                     SalesSheet()
+                                     Assert.Null(ReturnChart(F.App))
+                                 End Sub)
+        Assert.Equal(1, seen.Count)
+        Assert.Contains("Select a chart.", seen(0))
     End Sub
 End Class
