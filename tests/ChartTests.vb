@@ -137,4 +137,48 @@ Public Class ChartTests
         Assert.Equal(1, seen.Count)
         Assert.Contains("Select a chart.", seen(0))
     End Sub
+    <Fact>
+    Public Sub CopyChartColorsPastesFillLineAndPointsOntoOtherSeriesAndCharts()
+        F.OnUi(Sub()
+                   Dim ws = SalesSheet()
+                   Dim other = NewChart(ws, "B")
+                   Dim cht = NewChart(ws, "B", "C")
+                   Dim source = cht.SeriesCollection(1)
+                   source.Format.Fill.ForeColor.RGB = RGB(255, 0, 0)
+                   source.Format.Line.ForeColor.RGB = RGB(0, 0, 255)
+                   source.Points(2).Format.Fill.ForeColor.RGB = RGB(0, 176, 80)
+               End Sub)
+        ' What the ribbon button opens behind the licence check.
+        Dim form As ChartColorPainter = F.OnUi(Function()
+                                                   Dim f As New ChartColorPainter()
+                                                   f.Show()
+                                                   Return f
+                                               End Function)
+        Try
+            Dim seen = F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"),
+                                     Sub()
+                                         Assert.Equal({"Sales", "Cost"}, form.ComboBox1.Items.Cast(Of String))
+                                         form.CopyButton.PerformClick()
+                                         form.CheckedListBox1.SetItemChecked(1, True)
+                                         form.PasteButton.PerformClick()
+                                         ' Another chart, taken up from the selection.
+                                         F.App.ActiveSheet.ChartObjects(1).Select()
+                                         form.updateFromSelection.PerformClick()
+                                         form.CheckedListBox1.SetItemChecked(0, True)
+                                         form.PasteButton.PerformClick()
+                                     End Sub)
+            Assert.Equal(2, seen.Count)
+            Assert.Contains("The colors of 1 series has been pasted.", seen(0))
+            F.OnUi(Sub()
+                       Dim charts = F.App.ActiveSheet.ChartObjects()
+                       For Each target In {charts(2).Chart.SeriesCollection(2), charts(1).Chart.SeriesCollection(1)}
+                           Assert.Equal(RGB(255, 0, 0), target.Format.Fill.ForeColor.RGB)
+                           Assert.Equal(RGB(0, 0, 255), target.Format.Line.ForeColor.RGB)
+                           Assert.Equal(RGB(0, 176, 80), target.Points(2).Format.Fill.ForeColor.RGB)
+                       Next
+                   End Sub)
+        Finally
+            F.OnUi(Sub() form.Close())
+        End Try
+    End Sub
 End Class
