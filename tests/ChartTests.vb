@@ -1,4 +1,5 @@
 Imports Project_Sloth
+Imports Project_Sloth.Z01_Functions_Checks
 Imports Project_Sloth.Z01_Functions_Select
 Imports Project_Sloth.ZZ_ChartFormats_Apply
 Imports Syncfusion.Windows.Forms.Tools.MultiColumnTreeView
@@ -180,5 +181,60 @@ Public Class ChartTests
         Finally
             F.OnUi(Sub() form.Close())
         End Try
+    End Sub
+    ''' <summary>Types the next address into each Excel input box; other dialogs get OK.</summary>
+    Private Function Answer(ParamArray addresses As String()) As Action(Of Form)
+        Dim queue As New Queue(Of String)(addresses)
+        Return Sub(d)
+                   Dim box = TryCast(d, Excel.InputBoxDialog)
+                   If box Is Nothing Then
+                       AddInFixture.ClickButton(d, "OK")
+                   Else
+                       box.AnswerBox.Text = queue.Dequeue()
+                       box.OkButton.PerformClick()
+                   End If
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub BridgeChartBuildsTheHelperBlockAndTheFormattedStackedChart()
+        Dim seen = F.WithDialogs(Answer("Sheet1!B1:C1", "Sheet1!A2:A4"),
+                                 Sub()
+                                     F.NewSheet({Nothing, "FY22", "FY23"}, {"Revenue", 100, 130}, {"Costs", -60, -70}, {"Total", 40, 60})
+                                     ' What the ribbon button runs behind the licence check.
+                                     If ObjectsCheck() Then Call New _9_Charts_Bridge().CreateBridgeChart()
+                                 End Sub)
+        Assert.Contains("Completed! The chart has been created.", seen.Last())
+        F.OnUi(Sub()
+                   Dim ws As Excel.Worksheet = F.App.ActiveSheet
+                   Assert.Equal("BridgeChart", ws.Name)
+                   ' Rows 8 to 11: opening total, two flows, closing total.
+                   Assert.Equal("=Sheet1!B4", ws.Range("C8").Formula)
+                   Assert.Equal("=Sheet1!C2-Sheet1!B2", ws.Range("C9").Formula.Replace(" ", ""))
+                   Assert.Equal({"FY22", "Revenue", "Costs", "FY23"}, DirectCast(ws.Range("B8:B11").Value, Array).Cast(Of Object).Select(Function(v) CStr(v)))
+                   Assert.Equal({40.0, 70.0, 60.0, 60.0}, DirectCast(ws.Range("F8:F11").Value, Array).Cast(Of Object).Select(Function(v) CDbl(v)))
+                   Assert.Equal(40.0, ws.Range("I8").Value)     ' Total
+                   Assert.Equal(40.0, ws.Range("N9").Value)     ' BasePos under the rise
+                   Assert.Equal(30.0, ws.Range("P9").Value)     ' ChangePos
+                   Assert.Equal(10.0, ws.Range("Q10").Value)    ' ChangeNeg
+                   Assert.Equal(60.0, ws.Range("I11").Value)
+
+                   Dim co As Excel.ChartObject = ws.ChartObjects(1)
+                   Dim cht = co.Chart
+                   Assert.Equal(11, cht.SeriesCollection.Count)
+                   Assert.Equal("=SERIES(BridgeChart!$I$7,BridgeChart!$H$8:$H$11,BridgeChart!$I$8:$I$11,1)", cht.SeriesCollection(1).Formula)
+                   Assert.Equal(Excel.XlChartType.xlColumnStacked, cht.SeriesCollection(8).ChartType)
+                   Assert.Equal(RGB(0, 176, 80), cht.SeriesCollection(8).Format.Fill.ForeColor.RGB)
+                   Assert.Equal(RGB(255, 0, 0), cht.SeriesCollection(9).Format.Fill.ForeColor.RGB)
+                   Assert.Equal(Microsoft.Office.Core.MsoTriState.msoFalse, cht.SeriesCollection(6).Format.Fill.Visible)
+                   Dim labels = cht.SeriesCollection(11)
+                   Assert.Equal(Excel.XlChartType.xlLine, labels.ChartType)
+                   Assert.Equal(Excel.XlDataLabelPosition.xlLabelPositionBelow, labels.DataLabels.Position)
+                   Assert.True(labels.DataLabels.ShowRange)
+                   Assert.Equal("='BridgeChart'!U8:U11", labels.DataLabels.Format.TextFrame2.TextRange.ChartFields(0).Item2)
+                   ' The bridge chart format.
+                   Assert.Equal({888.0, 222.0}, {co.Width, co.Height})
+                   Assert.False(cht.HasTitle)
+               End Sub)
     End Sub
 End Class
