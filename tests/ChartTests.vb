@@ -45,7 +45,7 @@ Public Class ChartTests
                    F.Ribbon.navigateButton.PerformClick()
                    Dim form = OpenForm(Of ChartNavigation)()
                    Try
-                       Dim tree = DirectCast(form.Controls.Find("MultiColumnTreeView1", True).Single(), MultiColumnTreeView)
+                       Dim tree = form.MultiColumnTreeView1
                        Dim series = tree.Nodes(0).Nodes(0)
                        Assert.Equal({"Sales", "Cost"}, series.Nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text))
                        Dim sales = series.Nodes(0)
@@ -60,7 +60,7 @@ Public Class ChartTests
                        Assert.Equal("$C$2:$C$4", F.App.Selection.Address)
 
                        ' Grouped by parameter: Values, Axis Labels and Name, one child per series.
-                       DirectCast(form.Controls.Find("ComboBox1", True).Single(), ComboBox).SelectedIndex = 1
+                       form.ComboBox1.SelectedIndex = 1
                        Assert.Equal({"Values", "Axis Labels", "Name"}, series.Nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text))
                        Assert.Equal("Sheet1!$C$2:$C$4", series.Nodes(0).Nodes(1).SubItems(0).Text)
 
@@ -235,6 +235,36 @@ Public Class ChartTests
                    ' The bridge chart format.
                    Assert.Equal({888.0, 222.0}, {co.Width, co.Height})
                    Assert.False(cht.HasTitle)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SeriesFormulasSplitOnlyAtTheirOwnCommas()
+        Assert.Equal({"'My, Sheet'!$B$1", "{""Jan"",""Feb""}", "('It''s'!$B$2:$B$3,'It''s'!$B$5)", "2"},
+                     Z21_Functions_Charts.SplitChartFormula("=SERIES('My, Sheet'!$B$1,{""Jan"",""Feb""},('It''s'!$B$2:$B$3,'It''s'!$B$5),2)"))
+        Assert.Equal({"", "", "{1,2}", "1"}, Z21_Functions_Charts.SplitChartFormula("=SERIES(,,{1,2},1)"))
+        Assert.Throws(Of ArgumentException)(Function() Z21_Functions_Charts.SplitChartFormula("=SUM(A1)"))
+    End Sub
+
+    <Fact>
+    Public Sub PivotChartsAreExploredButNotModified()
+        F.OnUi(Sub()
+                   Dim ws = SalesSheet()
+                   Dim pt = ws.Parent.PivotCaches().Create(Excel.XlPivotTableSourceType.xlDatabase, ws.Range("A1:C4")).CreatePivotTable(ws.Range("F1"), "ByMonth")
+                   pt.PivotFields("Month").Orientation = Excel.XlPivotFieldOrientation.xlRowField
+                   pt.AddDataField(pt.PivotFields("Sales"))
+                   Dim cht As Excel.Chart = ws.ChartObjects().Add(300, 100, 300, 200).Chart
+                   cht.SetSourceData(pt.TableRange1)
+                   cht.Parent.Select()
+                   F.Ribbon.navigateButton.PerformClick()
+                   Dim form = OpenForm(Of ChartNavigation)()
+                   Try
+                       Assert.Equal("Sum of Sales", form.MultiColumnTreeView1.Nodes(0).Nodes(0).Nodes(0).Text)
+                       Assert.All({form.extentRngbutton, form.reduceRngButton, form.addSeriesButton, form.changeSeriesButton, form.RemoveSeries, form.relinkSheetButton},
+                                  Sub(b) Assert.False(b.Enabled))
+                   Finally
+                       form.Close()
+                   End Try
                End Sub)
     End Sub
 End Class

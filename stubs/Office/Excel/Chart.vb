@@ -177,7 +177,8 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property PlotArea As PlotArea
         Public Property PlotVisibleOnly As Boolean = True
         Public Property HasDataTable As Boolean
-        Public ReadOnly Property PivotLayout As PivotLayout = Nothing
+        ''' <summary>Set when the chart plots a pivot table (SetSourceData on its cells): a pivot chart.</summary>
+        Public ReadOnly Property PivotLayout As PivotLayout
 
         Friend Sub New(obj As ChartObject)
             _obj = obj
@@ -290,6 +291,29 @@ Namespace Microsoft.Office.Interop.Excel
             If Not _axes.ContainsKey(key) Then _axes(key) = New Axis(Me, t, g)
             Return _axes(key)
         End Function
+
+        ''' <summary>
+        ''' Plots a block by columns: its first row names the series, its first column gives the
+        ''' categories. Cells of a pivot table plot the whole table without its grand total row
+        ''' and make the chart a pivot chart.
+        ''' </summary>
+        Public Sub SetSourceData(Source As Range, Optional PlotBy As Object = Nothing)
+            Dim pt As PivotTable = Nothing
+            Try
+                pt = Source.PivotTable
+            Catch ex As System.Runtime.InteropServices.COMException
+            End Try
+            Dim rows = Source.Rows.Count
+            If pt IsNot Nothing Then
+                _PivotLayout = New PivotLayout(pt)
+                Source = pt.TableRange1
+                rows = Source.Rows.Count - If(pt.RowGrand, 1, 0)
+            End If
+            SeriesList.Clear()
+            For c = 2 To Source.Columns.Count
+                SeriesList.Add(New Series(Me) With {.NameRef = RefText(Source.Cells(1, c)), .XRef = RefText(Source.Cells(2, 1).Resize(rows - 1, 1)), .ValRef = RefText(Source.Cells(2, c).Resize(rows - 1, 1))})
+            Next
+        End Sub
 
         ''' <summary>Selecting a chart makes it the selection and so the ActiveChart.</summary>
         Public Sub [Select](Optional Replace As Object = Nothing)

@@ -405,8 +405,11 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
     End Class
 
-    ''' <summary>The chart of a pivot chart's pivot table; this stand-in makes no pivot charts.</summary>
+    ''' <summary>The pivot table a pivot chart plots.</summary>
     Public Class PivotLayout
         Public ReadOnly Property PivotTable As PivotTable
+        Friend Sub New(pt As PivotTable)
+            PivotTable = pt
+        End Sub
     End Class
 End Namespace
