@@ -450,7 +450,7 @@ Public Class ChartNavigation
                         formulaOfTitle = valueOfNode
                     End Try
 
-                    Dim axisTitleText = String.Format("{0}: {1}", axisTitles(axisKey), valueOfNode)
+                    Dim axisTitleText = String.Format("{0}{1}", axisTitles(axisKey), valueOfNode)
                     Dim axisTitleNode = New TreeNodeAdv(axisTitleText)
 
                     Dim newdepInfo = New DependencyInfo() With {

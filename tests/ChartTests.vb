@@ -42,6 +42,8 @@ Public Class ChartTests
                    Dim cht = NewChart(ws, "B", "C")
                    cht.HasTitle = True
                    cht.ChartTitle.Formula = "=Sheet1!$B$1"
+                   cht.Axes(Excel.XlAxisType.xlValue).HasTitle = True
+                   cht.Axes(Excel.XlAxisType.xlValue).AxisTitle.Text = "CHF"
                    F.Ribbon.navigateButton.PerformClick()
                    Dim form = OpenForm(Of ChartNavigation)()
                    Try
@@ -54,6 +56,9 @@ Public Class ChartTests
                        Dim title = tree.Nodes(0).Nodes(1).Nodes(0)
                        Assert.Equal("Title: Sales", title.Text)
                        Assert.Equal("Sheet1!$B$1", title.SubItems(0).Text)
+                       Dim axisTitle = tree.Nodes(0).Nodes(1).Nodes(1)
+                       Assert.Equal({"Vertical Primary Axis Title: CHF", "Not linked"}, {axisTitle.Text, axisTitle.SubItems(0).Text})
+                       Assert.True(form.extentRngbutton.Enabled)
 
                        ' Selecting the values of Cost selects their cells.
                        tree.SelectedNode = series.Nodes(1).Nodes(0)
@@ -77,6 +82,12 @@ Public Class ChartTests
                        Assert.Equal("=SERIES(Sheet1!$A$1,Sheet1!$A$2:$A$4,'Next Year'!$C$2:$C$4,2)", s2.Formula)
                        form.CompareProp()
                        Assert.Equal("'Next Year'!$C$2:$C$4", series.Nodes(0).Nodes(1).SubItems(0).Text)
+
+                       ' A series removed in Excel: the next selection refreshes the tree, with a warning.
+                       cht.SeriesCollection(1).Delete()
+                       Dim seen = F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"), Sub() tree.SelectedNode = tree.Nodes(0))
+                       Assert.Contains("series has been added/deleted", seen.Single())
+                       Assert.Equal({"Month"}, series.Nodes(0).Nodes.Cast(Of TreeNodeAdv).Select(Function(n) n.Text))
                    Finally
                        form.Close()
                    End Try
