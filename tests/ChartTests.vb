@@ -80,8 +80,10 @@ Public Class ChartTests
                        other.Name = "Next Year"
                        s2.Formula = form.ChangeSheetInChartSeriesFormula(2, other.Name, s2.Formula, 2)
                        Assert.Equal("=SERIES(Sheet1!$A$1,Sheet1!$A$2:$A$4,'Next Year'!$C$2:$C$4,2)", s2.Formula)
+                       s2.Formula = form.ExtendOrReduceRangeChartSeriesFormula(-1, 2, s2.Formula, 2)
+                       Assert.Equal("=SERIES(Sheet1!$A$1,Sheet1!$A$2:$A$4,'Next Year'!$C$2:$C$3,2)", s2.Formula)
                        form.CompareProp()
-                       Assert.Equal("'Next Year'!$C$2:$C$4", series.Nodes(0).Nodes(1).SubItems(0).Text)
+                       Assert.Equal("'Next Year'!$C$2:$C$3", series.Nodes(0).Nodes(1).SubItems(0).Text)
 
                        ' A series removed in Excel: the next selection refreshes the tree, with a warning.
                        cht.SeriesCollection(1).Delete()
@@ -229,6 +231,7 @@ Public Class ChartTests
                    Assert.Equal(30.0, ws.Range("P9").Value)     ' ChangePos
                    Assert.Equal(10.0, ws.Range("Q10").Value)    ' ChangeNeg
                    Assert.Equal(60.0, ws.Range("I11").Value)
+                   Assert.True(ws.Range("A8").EntireRow.Hidden)   ' the block is grouped and collapsed
 
                    Dim co As Excel.ChartObject = ws.ChartObjects(1)
                    Dim cht = co.Chart
