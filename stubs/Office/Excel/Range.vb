@@ -140,6 +140,8 @@ Namespace Microsoft.Office.Interop.Excel
                 If ColumnIndex IsNot Nothing Then
                     Dim c As Integer
                     If TypeOf ColumnIndex Is String Then c = RangeAddress.ColumnNumber(CStr(ColumnIndex)) Else c = CInt(ColumnIndex)
+                    ' A cell off the sheet (row or column 0) is an error in Excel.
+                    If a.Row1 + i - 1 < 1 OrElse a.Col1 + c - 1 < 1 Then Throw New System.Runtime.InteropServices.COMException("Exception from HRESULT: 0x800A03EC", -2146827284)
                     Return New Range(_ws, a.Row1 + i - 1, a.Col1 + c - 1, a.Row1 + i - 1, a.Col1 + c - 1)
                 End If
                 Select Case Mode
