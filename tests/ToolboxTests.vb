@@ -81,6 +81,16 @@ Public Class ToolboxTests
         Run(Sub() RemoveIfError(), {})
         Assert.Equal("=A2/B2", Formula(ws, "A1"))
         Assert.Equal("=A2", Formula(ws, "B1"))
+        ' A whole-number term of the profile goes in bare.
+        Dim settings = F.AddIn.activeProfileOtherSettings
+        Dim term = settings.ifErrorTerm
+        Try
+            settings.ifErrorTerm = "0"
+            Run(Sub() AddIfError(), {})
+            Assert.Equal("=IFERROR(A2/B2,0)", Formula(ws, "A1"))
+        Finally
+            settings.ifErrorTerm = term
+        End Try
     End Sub
 
     ' ---- J6 Multiply / divide
@@ -127,6 +137,7 @@ Public Class ToolboxTests
         Run(Sub() AddDiffColumns(), {"A1:B2,C1:D2", "H1"})
         Assert.Equal("=C1-A1", Formula(ws, "H1"))
         Assert.Equal("=D2-B2", Formula(ws, "I2"))
+        Assert.Equal("", Formula(ws, "H3"))
         ' Left, but overlapping the input: nothing written.
         Dim seen = Run(Sub() AddDiffColumns(), {"B1:D2", "A1"})
         Assert.Contains(seen, Function(t) t.Contains("overlaps with the input range"))
@@ -146,6 +157,9 @@ Public Class ToolboxTests
         Run(Sub() AddCAGR(), {"A1:C1", "24", "0", "E1"})
         Assert.Equal("=IFERROR((($C1/$A1)^(1/2)-1),""n.a."")", Formula(ws, "E1"))
         Assert.Equal(0.1, F.OnUi(Function() CDbl(ws.Range("E1").Value2)), 6)
+        ' Two cells picked with Ctrl, months not whole years: absolute addresses, 12/months.
+        Run(Sub() AddCAGR(), {"A1,C1", "18", "0", "E2"})
+        Assert.Equal("=IFERROR(($C$1/$A$1)^(12/18)-1,""n.a."")", Formula(ws, "E2"))
     End Sub
 
     <Fact>
@@ -183,7 +197,7 @@ Public Class ToolboxTests
     Public Sub CreateHyperlinkLinksEachFormulaCellToItsFirstReference()
         Dim ws = Sheet({"=C3+D4", 5})
         F.OnUi(Sub() ws.Range("A1:B1").Select())
-        Run(Sub() CreateHyperlink(ws.Range("A1:B1")), {})
+        Run(Sub() CreateHyperlink(GetSelectedRange(F.App)), {})
         F.OnUi(Sub()
                    Assert.Equal(1, ws.Hyperlinks.Count)
                    Assert.Equal("Sheet1!C3", CStr(ws.Range("A1").Hyperlinks(1).SubAddress))
@@ -214,6 +228,10 @@ Public Class ToolboxTests
         Assert.Equal("5", Formula(ws, "A1"))
         Dim seen = Run(Sub() F.Ribbon.FillWithZerosButton.PerformClick(), {})
         Assert.Contains(seen, Function(t) t.Contains("No empty cells"))
+        ' A chart selected instead of cells: the range check refuses.
+        F.OnUi(Sub() ws.ChartObjects().Add(0, 0, 100, 100).Chart.Activate())
+        seen = Run(Sub() F.Ribbon.FillWithZerosButton.PerformClick(), {})
+        Assert.Contains(seen, Function(t) t.Contains("Please select a cell."))
     End Sub
 
     ' ---- J14 AutoFill
@@ -332,7 +350,6 @@ Public Class ToolboxTests
                End Sub)
         Run(Sub() AddSubLines(), {"A1:B3"})
         F.OnUi(Sub()
-                   Dim cf = F.AddIn.activeProfileCustomFormats("6")
                    Assert.NotEqual(CInt(Excel.XlLineStyle.xlLineStyleNone), CInt(ws.Range("B2").Borders(Excel.XlBordersIndex.xlEdgeBottom).LineStyle))
                    Assert.Equal(CInt(Excel.XlLineStyle.xlLineStyleNone), CInt(ws.Range("B1").Borders(Excel.XlBordersIndex.xlEdgeBottom).LineStyle))
                End Sub)

@@ -82,7 +82,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        ''' <summary>Cells, or rows / columns for a Rows / Columns collection, of all areas.</summary>
+        ''' <summary>Cells of all areas; rows / columns for a Rows / Columns collection of the first area only, as Excel counts.</summary>
         Public ReadOnly Property Count As Integer
             Get
                 Return CInt(Math.Min(Integer.MaxValue, CountLarge))
@@ -91,8 +91,8 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property CountLarge As Long
             Get
                 Select Case Mode
-                    Case RangeMode.Rows : Return AreaList.Sum(Function(a) CLng(a.Rows))
-                    Case RangeMode.Columns : Return AreaList.Sum(Function(a) CLng(a.Cols))
+                    Case RangeMode.Rows : Return First.Rows
+                    Case RangeMode.Columns : Return First.Cols
                 End Select
                 Return AreaList.Sum(Function(a) CLng(a.Rows) * a.Cols)
             End Get
