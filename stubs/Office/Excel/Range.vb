@@ -82,7 +82,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        ''' <summary>Cells, or rows / columns for a Rows / Columns collection, of all areas.</summary>
+        ''' <summary>Cells of all areas; rows / columns for a Rows / Columns collection of the first area only, as Excel counts.</summary>
         Public ReadOnly Property Count As Integer
             Get
                 Return CInt(Math.Min(Integer.MaxValue, CountLarge))
@@ -91,8 +91,8 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property CountLarge As Long
             Get
                 Select Case Mode
-                    Case RangeMode.Rows : Return AreaList.Sum(Function(a) CLng(a.Rows))
-                    Case RangeMode.Columns : Return AreaList.Sum(Function(a) CLng(a.Cols))
+                    Case RangeMode.Rows : Return First.Rows
+                    Case RangeMode.Columns : Return First.Cols
                 End Select
                 Return AreaList.Sum(Function(a) CLng(a.Rows) * a.Cols)
             End Get
@@ -140,6 +140,8 @@ Namespace Microsoft.Office.Interop.Excel
                 If ColumnIndex IsNot Nothing Then
                     Dim c As Integer
                     If TypeOf ColumnIndex Is String Then c = RangeAddress.ColumnNumber(CStr(ColumnIndex)) Else c = CInt(ColumnIndex)
+                    ' A cell off the sheet (row or column 0) is an error in Excel.
+                    If a.Row1 + i - 1 < 1 OrElse a.Col1 + c - 1 < 1 Then Throw New System.Runtime.InteropServices.COMException("Exception from HRESULT: 0x800A03EC", -2146827284)
                     Return New Range(_ws, a.Row1 + i - 1, a.Col1 + c - 1, a.Row1 + i - 1, a.Col1 + c - 1)
                 End If
                 Select Case Mode
