@@ -256,7 +256,7 @@ Namespace Microsoft.Office.Interop.Excel
             If TypeOf v Is String Then
                 Dim s = CStr(v)
                 If formulaAllowed AndAlso s.Length > 1 AndAlso s.StartsWith("=") Then
-                    cell.FormulaA1 = s.Substring(1)
+                    cell.FormulaA1 = RangeAddress.NormalizeFormulaCase(s.Substring(1))
                     Return
                 End If
                 Dim d As Double

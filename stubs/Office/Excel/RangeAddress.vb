@@ -132,6 +132,47 @@ Namespace Microsoft.Office.Interop.Excel
             Return first & ":" & rp(a.Row2) & cp(a.Col2)
         End Function
 
+        ''' <summary>
+        ''' What Excel does to a typed formula: function names and cell references in upper case;
+        ''' text in double quotes and quoted sheet names stay as typed.
+        ''' </summary>
+        Public Function NormalizeFormulaCase(formula As String) As String
+            Dim sb As New Text.StringBuilder(formula.Length)
+            Dim i = 0
+            Do While i < formula.Length
+                Dim ch = formula(i)
+                If ch = """"c OrElse ch = "'"c Then
+                    Dim j = i + 1
+                    Do While j < formula.Length
+                        If formula(j) = ch Then
+                            If j + 1 < formula.Length AndAlso formula(j + 1) = ch Then j += 2 : Continue Do
+                            Exit Do
+                        End If
+                        j += 1
+                    Loop
+                    j = Math.Min(j, formula.Length - 1)
+                    sb.Append(formula, i, j - i + 1)
+                    i = j + 1
+                ElseIf Char.IsLetter(ch) OrElse ch = "$"c OrElse ch = "_"c Then
+                    Dim j = i
+                    Do While j < formula.Length AndAlso (Char.IsLetterOrDigit(formula(j)) OrElse "$_.".IndexOf(formula(j)) >= 0)
+                        j += 1
+                    Loop
+                    Dim token = formula.Substring(i, j - i)
+                    Dim nextCh = If(j < formula.Length, formula(j), " "c)
+                    If nextCh = "("c OrElse (nextCh <> "!"c AndAlso CellPattern.IsMatch(token) AndAlso ColumnNumber(token.Replace("$", "").TrimEnd("0123456789".ToCharArray())) <= MaxColumns) Then
+                        token = token.ToUpperInvariant()
+                    End If
+                    sb.Append(token)
+                    i = j
+                Else
+                    sb.Append(ch)
+                    i += 1
+                End If
+            Loop
+            Return sb.ToString()
+        End Function
+
         ''' <summary>A sheet name as it stands before "!" in a reference: quoted when it must be.</summary>
         Public Function QuoteSheet(name As String) As String
             If Regex.IsMatch(name, "^[A-Za-z_][A-Za-z0-9_.]*$") AndAlso Not IsAddress(name) Then Return name
