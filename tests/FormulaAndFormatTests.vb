@@ -32,9 +32,16 @@ Public Class FormulaAndFormatTests
                End Sub
     End Function
 
+    ''' <summary>Runs work on the UI thread with Answer(inputs); fails on an error box, returns the dialogs' texts.</summary>
+    Private Function Run(work As Action, ParamArray inputs As String()) As List(Of String)
+        Dim seen = F.WithDialogs(Answer(inputs), work)
+        Assert.DoesNotContain(seen, Function(t) t.Contains("Error"))
+        Return seen
+    End Function
+
     <Fact>
     Public Sub CenterAcrossSelectionSetsTheAlignment()
-        F.OnUi(Sub()
+        Run(Sub()
                    Dim ws = F.NewSheet({"Title", Nothing, Nothing})
                    ws.Range("A1:C1").Select()
                    F.Ribbon.CenterAcrossSelectionButton.PerformClick()
@@ -44,7 +51,7 @@ Public Class FormulaAndFormatTests
 
     <Fact>
     Public Sub TextButtonsTrimUpperLowerSentenceAndTitleCase()
-        F.OnUi(Sub()
+        Run(Sub()
                    Dim ws = F.NewSheet({"  padded  ", "mIxed", "LOUD", "hELLO wORLD", "NEW YORK city"})
                    Dim buttons = {F.Ribbon.RemoveTrailingAndLeadingButton, F.Ribbon.TransformUpperCaseButton, F.Ribbon.TransformLowerCaseButton, F.Ribbon.TransformSentenceCaseButton, F.Ribbon.Button3}
                    For c = 0 To 4
@@ -57,7 +64,7 @@ Public Class FormulaAndFormatTests
 
     <Fact>
     Public Sub TotalRowButtonAppliesTheProfileFormat()
-        F.OnUi(Sub()
+        Run(Sub()
                    Dim ws = F.NewSheet({"Total", 10, 20})
                    ws.Range("A1:C1").Select()
                    F.Ribbon.TotalFormatButton.PerformClick()
@@ -66,5 +73,92 @@ Public Class FormulaAndFormatTests
                    Assert.Equal(Excel.XlLineStyle.xlContinuous, CType(c.Borders(Excel.XlBordersIndex.xlEdgeTop).LineStyle, Excel.XlLineStyle))
                    Assert.Equal(Excel.XlBorderWeight.xlMedium, CType(c.Borders(Excel.XlBordersIndex.xlEdgeBottom).Weight, Excel.XlBorderWeight))
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FormatShortcutsApplyNumberFormatTitleFillAndWidth()
+        Run(Sub()
+                   Dim ws = F.NewSheet({"Title", 1234.5, 0.256})
+                   ws.Range("B1").Select()
+                   ApplyCustomFormatFromButtonClick(CustomFormatItem.NumberFormatNoDecimal)
+                   ws.Range("C1").Select()
+                   ApplyCustomFormatFromButtonClick(CustomFormatItem.PercentFormat)
+                   ws.Range("A1").Select()
+                   ApplyCustomFormatFromButtonClick(CustomFormatItem.TableTitle)
+                   ApplyCustomFormatFromButtonClick(CustomFormatItem.Highlight)
+                   ApplyCustomFormatFromButtonClick(CustomFormatItem.CustomFormat2)
+                   Dim formats = F.AddIn.activeProfileCustomFormats
+                   Assert.Equal(formats("0").NumberFormat, CStr(ws.Range("B1").NumberFormat))
+                   Assert.Equal(formats("3").NumberFormat, CStr(ws.Range("C1").NumberFormat))
+                   Dim a1 = ws.Range("A1")
+                   Assert.Equal(12.0, CDbl(a1.Font.Size))
+                   Assert.True(CBool(a1.Font.Bold))
+                   Assert.Equal(Excel.XlHAlign.xlHAlignLeft, CType(a1.HorizontalAlignment, Excel.XlHAlign))
+                   Assert.Equal(15.5, CDbl(a1.RowHeight))
+                   Assert.Equal(CDbl(Drawing.ColorTranslator.ToOle(Drawing.Color.FromArgb(217, 217, 217))), CDbl(a1.Interior.Color))
+                   Assert.Equal(formats("11").OtherSettings.colwidth, CDbl(a1.ColumnWidth), 1)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HierarchyShortcutsStepIndentAndRowOutlineLevel()
+        Run(Sub()
+                   Dim ws = F.NewSheet({"Item"}, {"Sub"})
+                   ws.Range("A2").Select()
+                   ApplyCustomFormatFromButtonClick(CustomFormatItem.AddHierarchy)
+                   ApplyCustomFormatFromButtonClick(CustomFormatItem.AddHierarchy)
+                   Assert.Equal(2, CInt(ws.Range("A2").IndentLevel))
+                   Assert.Equal(3, CInt(ws.Range("A2").EntireRow.OutlineLevel))
+                   ApplyCustomFormatFromButtonClick(CustomFormatItem.RemoveHierarchy)
+                   Assert.Equal(1, CInt(ws.Range("A2").IndentLevel))
+                   Assert.Equal(2, CInt(ws.Range("A2").EntireRow.OutlineLevel))
+                   ' At level 1 and indent 0 a further step down leaves the row and cell as they are.
+                   ws.Range("A1").Select()
+                   ApplyCustomFormatFromButtonClick(CustomFormatItem.RemoveHierarchy)
+                   Assert.Equal(0, CInt(ws.Range("A1").IndentLevel))
+                   Assert.Equal(1, CInt(ws.Range("A1").EntireRow.OutlineLevel))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SubtotalFormulaGoesBelowEachArea()
+        Run(Sub()
+                   Dim ws = F.NewSheet({1, Nothing, 10}, {2, Nothing, 20})
+                   ws.Range("A1:A2,C1:C2").Select()
+                   AddSubtotalFormula()
+                   Assert.Equal("=SUBTOTAL(9,A1:A2)", CStr(ws.Range("A3").Formula))
+                   Assert.Equal(30.0, CDbl(ws.Range("C3").Value))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SumFormulaAsksForTheOutputAndPrefixesAnotherSheet()
+        Run(Sub()
+                Dim ws = F.NewSheet({1, Nothing}, {2, 5})
+                Dim other As Excel.Worksheet = ws.Parent.Worksheets.Add(After:=ws)
+                ws.Activate()
+                ws.Range("A1:A2,B2").Select()
+                CreateSum()
+                Assert.Equal("=SUM(A1:A2,B2)", CStr(ws.Range("C1").Formula).ToUpper())
+                Assert.Equal(8.0, CDbl(ws.Range("C1").Value))
+                ws.Activate()
+                ws.Range("A1:A2").Select()
+                CreateSum()
+                Assert.Equal("=SUM(SHEET1!A1:A2)", CStr(other.Range("A1").Formula).ToUpper().Replace("'", ""))
+            End Sub, "C1", "Sheet2!A1")
+    End Sub
+
+    <Fact>
+    Public Sub CreateSumIfsBuildsTheFormulaFromFourPrompts()
+        Run(Sub()
+                Dim ws = F.NewSheet({"Name", "Region", Nothing, "Amount", Nothing, "North"},
+                                    {"a", "North", Nothing, 10, Nothing, "North"},
+                                    {"b", "South", Nothing, 20},
+                                    {"c", "North", Nothing, 30},
+                                    {"d", "South", Nothing, 40})
+                F.Ribbon.CreateSumIfsButton.PerformClick()
+                Assert.Equal("=SUMIFS($D$2:$D$5,$B$2:$B$5,$F2)", CStr(ws.Range("G2").Formula))
+                Assert.Equal(40.0, CDbl(ws.Range("G2").Value))
+            End Sub, "D2:D5", "B2", "F2", "G2")
     End Sub
 End Class

@@ -69,7 +69,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Overrides ReadOnly Property Range(Cell1 As Object, Optional Cell2 As Object = Nothing) As Range
             Get
                 Dim r1 As Range = ToRange(Cell1)
-                If Cell2 Is Nothing Then Return r1
+                If IsMissingArg(Cell2) Then Return r1
                 Dim r2 As Range = ToRange(Cell2)
                 Dim a = r1.AreaList(0), b = r2.AreaList(r2.AreaList.Count - 1)
                 Return New Range(Me, New List(Of RangeArea) From {
