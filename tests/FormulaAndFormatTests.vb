@@ -161,4 +161,88 @@ Public Class FormulaAndFormatTests
                 Assert.Equal(40.0, CDbl(ws.Range("G2").Value))
             End Sub, "D2:D5", "B2", "F2", "G2")
     End Sub
+
+    <Fact>
+    Public Sub SumIfsToReferencesReplacesTheSumIfsByTheMatchingCells()
+        Run(Sub()
+                Dim ws = F.NewSheet({"North", 10, Nothing, "=SUMIFS($B$1:$B$4,$A$1:$A$4,""North"")+1"},
+                                    {"South", 20},
+                                    {"North", 30},
+                                    {"South", 40})
+                ws.Range("D1").Select()
+                TransformSumIfsToDirectLink()
+                Assert.Equal("=SUM(B1,B3)+1", CStr(ws.Range("D1").Formula).ToUpper())
+                Assert.Equal(41.0, CDbl(ws.Range("D1").Value))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SumIfsCriteriaMatchOperatorsCellCriteriaAndSeveralConditions()
+        Run(Sub()
+                Dim ws = F.NewSheet({"North", "x", 10, Nothing, "=SUMIFS(C1:C4,A1:A4,""<>North"")", "South"},
+                                    {"South", "y", 20, Nothing, "=SUMIFS(C1:C4,A1:A4,F1)"},
+                                    {"North", "y", 30, Nothing, "=SUMIFS(C1:C4,A1:A4,""North"",B1:B4,""y"")"},
+                                    {"East", "y", 40, Nothing, "=SUMIFS(C1:C4,A1:A4,""Nowhere"")"})
+                ws.Range("E1:E4").Select()
+                TransformSumIfsToDirectLink()
+                Assert.Equal("=SUM(C2,C4)", CStr(ws.Range("E1").Formula).ToUpper())
+                Assert.Equal("=C2", CStr(ws.Range("E2").Formula).ToUpper())
+                Assert.Equal("=C3", CStr(ws.Range("E3").Formula).ToUpper())
+                ' No matching cell leaves the SUMIFS as it was.
+                Assert.Equal("=SUMIFS(C1:C4,A1:A4,""NOWHERE"")", CStr(ws.Range("E4").Formula).ToUpper())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SumIfsConversionStopsAt256MatchesAndRefusesClosedBooks()
+        Dim seen = Run(Sub()
+                           Dim rows As New List(Of Object())
+                           For r = 1 To 512
+                               rows.Add({If(r Mod 2 = 1, "a", "b"), r, If(r <= 510, "a", "c")})
+                           Next
+                           Dim ws = F.NewSheet(rows.ToArray())
+                           ' 255 single cells (rows 1, 3 … 509) fit into one SUM, 256 do not.
+                           ws.Range("E1").Formula = "=SUMIFS(B1:B512,C1:C512,""a"",A1:A512,""a"")"
+                           ws.Range("E2").Formula = "=SUMIFS(B1:B512,A1:A512,""a"")"
+                           ws.Range("E1:E2").Select()
+                           TransformSumIfsToDirectLink()
+                           Assert.StartsWith("=SUM(B1,B3,", CStr(ws.Range("E1").Formula).ToUpper())
+                           Assert.Equal(255, CStr(ws.Range("E1").Formula).Split(","c).Length)
+                           Assert.Equal("=SUMIFS(B1:B512,A1:A512,""A"")", CStr(ws.Range("E2").Formula).ToUpper())
+                           ws.Range("E3").Formula = "=SUMIFS([Closed.xlsx]Sheet1!B1:B2,[Closed.xlsx]Sheet1!A1:A2,""a"")"
+                           ws.Range("E3").Select()
+                           TransformSumIfsToDirectLink()
+                       End Sub)
+        Assert.Contains(seen, Function(t) t.Contains("too long for Excel"))
+        Assert.Contains(seen, Function(t) t.Contains("closed external workbooks cannot be processed"))
+    End Sub
+
+    <Fact>
+    Public Sub CreateIndexMatchBuildsTheFormulaFromFourPrompts()
+        Run(Sub()
+                Dim ws = F.NewSheet({"a", Nothing, Nothing, 10, Nothing, "c"},
+                                    {"b", Nothing, Nothing, 20},
+                                    {"c", Nothing, Nothing, 30})
+                AddIndexMatch()
+                Assert.Equal("=INDEX($D$1:$D$3,MATCH($F1,$A$1:$A$3,0))", CStr(ws.Range("G1").Formula).ToUpper())
+                Assert.Equal(30.0, CDbl(ws.Range("G1").Value))
+            End Sub, "D1:D3", "A1", "F1", "G1")
+    End Sub
+
+    <Fact>
+    Public Sub IndexMatchToReferenceReplacesTheIndexByItsCellAndRefusesClosedBooks()
+        Dim seen = Run(Sub()
+                           Dim ws = F.NewSheet({"a", 10, Nothing, "=INDEX($B$1:$B$3,MATCH(""c"",$A$1:$A$3,0))*2"},
+                                               {"b", 20},
+                                               {"c", 30})
+                           ws.Range("D1").Select()
+                           TransformIndexMatchFormulaToDirectLink()
+                           Assert.Equal("=$B$3*2", CStr(ws.Range("D1").Formula).ToUpper())
+                           ws.Range("D2").Formula = "=INDEX([Closed.xlsx]Sheet1!B1:B3,2)"
+                           ws.Range("D2").Select()
+                           TransformIndexMatchFormulaToDirectLink()
+                           Assert.Equal("=INDEX([Closed.xlsx]Sheet1!B1:B3,2)", CStr(ws.Range("D2").Formula))
+                       End Sub)
+        Assert.Contains(seen, Function(t) t.Contains("closed external workbooks cannot be processed"))
+    End Sub
 End Class

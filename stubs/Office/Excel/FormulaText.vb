@@ -153,6 +153,33 @@ Namespace Microsoft.Office.Interop.Excel
             Return x
         End Function
 
+        ''' <summary>A1 formula text as ClosedXML stores it: another book's [path]name becomes its [n] in wb.ExternalBooks.</summary>
+        Friend Function ToStored(formula As String, wb As Workbook) As String
+            If Not formula.Contains("[") Then Return formula
+            Return MapRefs(formula, False, 1, 1, Function(x)
+                                                    If x.Book = "" Then Return Nothing
+                                                    Dim key = x.BookPath & x.Book
+                                                    Dim n = wb.ExternalBooks.FindIndex(Function(b) String.Equals(b, key, StringComparison.OrdinalIgnoreCase))
+                                                    If n < 0 Then wb.ExternalBooks.Add(key) : n = wb.ExternalBooks.Count - 1
+                                                    x.BookPath = ""
+                                                    x.Book = CStr(n + 1)
+                                                    Return WriteA1(x)
+                                                End Function)
+        End Function
+
+        ''' <summary>Stored formula text as Excel shows it: [n] becomes the book's [path]name again.</summary>
+        Friend Function FromStored(formula As String, wb As Workbook) As String
+            If Not formula.Contains("[") Then Return formula
+            Return MapRefs(formula, False, 1, 1, Function(x)
+                                                    Dim n As Integer
+                                                    If Not Integer.TryParse(x.Book, n) OrElse n < 1 OrElse n > wb.ExternalBooks.Count Then Return Nothing
+                                                    Dim key = wb.ExternalBooks(n - 1)
+                                                    x.Book = IO.Path.GetFileName(key)
+                                                    x.BookPath = key.Substring(0, key.Length - x.Book.Length)
+                                                    Return WriteA1(x)
+                                                End Function)
+        End Function
+
         Friend Function WriteA1(x As CellRef) As String
             Dim d = Function(a As Boolean) If(a, "$", "")
             Dim cell = Function(r As Integer, ar As Boolean, c As Integer, ac As Boolean) d(ac) & RangeAddress.ColumnLetter(c) & d(ar) & r

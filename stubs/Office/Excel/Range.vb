@@ -254,7 +254,7 @@ Namespace Microsoft.Office.Interop.Excel
             If TypeOf v Is String Then
                 Dim s = CStr(v)
                 If formulaAllowed AndAlso s.Length > 1 AndAlso s.StartsWith("=") Then
-                    cell.FormulaA1 = s.Substring(1)
+                    cell.FormulaA1 = FormulaText.ToStored(s, _ws.Parent).Substring(1)
                     Return
                 End If
                 Dim d As Double
@@ -347,7 +347,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Friend Function CellFormula(r As Integer, c As Integer) As String
             Dim cell = XLCell(r, c)
-            If cell.HasFormula Then Return "=" & cell.FormulaA1
+            If cell.HasFormula Then Return FormulaText.FromStored("=" & cell.FormulaA1, _ws.Parent)
             Dim v = ReadValue(r, c, False)
             If v Is Nothing Then Return ""
             If TypeOf v Is Double Then Return CDbl(v).ToString("R", Globalization.CultureInfo.InvariantCulture)

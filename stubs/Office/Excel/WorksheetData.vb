@@ -38,6 +38,9 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Partial Public Class Workbook
+        ''' <summary>The other books the formulas refer to ([path]name), as [n] in the text ClosedXML stores.</summary>
+        Friend ReadOnly ExternalBooks As New List(Of String)
+
         ''' <summary>The XlFileFormat of the workbook's file type (a new book: the default, xlsx).</summary>
         Public ReadOnly Property FileFormat As XlFileFormat
             Get
@@ -64,7 +67,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function LinkSources(Optional Type As Object = Nothing) As Object
             Dim found As New List(Of String)
             For Each cell In FormulaCells()
-                For Each x In FormulaText.Refs("=" & cell.FormulaA1)
+                For Each x In FormulaText.Refs(FormulaText.FromStored("=" & cell.FormulaA1, Me))
                     If x.Book = "" OrElse IsBook(x, Name) Then Continue For
                     Dim open = _app.Workbooks.Find(x.Book)
                     Dim full = If(open IsNot Nothing, open.FullName, x.BookPath & x.Book)
@@ -84,7 +87,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim changed = False
             Dim toSelf = String.Equals(IO.Path.GetFileName(NewName), Me.Name, StringComparison.OrdinalIgnoreCase)
             For Each cell In FormulaCells()
-                Dim f = "=" & cell.FormulaA1
+                Dim f = FormulaText.FromStored("=" & cell.FormulaA1, Me)
                 Dim g = FormulaText.MapRefs(f, False, 1, 1,
                     Function(x)
                         If Not IsBook(x, Name) Then Return Nothing
@@ -93,7 +96,7 @@ Namespace Microsoft.Office.Interop.Excel
                         x.BookPath = If(toSelf OrElse Not IO.Path.IsPathRooted(NewName), "", IO.Path.GetDirectoryName(NewName) & IO.Path.DirectorySeparatorChar)
                         Return FormulaText.WriteA1(x)
                     End Function)
-                If g <> f Then cell.FormulaA1 = g.Substring(1)
+                If g <> f Then cell.FormulaA1 = FormulaText.ToStored(g, Me).Substring(1)
             Next
             If Not changed Then Throw New System.Runtime.InteropServices.COMException("Method 'ChangeLink' of object '_Workbook' failed", -2146827284)
         End Sub
@@ -101,7 +104,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' <summary>Formulas that refer to book Name are replaced by their values.</summary>
         Public Sub BreakLink(Name As String, Type As XlLinkType)
             For Each cell In FormulaCells()
-                If Not FormulaText.Refs("=" & cell.FormulaA1).Any(Function(x) IsBook(x, Name)) Then Continue For
+                If Not FormulaText.Refs(FormulaText.FromStored("=" & cell.FormulaA1, Me)).Any(Function(x) IsBook(x, Name)) Then Continue For
                 Dim v As XLCellValue
                 Try
                     v = cell.Value
