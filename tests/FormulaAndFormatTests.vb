@@ -14,8 +14,8 @@ Public Class FormulaAndFormatTests
     End Sub
 
     ''' <summary>
-    ''' Answers the dialogs as they come: each InputBox gets the next text of inputs and OK,
-    ''' a message box Yes where it has one, else OK.
+    ''' Answers the dialogs as they come: each InputBox gets the next text of inputs and OK, another
+    ''' form a click on the button named by the next text, a message box Yes where it has one, else OK.
     ''' </summary>
     Private Shared Function Answer(ParamArray inputs As String()) As Action(Of Form)
         Dim queue As New Queue(Of String)(inputs)
@@ -24,6 +24,8 @@ Public Class FormulaAndFormatTests
                    If box IsNot Nothing Then
                        box.AnswerBox.Text = queue.Dequeue()
                        box.OkButton.PerformClick()
+                   ElseIf Not d.GetType().FullName.Contains("MessageBox") Then
+                       AddInFixture.ClickButton(d, queue.Dequeue())
                    ElseIf AddInFixture.DialogText(d).Contains("?") Then
                        AddInFixture.ClickButton(d, "Yes")
                    Else
@@ -244,5 +246,86 @@ Public Class FormulaAndFormatTests
                            Assert.Equal("=INDEX([Closed.xlsx]Sheet1!B1:B3,2)", CStr(ws.Range("D2").Formula))
                        End Sub)
         Assert.Contains(seen, Function(t) t.Contains("closed external workbooks cannot be processed"))
+    End Sub
+
+    <Fact>
+    Public Sub CreateIndirectOpensTheFormWhichLinksTheSheetThroughANameCell()
+        Run(Sub()
+                Dim ws = F.NewSheet({"=Jan!B1*2"}, {"=Jan!B2*2"})
+                Dim jan As Excel.Worksheet = ws.Parent.Worksheets.Add(After:=ws)
+                jan.Name = "Jan"
+                jan.Range("B1").Value = 5
+                jan.Range("B2").Value = 7
+                ws.Activate()
+                ws.Range("A1:A2").Select()
+                CreateIndirect()
+                Dim form = Application.OpenForms.OfType(Of AddIndirect)().Single()
+                Assert.Equal("C1:C2", form.TextBox1.Text)
+                form.StartButton.PerformClick()
+                Assert.True(form.IsDisposed)
+                Assert.Equal("=INDIRECT(""'""&$C1&""'!B1"")*2", CStr(ws.Range("A1").Formula))
+                Assert.Equal("=INDIRECT(""'""&$C2&""'!B2"")*2", CStr(ws.Range("A2").Formula))
+                Assert.Equal("Jan", CStr(ws.Range("C2").Value))
+            End Sub, "A1:A2", "C1:C2")
+    End Sub
+
+    <Fact>
+    Public Sub RemoveIndirectPutsTheReferenceBack()
+        Dim seen = Run(Sub()
+                           Dim ws = F.NewSheet({"=INDIRECT(""'""&$C1&""'!B1"")*2", Nothing, "Jan"}, {"plain"})
+                           Dim jan As Excel.Worksheet = ws.Parent.Worksheets.Add(After:=ws)
+                           jan.Name = "Jan"
+                           jan.Range("B1").Value = 5
+                           ws.Activate()
+                           ws.Range("A1").Select()
+                           IndirectToNormal()
+                           Assert.Equal("='JAN'!B1*2", CStr(ws.Range("A1").Formula).ToUpper())
+                           Assert.Equal(10.0, CDbl(ws.Range("A1").Value))
+                           ws.Range("A2").Select()
+                           IndirectToNormal()
+                       End Sub)
+        Assert.Contains(seen, Function(t) t.Contains("No indirect references have been removed."))
+    End Sub
+
+    <Fact>
+    Public Sub SubtotalToSumAndSumToSubtotal()
+        Run(Sub()
+                Dim ws = F.NewSheet({1}, {2}, {"=SUBTOTAL(9,A1:A2)"}, {3}, {"=SUBTOTAL(9,A4)"}, {"=SUBTOTAL(9,A1:A5)"})
+                ws.Range("A1:A6").Select()
+                sumtos()
+                Assert.Equal({"=SUM(A1:A2)", "=SUM(A4)", "=SUM(A3,A5)"}, {3, 5, 6}.Select(Function(r) CStr(ws.Cells(r, 1).Formula).ToUpper()).ToArray())
+                Assert.Equal(6.0, CDbl(ws.Range("A6").Value))
+                ws.Range("A1:A6").Select()
+                ConvertSumToSubtotal()
+                Assert.Equal({"=SUBTOTAL(9,A1:A2)", "=SUBTOTAL(9,A4)", "=SUBTOTAL(9,A1:A5)"}, {3, 5, 6}.Select(Function(r) CStr(ws.Cells(r, 1).Formula).ToUpper()).ToArray())
+                Assert.Equal(6.0, CDbl(ws.Range("A6").Value))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CopyPasteSigmaCopiesTheFirstColumnsTotalsAcross()
+        Run(Sub()
+                Dim ws = F.NewSheet({1, 10, 100}, {2, 20, 200}, {"=SUBTOTAL(9,A1:A2)", "x", Nothing})
+                ws.Range("A1:C3").Select()
+                CopySubtotal(ws.Range("A1:C3"), F.AddIn.activeProfileOtherSettings.subSumFlag & "(")
+                Assert.Equal("=SUBTOTAL(9,B1:B2)", CStr(ws.Range("B3").Formula))
+                Assert.Equal(300.0, CDbl(ws.Range("C3").Value))
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The paste itself is the host grid's Ctrl+V; Mono's SendKeys sends to the active X window and
+    ''' Xvfb without a window manager has none, so the keys reach no window here: the test stops at
+    ''' what the worker does before them.
+    ''' </summary>
+    <Fact>
+    Public Sub SymbolButtonSelectsTheFirstCellAndPutsTheSymbolOnTheClipboard()
+        Run(Sub()
+                Dim ws = F.NewSheet({Nothing, Nothing}, {Nothing, Nothing})
+                ws.Range("A1:B2").Select()
+                F.Ribbon.Symbol1Button.PerformClick()
+                Assert.Equal("$A$1", DirectCast(F.App.Selection, Excel.Range).Address())
+                Assert.Equal(F.AddIn.activeProfileOtherSettings.symbols(0), Clipboard.GetText())
+            End Sub)
     End Sub
 End Class
