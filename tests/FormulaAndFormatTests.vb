@@ -37,7 +37,7 @@ Public Class FormulaAndFormatTests
     ''' <summary>Runs work on the UI thread with Answer(inputs); fails on an error box, returns the dialogs' texts.</summary>
     Private Function Run(work As Action, ParamArray inputs As String()) As List(Of String)
         Dim seen = F.WithDialogs(Answer(inputs), work)
-        Assert.DoesNotContain(seen, Function(t) t.Contains("Error"))
+        Assert.False(seen.Any(Function(t) t.Contains("Error")), String.Join(" // ", seen))
         Return seen
     End Function
 
@@ -327,5 +327,39 @@ Public Class FormulaAndFormatTests
                 Assert.Equal("$A$1", DirectCast(F.App.Selection, Excel.Range).Address())
                 Assert.Equal(F.AddIn.activeProfileOtherSettings.symbols(0), Clipboard.GetText())
             End Sub)
+    End Sub
+    <Fact>
+    Public Sub NewSheetGoesAfterTheActiveOneWithTheProfilesSheetFormats()
+        Run(Sub()
+                Dim ws = F.NewSheet({1})
+                AddNewSheet()
+                Dim added As Excel.Worksheet = F.App.ActiveSheet
+                Assert.Equal(2, added.Index)
+                Assert.False(F.App.ActiveWindow.DisplayGridlines)
+                Assert.Equal("Arial", CStr(added.Range("D5").Font.Name))
+                Assert.Equal(12.5, CDbl(added.Range("D5").RowHeight))
+                Assert.Equal(1.3, CDbl(added.Range("A1").ColumnWidth), 1)
+                Assert.Equal(8.43, CDbl(added.Range("B1").ColumnWidth), 1)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SummarizeCellsListsTheFoundCellsOnANewSheet()
+        Dim seen = Run(Sub()
+                           Dim ws = F.NewSheet({"apple pie", Nothing}, {Nothing, Nothing}, {Nothing, "apple"})
+                           Dim other As Excel.Worksheet = ws.Parent.Worksheets.Add(After:=ws)
+                           other.Range("C2").Value = "Apple"
+                           ws.Activate()
+                           SumCells()
+                           Dim summary As Excel.Worksheet = F.App.ActiveSheet
+                           Assert.Equal("CellsSummary", summary.Name)
+                           Assert.Equal({"Sheet1", "=SHEET1!B3", "Sheet1", "=SHEET1!A1", other.Name, "=" & other.Name.ToUpper() & "!C2"},
+                                        {"B3", "C3", "B4", "C4", "B5", "C5"}.Select(Function(a) If(a.StartsWith("C"), CStr(summary.Range(a).Formula).ToUpper().Replace("'", ""), CStr(summary.Range(a).Value))).ToArray())
+                           Assert.Equal("apple pie", CStr(summary.Range("C4").Value))
+                           ws.Activate()
+                           SumCells()
+                       End Sub, "apple", "pear")
+        Assert.Contains(seen, Function(t) t.Contains("3 cells summarized across 2 sheets"))
+        Assert.Contains(seen, Function(t) t.Contains("Nothing has been found."))
     End Sub
 End Class

@@ -153,12 +153,14 @@ Namespace Microsoft.Office.Interop.Excel
             Return x
         End Function
 
-        ''' <summary>A1 formula text as ClosedXML stores it: another book's [path]name becomes its [n] in wb.ExternalBooks.</summary>
+        ''' <summary>A1 formula text as ClosedXML stores it: another book's [path]name becomes its [n] in wb.ExternalBooks, wb's own is dropped.</summary>
         Friend Function ToStored(formula As String, wb As Workbook) As String
             If Not formula.Contains("[") Then Return formula
             Return MapRefs(formula, False, 1, 1, Function(x)
                                                     If x.Book = "" Then Return Nothing
                                                     Dim key = x.BookPath & x.Book
+                                                    ' A reference to the workbook itself is an internal one.
+                                                    If String.Equals(key, wb.Name, StringComparison.OrdinalIgnoreCase) OrElse String.Equals(key, wb.FullName, StringComparison.OrdinalIgnoreCase) Then x.Book = "" : x.BookPath = "" : Return WriteA1(x)
                                                     Dim n = wb.ExternalBooks.FindIndex(Function(b) String.Equals(b, key, StringComparison.OrdinalIgnoreCase))
                                                     If n < 0 Then wb.ExternalBooks.Add(key) : n = wb.ExternalBooks.Count - 1
                                                     x.BookPath = ""

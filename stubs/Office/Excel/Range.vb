@@ -185,15 +185,15 @@ Namespace Microsoft.Office.Interop.Excel
                                          Optional ReferenceStyle As XlReferenceStyle = XlReferenceStyle.xlA1, Optional External As Object = Nothing,
                                          Optional RelativeTo As Object = Nothing) As String
             Get
-                Dim ra = If(RowAbsolute Is Nothing, True, CBool(RowAbsolute))
-                Dim ca = If(ColumnAbsolute Is Nothing, True, CBool(ColumnAbsolute))
+                Dim ra = If(IsMissingArg(RowAbsolute), True, CBool(RowAbsolute))
+                Dim ca = If(IsMissingArg(ColumnAbsolute), True, CBool(ColumnAbsolute))
                 Dim rel = TryCast(RelativeTo, Range)
                 Dim rr = If(rel Is Nothing, 1, rel.Row), rc = If(rel Is Nothing, 1, rel.Column)
                 Dim parts = AreaList.Select(Function(a) If(ReferenceStyle = XlReferenceStyle.xlR1C1,
                                                            RangeAddress.FormatR1C1(a, ra, ca, rr, rc),
                                                            RangeAddress.Format(a, ra, ca)))
                 Dim text = String.Join(",", parts)
-                If External IsNot Nothing AndAlso CBool(External) Then
+                If Not IsMissingArg(External) AndAlso CBool(External) Then
                     Return RangeAddress.QuoteSheet("[" & _ws.Parent.Name & "]" & _ws.Name).Replace("'[", "'[") & "!" & text
                 End If
                 Return text
