@@ -187,15 +187,15 @@ Namespace Microsoft.Office.Interop.Excel
                                          Optional ReferenceStyle As XlReferenceStyle = XlReferenceStyle.xlA1, Optional External As Object = Nothing,
                                          Optional RelativeTo As Object = Nothing) As String
             Get
-                Dim ra = If(RowAbsolute Is Nothing, True, CBool(RowAbsolute))
-                Dim ca = If(ColumnAbsolute Is Nothing, True, CBool(ColumnAbsolute))
+                Dim ra = If(IsMissingArg(RowAbsolute), True, CBool(RowAbsolute))
+                Dim ca = If(IsMissingArg(ColumnAbsolute), True, CBool(ColumnAbsolute))
                 Dim rel = TryCast(RelativeTo, Range)
                 Dim rr = If(rel Is Nothing, 1, rel.Row), rc = If(rel Is Nothing, 1, rel.Column)
                 Dim parts = AreaList.Select(Function(a) If(ReferenceStyle = XlReferenceStyle.xlR1C1,
                                                            RangeAddress.FormatR1C1(a, ra, ca, rr, rc),
                                                            RangeAddress.Format(a, ra, ca)))
                 Dim text = String.Join(",", parts)
-                If External IsNot Nothing AndAlso CBool(External) Then
+                If Not IsMissingArg(External) AndAlso CBool(External) Then
                     Return RangeAddress.QuoteSheet("[" & _ws.Parent.Name & "]" & _ws.Name).Replace("'[", "'[") & "!" & text
                 End If
                 Return text
@@ -256,7 +256,7 @@ Namespace Microsoft.Office.Interop.Excel
             If TypeOf v Is String Then
                 Dim s = CStr(v)
                 If formulaAllowed AndAlso s.Length > 1 AndAlso s.StartsWith("=") Then
-                    cell.FormulaA1 = RangeAddress.NormalizeFormulaCase(s.Substring(1))
+                    cell.FormulaA1 = FormulaText.ToStored("=" & RangeAddress.NormalizeFormulaCase(s.Substring(1)), _ws.Parent).Substring(1)
                     Return
                 End If
                 Dim d As Double
@@ -349,7 +349,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Friend Function CellFormula(r As Integer, c As Integer) As String
             Dim cell = XLCell(r, c)
-            If cell.HasFormula Then Return "=" & cell.FormulaA1
+            If cell.HasFormula Then Return FormulaText.FromStored("=" & cell.FormulaA1, _ws.Parent)
             Dim v = ReadValue(r, c, False)
             If v Is Nothing Then Return ""
             If TypeOf v Is Double Then Return CDbl(v).ToString("R", Globalization.CultureInfo.InvariantCulture)
