@@ -277,6 +277,7 @@ Public Class _4e_SheetP_Pre
                     Dim xnewinfo As New DependencyInfo()
                     xnewinfo.Type = "Sheet"
                     xnewinfo.SheetName = sheetName
+                    xnewinfo.WorkbookName = If(workbookKey = thisworkbook, "", workbookKey)
                     sheetNode.Tag = xnewinfo
 
                     ' Add ranges to the sheet node, grouping them as needed
@@ -289,6 +290,7 @@ Public Class _4e_SheetP_Pre
                         Dim xnewinfoRange As New DependencyInfo()
                         xnewinfoRange.Type = "Range"
                         xnewinfoRange.SheetName = sheetName
+                        xnewinfoRange.WorkbookName = xnewinfo.WorkbookName
                         xnewinfoRange.CellAddress = rangeAddresses(i)
                         crangeNode.Tag = xnewinfoRange
                         sheetNode.Nodes.Add(crangeNode)

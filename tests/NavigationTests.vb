@@ -102,64 +102,327 @@ Public Class NavigationTests
     End Sub
 
     <Fact>
-    Public Sub ExploreFormulaListsPartsSelectsTheirRangesAndDrillsDown()
+    Public Sub ExploreFormulaListsPartsSelectsTheirRangesDrillsDownAndFillsTheHistory()
         F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"),
                       Sub()
-                          NewBook()
+                          Dim ws = NewBook()
                           F.Ribbon.navigateButton.PerformClick()
                           Dim nav = Open(Of FormulaNavigator)()
                           Try
                               Dim tree = nav.MultiColumnTreeView1
-                              Console.WriteLine(String.Join(Environment.NewLine, Dump(tree.Nodes)))
-                              Dim part = tree.Nodes(0).Nodes(0).Nodes(1)
-                              tree.SelectedNode = part
-                              Console.WriteLine(Sel())
+                              ' Each part with its value and range (A1:A2 alone is left out: Excel evaluates it to an
+                              ' array, which the stand-in's Evaluate does not give).
+                              Assert.Equal({"Initial selection: A3|60|A3", " SUM|60", "  SUM|3|A1:A2", "  Data!B3|20|'Data'!B3"}, Dump(tree.Nodes).Where(Function(l) Not l.StartsWith("   A1:A2|")))
+                              tree.SelectedNode = tree.Nodes(0).Nodes(0).Nodes(1)
+                              Assert.Equal("'[" & ws.Parent.Name & "]Data'!B3", Sel())
+                              ' Right arrow on a part that references a cell drills into that cell's formula.
                               PressKey(nav, Keys.Right)
-                              Console.WriteLine(String.Join(Environment.NewLine, Dump(tree.Nodes)))
+                              Assert.Equal({"   B2*2|20|'Data'!B2", "    B2|10|'Data'!B2", "    2|2"}, Dump(tree.Nodes).Skip(5))
+                              ' The cell the form started from is the newest entry of the Back history.
+                              Assert.Equal(ws.Range("A3").Address(0, 0, Excel.XlReferenceStyle.xlA1, True), F.AddIn.lRngAddress.Last())
                           Finally
                               nav?.Close()
+                          End Try
+                          ' A cell without a formula is refused with a warning.
+                          ws.Range("A1").Select()
+                          F.Ribbon.navigateButton.PerformClick()
+                          Assert.Null(Open(Of FormulaNavigator)())
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RangePrecedentsListsOtherRangesByBookAndSheetAndSelectsThem()
+        F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"),
+                      Sub()
+                          Dim ws = NewBook()
+                          F.Ribbon.precedentRangesButton.PerformClick()
+                          Dim p = Open(Of PrecedentsRange)()
+                          Try
+                              Assert.Equal({"A3", " A1:A2", " Data", "  B3"}, Dump(p.TreeView1.Nodes))
+                              p.TreeView1.SelectedNode = Find(p.TreeView1.Nodes, "B3")
+                              Assert.Equal("'[" & ws.Parent.Name & "]Data'!B3", Sel())
+                          Finally
+                              p.Close()
+                          End Try
+                      End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Z03 on the precedents: a quoted sheet name with an apostrophe, an external book, whole
+    ''' columns and rows, and cells next to each other merged into one range per sheet.
+    ''' </summary>
+    <Fact>
+    Public Sub RangePrecedentsSplitQuotedSheetsExternalBooksWholeColumnsAndMergeNeighbours()
+        F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"),
+                      Sub()
+                          Dim ws = F.NewSheet()
+                          DirectCast(ws.Parent.Worksheets.Add(After:=ws), Excel.Worksheet).Name = "Bob's data"
+                          ws.Activate()
+                          ws.Range("A1").Formula = "=SUM(C:C)+'Bob''s data'!B2+'Bob''s data'!B3+'Bob''s data'!C2+'Bob''s data'!C3+'[Other.xlsx]Plan'!$A$1+SUM(2:3)+B9+""A1"""
+                          ws.Range("A1").Select()
+                          F.Ribbon.precedentRangesButton.PerformClick()
+                          Dim p = Open(Of PrecedentsRange)()
+                          Try
+                              Assert.Equal({"A1", " Other.xlsx", "  Plan", "   A1", " B9", " C:C", " 2:3", " Bob's data", "  B2:C3"}, Dump(p.TreeView1.Nodes))
+                          Finally
+                              p.Close()
                           End Try
                       End Sub)
     End Sub
 
     <Fact>
-    Public Sub RangePrecedentsAndDependentsListMergedRangesByBookAndSheet()
-        Dim seen = F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"),
+    Public Sub RangeDependentsListsTheCellsReferringToTheSelection()
+        F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"),
                       Sub()
                           Dim ws = NewBook()
-                          F.Ribbon.precedentRangesButton.PerformClick()
-                          Dim p = Open(Of PrecedentsRange)()
-                          Console.WriteLine(String.Join(Environment.NewLine, Dump(p.TreeView1.Nodes)))
-                          p.TreeView1.SelectedNode = Find(p.TreeView1.Nodes, "B3")
-                          Console.WriteLine(Sel())
-                          p.Close()
-                          ws.Range("A1:A2").Select()
+                          ws.Range("A2:A3").Select()
                           CallRibbon("ShowForm", GetType(DependentsRange))
                           Dim d = Open(Of DependentsRange)()
-                          Console.WriteLine(String.Join(Environment.NewLine, Dump(d.TreeView1.Nodes)))
-                          d.Close()
+                          Try
+                              Assert.Equal({"A2:A3", " A3", " Data", "  B4"}, Dump(d.TreeView1.Nodes))
+                              d.TreeView1.SelectedNode = Find(d.TreeView1.Nodes, "B4")
+                              Assert.Equal("'[" & ws.Parent.Name & "]Data'!B4", Sel())
+                          Finally
+                              d.Close()
+                          End Try
                       End Sub)
-        Console.WriteLine(String.Join(Environment.NewLine, seen))
+    End Sub
+
+    ''' <summary>
+    ''' The chart on Sheet1 also plots a range of another open book: that book's node is
+    ''' external, so clicking it only tells so, and selects nothing in the active book.
+    ''' </summary>
+    <Fact>
+    Public Sub SheetPrecedentsListSheetsAndChartRangesAndGoThere()
+        Dim seen = WithPane(Sub()
+                                Dim other = F.NewSheet({Nothing, 5}, {Nothing, 6})
+                                Dim ws = NewBook()
+                                Dim chart = DirectCast(ws.ChartObjects(1), Excel.ChartObject).Chart
+                                chart.SeriesCollection.NewSeries().Values = other.Range("B1:B2")
+                                CallRibbon("InitialiseSheetPre")
+                                Dim sp = F.Ribbon.sheetPrecedentsCTRL
+                                Try
+                                    Assert.Equal({"Sheet1 - Precedents", " Normal Ranges", "  Data", " Charts", "  Chart 1", "   " & other.Parent.Name, "    Sheet1", "     B1:B2", "   Data", "    B2:B3"}, Dump(sp.TreeView1.Nodes))
+                                    sp.TreeView1.SelectedNode = Find(sp.TreeView1.Nodes, "B2:B3")
+                                    Assert.Equal("'[" & ws.Parent.Name & "]Data'!B2:B3", Sel())
+                                    sp.TreeView1.SelectedNode = Find(sp.TreeView1.Nodes, "B1:B2")
+                                    Assert.Equal("'[" & ws.Parent.Name & "]Data'!B2:B3", Sel())
+                                Finally
+                                    sp.CloseButton.PerformClick()
+                                End Try
+                            End Sub)
+        Assert.Contains(seen, Function(t) t.Contains("External references will not be selected."))
     End Sub
 
     <Fact>
-    Public Sub SheetPrecedentsAndDependents()
+    Public Sub SheetDependentsListSheetsChartsAndHyperlinksAndGoThere()
+        WithPane(Sub()
+                     Dim ws = NewBook()
+                     CallRibbon("InitialiseSheetDep")
+                     Dim sd = F.Ribbon.sheetDependentsCTRL
+                     Try
+                         Assert.Equal({"Sheet1 - Dependencies", " Normal Ranges", "  Data", " Hyperlinks", "  Data", "   to one - $D$1"}, Dump(sd.TreeView1.Nodes))
+                         sd.TreeView1.SelectedNode = Find(sd.TreeView1.Nodes, "to one - $D$1")
+                         Assert.Equal("'[" & ws.Parent.Name & "]Data'!D1", Sel())
+                         ws.Activate()
+                         sd.TreeView1.SelectedNode = sd.TreeView1.Nodes(0).Nodes(0).Nodes(0)
+                         Assert.Equal("Data", F.App.ActiveSheet.Name)
+                     Finally
+                         sd.CloseButton.PerformClick()
+                     End Try
+                     ' From Data, the chart on Sheet1 depends on it.
+                     ws.Parent.Worksheets("Data").Activate()
+                     CallRibbon("InitialiseSheetDep")
+                     sd = F.Ribbon.sheetDependentsCTRL
+                     Try
+                         Assert.Equal({"Data - Dependencies", " Normal Ranges", "  Sheet1", " Charts", "  Sheet1 - Chart 1"}, Dump(sd.TreeView1.Nodes))
+                         sd.TreeView1.SelectedNode = Find(sd.TreeView1.Nodes, "Sheet1 - Chart 1")
+                         Assert.Equal("Chart 1", F.App.ActiveChart.Parent.Name)
+                     Finally
+                         sd.CloseButton.PerformClick()
+                     End Try
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ObjectsPaneListsChartsAndHyperlinksMarksBrokenOnesAndSelects()
+        WithPane(Sub()
+                     Dim ws = NewBook()
+                     Dim data As Excel.Worksheet = ws.Parent.Worksheets("Data")
+                     data.Hyperlinks.Add(data.Range("D2"), "", "Nowhere!A1", , "broken")
+                     F.Ribbon.InitializeAndShowTaskPane(Of ObjectBrowser)(F.Ribbon.objectsCTRL, F.Ribbon.objectsTaskpane, "Objects", Handler("Objects_RequestClose"), Handler("objects_VisibleChanged"), False)
+                     Dim ob = F.Ribbon.objectsCTRL
+                     Try
+                         Dim tree = ob.MultiColumnTreeView1
+                         Assert.Equal({"Chart 1|xlColumnClustered", " Series1|xlColumnClustered"}, Dump(tree.Nodes))
+                         tree.SelectedNode = tree.Nodes(0)
+                         Assert.Equal("Chart 1", F.App.ActiveChart.Parent.Name)
+                         ob.btnToggleWorksheetNodes.Checked = True
+                         ob.ComboBox1.Text = "Hyperlinks"
+                         ob.RefreshButton.PerformClick()
+                         Assert.Equal({"Data", " 'Data'!D1|Sheet1!A1", " 'Data'!D2|Nowhere!A1"}, Dump(tree.Nodes))
+                         Assert.Null(tree.Nodes(0).Nodes(0).SubItems(0).Background)
+                         Assert.NotNull(tree.Nodes(0).Nodes(1).SubItems(0).Background)
+                         tree.SelectedNode = tree.Nodes(0).Nodes(1)
+                         Assert.Equal("'[" & ws.Parent.Name & "]Data'!D2", Sel())
+                     Finally
+                         ob.CloseButton.PerformClick()
+                     End Try
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SheetsPaneNavigatesMovesRenamesListsAndDeletesSheets()
         Dim seen = WithPane(Sub()
                                 Dim ws = NewBook()
-                                CallRibbon("InitialiseSheetPre")
-                                Dim sp = F.Ribbon.sheetPrecedentsCTRL
-                                Console.WriteLine(String.Join(Environment.NewLine, Dump(sp.TreeView1.Nodes)))
-                                sp.TreeView1.SelectedNode = Find(sp.TreeView1.Nodes, "B2:B3")
-                                Console.WriteLine(Sel())
-                                sp.CloseButton.PerformClick()
+                                Dim wb As Excel.Workbook = ws.Parent
+                                wb.Worksheets.Add(After:=wb.Worksheets("Data")).Name = "Third"
                                 ws.Activate()
-                                CallRibbon("InitialiseSheetDep")
-                                Dim sd = F.Ribbon.sheetDependentsCTRL
-                                Console.WriteLine(String.Join(Environment.NewLine, Dump(sd.TreeView1.Nodes)))
-                                sd.TreeView1.SelectedNode = Find(sd.TreeView1.Nodes, "Data")
-                                Console.WriteLine(F.App.ActiveSheet.Name)
-                                sd.CloseButton.PerformClick()
+                                F.Ribbon.InitializeAndShowTaskPane(Of Worksheets)(F.Ribbon.worksheetsCTRL, F.Ribbon.worksheetsTaskpane, "Sheets", Handler("Worksheets_RequestClose"), Handler("Worksheets_VisibleChanged"), False)
+                                Dim wp = F.Ribbon.worksheetsCTRL
+                                Dim items = wp.ListView1.Items
+                                Dim order = Function() String.Join(",", wb.Worksheets.Cast(Of Excel.Worksheet).Select(Function(x) x.Name))
+                                Try
+                                    ' Navigate: selecting one sheet activates it.
+                                    items(0).Selected = False
+                                    items(1).Selected = True
+                                    Assert.Equal("Data", F.App.ActiveSheet.Name)
+                                    ' Rearrange: Data and Third move one place left.
+                                    items(2).Selected = True
+                                    wp.MoveUpButton.PerformClick()
+                                    Assert.Equal("Data,Third,Sheet1", order())
+                                    ' Rename both at once (the dialog adds "X_" before); references follow.
+                                    wp.RenameButton.PerformClick()
+                                    Assert.Equal("X_Data,X_Third,Sheet1", order())
+                                    Assert.Equal("=SUM(A1:A2)*X_Data!B3", ws.Range("A3").Formula)
+                                    ' List their names as links from E1 down.
+                                    ws.Activate()
+                                    ws.Range("E1").Select()
+                                    wp.ListButton.PerformClick()
+                                    Assert.Equal("X_Data", ws.Range("E1").Value)
+                                    Assert.Equal("'X_Third'!A1", ws.Range("E2").Hyperlinks(1).SubAddress)
+                                    ' Delete X_Data: the formula on Sheet1 that refers to it keeps its value.
+                                    items(0).Selected = True
+                                    items(1).Selected = False
+                                    wp.DeleteButton.PerformClick()
+                                    Assert.Equal("X_Third,Sheet1", order())
+                                    Assert.False(CBool(ws.Range("A3").HasFormula))
+                                    Assert.Equal(60.0, ws.Range("A3").Value)
+                                    Assert.Equal({"X_Third", "Sheet1"}, items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+                                Finally
+                                    wp.CloseButton.PerformClick()
+                                End Try
+                            End Sub,
+                            Sub(d)
+                                Dim rename = TryCast(d, AddTextToWorksheet_WF)
+                                Dim list = TryCast(d, CreateLinksToSheetsForm)
+                                If rename IsNot Nothing Then
+                                    rename.TextBox1.Text = "X_"
+                                    rename.Button1.PerformClick()
+                                ElseIf list IsNot Nothing Then
+                                    list.RadioButton2.Checked = True
+                                    list.BeginInvoke(New Action(Sub() list.StartButton.PerformClick()))
+                                Else
+                                    AddInFixture.ClickButton(d, If(d.Text = "Delete Sheets", "Yes", "OK"))
+                                End If
                             End Sub)
-        Console.WriteLine(String.Join(Environment.NewLine, seen))
+        Assert.Contains(seen, Function(t) t.Contains("Completed! 1 sheet has been deleted."))
+    End Sub
+
+    <Fact>
+    Public Sub SheetLinksStoreTheSelectionOfGroupedSheetsAndExportReferences()
+        WithPane(Sub()
+                     Dim ws = NewBook()
+                     Dim wb As Excel.Workbook = ws.Parent
+                     Dim data As Excel.Worksheet = wb.Worksheets("Data")
+                     ws.Range("A1:A2").Select()
+                     F.Ribbon.InitializeAndShowTaskPane(Of SheetLinks)(F.Ribbon.sheetLinksCTRL, F.Ribbon.sheetLinksTaskpane, "Sheet Links", Handler("SheetLinks_RequestClose"), Handler("sheetLinks_VisibleChanged"), True)
+                     Dim sl = F.Ribbon.sheetLinksCTRL
+                     Try
+                         ' Sheet1 and Data grouped: the selection is stored for both.
+                         data.Select(False)
+                         sl.addRefButton.PerformClick()
+                         Assert.Equal({"Sheet1/A1:A2", "Data/A1:A2"}, sl.ListView1.Items.Cast(Of ListViewItem).Select(Function(x) x.Text & "/" & x.SubItems(1).Text))
+                         ws.Select()
+                         ws.Range("C1").Select()
+                         sl.verticalExtractButton.PerformClick()
+                         Assert.Equal({"=SUM(A1:A2)", "=SUM('Data'!A1:A2)", ""}, {ws.Range("C1").Formula, ws.Range("C2").Formula, ws.Range("D1").Formula})
+                         ws.Range("C5").Select()
+                         sl.horizontalExtractButton.PerformClick()
+                         Assert.Equal({"=SUM(A1:A2)", "=SUM('Data'!A1:A2)", ""}, {ws.Range("C5").Formula, ws.Range("D5").Formula, ws.Range("C6").Formula})
+                     Finally
+                         sl.CloseButton.PerformClick()
+                     End Try
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SelectionMemoryAddsReselectsRemovesAndExportsReferences()
+        F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"),
+                      Sub()
+                          Dim ws = NewBook()
+                          Dim data As Excel.Worksheet = ws.Parent.Worksheets("Data")
+                          ws.Range("A1").Select()
+                          CallRibbon("ShowForm", GetType(Bookmark))
+                          Dim bm = Open(Of Bookmark)()
+                          Try
+                              ws.Range("A2:A3").Select()
+                              bm.addRefButton.PerformClick()
+                              data.Activate()
+                              data.Range("B2").Select()
+                              bm.addRefButton.PerformClick()
+                              Assert.Equal({"Initial selection", "'Sheet1'!A2:A3", "'Data'!B2"}, bm.ListView1.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+                              bm.ListView1.Items(1).Selected = True
+                              Assert.Equal("'[" & ws.Parent.Name & "]Sheet1'!A2:A3", Sel())
+                              ws.Range("C1").Select()
+                              bm.OtherTools.PerformClick()
+                              bm.verticalExtractButton.PerformClick()
+                              ' One cell link per memorised selection, to its first cell.
+                              Assert.Equal({"=A2", "='Data'!B2", ""}, {ws.Range("C1").Formula, ws.Range("C2").Formula, ws.Range("C3").Formula})
+                              bm.ListView1.Items(2).Selected = True
+                              bm.delRefButton.PerformClick()
+                              Assert.Equal({"Initial selection", "'Sheet1'!A2:A3"}, bm.ListView1.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+                          Finally
+                              bm.Close()
+                          End Try
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DefinedNamesAreCountedBrokenOnesDeletedAndHiddenOnesUnhidden()
+        Dim counts As String = Nothing
+        Dim wb As Excel.Workbook = Nothing
+        Dim seen = F.WithDialogs(Sub(d)
+                                     Dim nr = TryCast(d, NameRanges)
+                                     If nr Is Nothing Then
+                                         AddInFixture.ClickButton(d, "OK")
+                                     ElseIf counts Is Nothing Then
+                                         counts = String.Join(",", nr.TotalTB.Text, nr.ExternalTB.Text, nr.InternalLocalTB.Text, nr.BrokenText.Text)
+                                         nr.errorChk.Checked = True
+                                         nr.BeginInvoke(New Action(Sub() nr.StartButton.PerformClick()))
+                                     Else
+                                         nr.BeginInvoke(New Action(Sub()
+                                                                       nr.Button1.PerformClick()
+                                                                       nr.cancel_Button.PerformClick()
+                                                                   End Sub))
+                                     End If
+                                 End Sub,
+                                 Sub()
+                                     Dim ws = NewBook()
+                                     wb = ws.Parent
+                                     wb.Names.Add("Good", "=Sheet1!$A$1")
+                                     wb.Names.Add("Gone", "=#REF!$A$1")
+                                     wb.Names.Add("Hid", "=Data!$B$2", False)
+                                     Using nr As New NameRanges
+                                         nr.ShowDialog()
+                                     End Using
+                                     Using nr As New NameRanges
+                                         nr.ShowDialog()
+                                     End Using
+                                 End Sub)
+        Assert.Equal("3,0,3,1", counts)
+        Assert.Equal({"Good", "Hid"}, wb.Names.Cast(Of Excel.Name).Select(Function(n) CStr(n.Name)).OrderBy(Function(n) n))
+        Assert.True(CBool(wb.Names.Item("Hid").Visible))
+        Assert.Contains(seen, Function(t) t.Contains("Completed! 1 (deletable) name has been deleted."))
     End Sub
 End Class
