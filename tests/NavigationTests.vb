@@ -103,7 +103,7 @@ Public Class NavigationTests
 
     <Fact>
     Public Sub ExploreFormulaListsPartsSelectsTheirRangesDrillsDownAndFillsTheHistory()
-        F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"),
+        Dim seen = F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"),
                       Sub()
                           Dim ws = NewBook()
                           F.Ribbon.navigateButton.PerformClick()
@@ -128,6 +128,8 @@ Public Class NavigationTests
                           F.Ribbon.navigateButton.PerformClick()
                           Assert.Null(Open(Of FormulaNavigator)())
                       End Sub)
+        Assert.Equal(1, seen.Count)
+        Assert.Contains("Select a cell with a formula.", seen(0))
     End Sub
 
     <Fact>

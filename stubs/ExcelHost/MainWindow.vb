@@ -53,6 +53,15 @@ Public Class MainWindow
         RefreshAll()
     End Sub
 
+    ''' <summary>
+    ''' Excel's window is no form of the add-in's: once shown it is taken out of Application.OpenForms,
+    ''' which the add-in walks to close or re-own its own forms.
+    ''' </summary>
+    Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+        MyBase.OnVisibleChanged(e)
+        BeginInvoke(New Action(Sub() GetType(FormCollection).GetMethod("Remove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.Invoke(Application.OpenForms, {Me})))
+    End Sub
+
     Private Sub BeginInvokeIfReady(a As Action)
         If IsHandleCreated Then BeginInvoke(a) Else a()
     End Sub
