@@ -53,6 +53,15 @@ Public Class MainWindow
         RefreshAll()
     End Sub
 
+    ''' <summary>
+    ''' Excel's window is no form of the add-in's: once shown it is taken out of Application.OpenForms,
+    ''' which the add-in walks to close or re-own its own forms.
+    ''' </summary>
+    Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+        MyBase.OnVisibleChanged(e)
+        BeginInvoke(New Action(Sub() GetType(FormCollection).GetMethod("Remove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.Invoke(Application.OpenForms, {Me})))
+    End Sub
+
     Private Sub BeginInvokeIfReady(a As Action)
         If IsHandleCreated Then BeginInvoke(a) Else a()
     End Sub
@@ -132,14 +141,15 @@ Public Class MainWindow
     Private Sub DockPanes()
         Dim panes = _host.Factory.TaskPanes
         _panes.Controls.Clear()
-        Dim width = 0
+        ' The side panel takes its width before the panes go in, so a pane is sized before it
+        ' loads, as Excel sizes a task pane before showing it.
+        _panes.Width = panes.Where(Function(p) p.Visible).Select(Function(p) Math.Min(p.Width, 450)).DefaultIfEmpty(0).Max()
         For Each p In panes
             If Not p.Visible Then Continue For
+            p.Control.Size = _panes.ClientSize
             p.Control.Dock = DockStyle.Fill
             _panes.Controls.Add(p.Control)
-            width = Math.Max(width, Math.Min(p.Width, 450))
         Next
-        _panes.Width = width
     End Sub
 
     ' ---- grid ----------------------------------------------------------------------------------
