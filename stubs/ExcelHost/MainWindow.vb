@@ -48,7 +48,15 @@ Public Class MainWindow
         AddHandler host.Application.SheetActivate, Sub(sh) BeginInvokeIfReady(AddressOf RefreshAll)
         AddHandler host.Application.SheetSelectionChange, Sub(sh, t) BeginInvokeIfReady(AddressOf ShowSelection)
         AddHandler host.Application.WindowActivate, Sub(wb, wn) BeginInvokeIfReady(AddressOf RefreshAll)
-        If host.Factory.TaskPanes IsNot Nothing Then AddHandler host.Factory.TaskPanes.Changed, Sub(s, e) DockPanes()
+        ' Docking a pane rebinds the grid, which moves its current cell: that is no selection by the user.
+        If host.Factory.TaskPanes IsNot Nothing Then AddHandler host.Factory.TaskPanes.Changed, Sub(s, e)
+                                                                                                  _syncing = True
+                                                                                                  Try
+                                                                                                      DockPanes()
+                                                                                                  Finally
+                                                                                                      _syncing = False
+                                                                                                  End Try
+                                                                                              End Sub
         AddHandler HandleCreated, Sub(s, e) host.Application.Hwnd = CInt(Handle)
         RefreshAll()
     End Sub

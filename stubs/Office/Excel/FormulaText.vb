@@ -338,9 +338,12 @@ Namespace Microsoft.Office.Interop.Excel
             Return list
         End Function
 
-        ''' <summary>Replaces what ClosedXML can't evaluate: CELL("address", ref) by its text, INDIRECT(text) by the reference.</summary>
+        ''' <summary>
+        ''' Replaces what ClosedXML can't evaluate: CELL("address", ref) by its text, INDIRECT(text) by
+        ''' the reference, GETPIVOTDATA by the pivot table's value (#REF! when it shows none).
+        ''' </summary>
         Private Function Resolve(ws As Worksheet, text As String) As String
-            For Each fn In {"CELL", "INDIRECT"}
+            For Each fn In {"CELL", "INDIRECT", "GETPIVOTDATA"}
                 Dim pos = 0
                 Do
                     Dim m = Regex.Match(text.Substring(pos), "(?<![\w.])" & fn & "\s*\(", RegexOptions.IgnoreCase)
@@ -356,6 +359,9 @@ Namespace Microsoft.Office.Interop.Excel
                     ElseIf fn = "INDIRECT" Then
                         Dim r = ReferenceOf(ws, text.Substring(start, close - start + 1))
                         If r IsNot Nothing Then repl = If(r.Worksheet Is ws, "", r.Worksheet.XLQuotedName & "!") & r.Address()
+                    ElseIf fn = "GETPIVOTDATA" Then
+                        Dim v = PivotData(ws, args)
+                        repl = If(TypeOf v Is Double, CDbl(v).ToString("R", Globalization.CultureInfo.InvariantCulture), "#REF!")
                     End If
                     If repl Is Nothing Then
                         pos = close + 1
@@ -366,6 +372,24 @@ Namespace Microsoft.Office.Interop.Excel
                 Loop
             Next
             Return text
+        End Function
+
+        ''' <summary>GETPIVOTDATA(data field, a cell of the table, field, item, …) from the stand-in's pivot table.</summary>
+        Private Function PivotData(ws As Worksheet, args As List(Of String)) As Object
+            Dim arg = Function(i As Integer) As Object
+                          Dim v = Evaluate(ws, args(i))
+                          Return If(TypeOf v Is Range, DirectCast(v, Range).Cells(1, 1).Value2, v)
+                      End Function
+            Try
+                Dim pt = ReferenceOf(ws, args(1)).PivotTable
+                Dim pairs As New List(Of KeyValuePair(Of String, Object))
+                For k = 2 To args.Count - 2 Step 2
+                    pairs.Add(New KeyValuePair(Of String, Object)(CStr(arg(k)), arg(k + 1)))
+                Next
+                Return pt.GetData(CStr(arg(0)), pairs)
+            Catch ex As Exception
+                Return Nothing
+            End Try
         End Function
 
         Private Function ClosingParen(text As String, open As Integer) As Integer

@@ -841,6 +841,21 @@ Namespace Microsoft.Office.Interop.Excel
             Return nums.Sum()
         End Function
 
+        ''' <summary>GETPIVOTDATA: a data field's value (named by caption or source) for field / item pairs; Nothing when the table shows none.</summary>
+        Friend Function GetData(dataName As String, pairs As List(Of KeyValuePair(Of String, Object))) As Object
+            Dim df = _data.FirstOrDefault(Function(d) String.Equals(d.Caption, dataName, StringComparison.OrdinalIgnoreCase) OrElse String.Equals(d.SourceName, dataName, StringComparison.OrdinalIgnoreCase))
+            If df Is Nothing Then Return Nothing
+            Dim recs = Cache.Records.Where(Function(r) Visible(r)).ToList()
+            For Each p In pairs
+                Dim f = _rows.Concat(_cols).Concat(_pages).FirstOrDefault(Function(x) Not x.IsValues AndAlso (String.Equals(x.Caption, p.Key, StringComparison.OrdinalIgnoreCase) OrElse String.Equals(x.SourceName, p.Key, StringComparison.OrdinalIgnoreCase)))
+                If f Is Nothing Then Return Nothing
+                Dim key = ItemKey(p.Value)
+                recs = recs.Where(Function(r) String.Equals(ItemKey(r(f.SourceIndex)), key, StringComparison.OrdinalIgnoreCase)).ToList()
+            Next
+            If recs.Count = 0 Then Return Nothing
+            Return Aggregate(df, recs)
+        End Function
+
         ''' <summary>One row (or column) of an axis: its kind, level, the items on its path and, when the axis holds Σ Values, its data field.</summary>
         Private Class Line
             Public Kind As LineKind

@@ -401,6 +401,8 @@ Namespace Microsoft.Office.Interop.Excel
                     Next
                 Next
             Next
+            ' A pivot table pasted over as a whole is gone, its cells kept, as in Excel.
+            If contents Then _ws.PivotList.RemoveAll(Function(p) p.Area2.HasValue AndAlso t.Contains(p.Area2.Value.Row1, p.Area2.Value.Col1) AndAlso t.Contains(p.Area2.Value.Row2, p.Area2.Value.Col2))
         End Sub
 
         ''' <summary>
