@@ -394,7 +394,7 @@ Module Z04_Functions_Specific
             ' The default sheet is deleted only after the move, because a workbook cannot be left
             ' with no sheets. This also puts the copies at positions 1 to n for the renaming
             ' below.
-            tempWB.Worksheets(1).delete     ' delete standard empty sheet
+            tempWB.Worksheets(newSheetList.Count + 1).delete     ' delete standard empty sheet
 
             For shN = 0 To newSheetList.Count - 1
                 ' Copies still carry generated names, and each one gets its original's name. This

@@ -50,30 +50,141 @@ Public Class PivotTests
         Return sb.ToString()
     End Function
 
-    <Theory>
-    <InlineData(False, 1, False)>
-    <InlineData(False, 2, False)>
-    <InlineData(True, 1, False)>
-    <InlineData(True, 0, False)>
-    <InlineData(False, 1, True)>
-    Public Sub Explore(olap As Boolean, mode As Integer, page As Boolean)
-        Dim seen As New List(Of String)
-        Dim pt As Excel.PivotTable = Nothing
+    Private Shared ReadOnly OpenPane As Reflection.MethodInfo = GetType(Ribbon1).GetMethod("OpenConvertPivotPane", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+
+    ''' <summary>
+    ''' Opens the Convert PivotTable pane as the ribbon does after the licence check (the host's
+    ''' window shown, so the pane loads), lets setup choose its options, clicks Convert and closes
+    ''' the pane. Message boxes are answered with OK; their texts are returned.
+    ''' </summary>
+    Private Function Convert(setup As Action(Of ConvertPivot)) As List(Of String)
         F.OnUi(Sub() F.Window.Show())
-        F.OnUi(Sub() pt = NewPivot(olap, {"Region", "Product"}, {"Year"}, If(page, {"Product"}, Nothing)))
-        F.OnUi(Sub() AddHandler F.App.SheetSelectionChange, Sub(a, b) Console.WriteLine("SEL " & b.Address & Environment.StackTrace))
+        Try
+            Return F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"),
+                                 Sub()
+                                     OpenPane.Invoke(F.Ribbon, Nothing)
+                                     Dim cp = F.Ribbon.convertPivotCTRL
+                                     If cp Is Nothing Then Return
+                                     Try
+                                         setup(cp)
+                                         cp.convertButton.PerformClick()
+                                     Finally
+                                         cp.CloseButton.PerformClick()
+                                     End Try
+                                 End Sub)
+        Finally
+            F.OnUi(Sub() F.Window.Hide())
+        End Try
+    End Function
+
+    Private Shared ReadOnly ShowFormatForm As Reflection.MethodInfo = GetType(Ribbon1).GetMethod("ShowForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).MakeGenericMethod(GetType(FormatPivotTable))
+
+    <Theory>
+    <InlineData(0)>
+    <InlineData(1)>
+    Public Sub ExploreFormat(opt As Integer)
+        Dim pt As Excel.PivotTable = Nothing
+        F.OnUi(Sub() pt = NewPivot(False, {"Region", "Product"}, {"Year"}))
+        Dim seen = F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"),
+                                 Sub()
+                                     ShowFormatForm.Invoke(F.Ribbon, Nothing)
+                                     Dim fp = Application.OpenForms.OfType(Of FormatPivotTable)().Single()
+                                     Try
+                                         If opt = 1 Then
+                                             fp.ComboBox1.SelectedIndex = 2
+                                             fp.chkRepeatItems.Checked = False
+                                             fp.cmbSubtotalPosition.SelectedIndex = 0
+                                             fp.chkGrandTotals.Checked = True
+                                             fp.RadioButton1.Checked = True
+                                             fp.NumericUpDown1.Value = 1
+                                         End If
+                                         fp.StartButton.PerformClick()
+                                     Finally
+                                         fp.Close()
+                                     End Try
+                                 End Sub)
+        Console.WriteLine("FMT " & opt & " " & String.Join(Environment.NewLine, seen))
         Console.WriteLine(F.OnUi(Function() Dump(pt.Parent)))
-        seen = F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"), Sub()
-                                                                          GetType(Ribbon1).GetMethod("OpenConvertPivotPane", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.Ribbon, Nothing)
-                                                                          Dim cp = F.Ribbon.convertPivotCTRL
-                                                                          If cp Is Nothing Then Return
-                                                                          Console.WriteLine("ctrl " & (cp Is Nothing).ToString() & " items " & cp.ListView1.Items.Count & " combo " & cp.conversionApproachCB.Text & " vis " & cp.Visible & " en " & cp.convertButton.Enabled)
-                                                                          cp.conversionApproachCB.SelectedIndex = mode
-                                                                          cp.convertButton.PerformClick()
-                                                                      End Sub)
-        Console.WriteLine(String.Join(Environment.NewLine, seen))
+    End Sub
+
+    <Fact>
+    Public Sub ExploreExtract()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "j9x" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        Dim pt As Excel.PivotTable = Nothing
+        F.OnUi(Sub()
+                   pt = NewPivot(False, {"Region"}, {"Year"})
+                   Dim ws = DirectCast(pt.Parent, Excel.Worksheet)
+                   ws.Range("F1").Formula = "=INDIRECT(""B5"")"
+                   ws.Range("F2").Formula = "=B5*2"
+                   DirectCast(ws.Parent, Excel.Workbook).SaveAs(IO.Path.Combine(dir, "Src.xlsx"))
+               End Sub)
+        Dim seen = F.WithDialogs(Sub(d)
+                                     Dim ex = TryCast(d, _8b_RemoveDatamodel_WF)
+                                     If ex Is Nothing Then
+                                         AddInFixture.ClickButton(d, "OK")
+                                     Else
+                                         ex.ListView1.Items(1).Checked = True
+                                         Console.WriteLine("folder " & ex.folderpath_TB.Text & " name " & ex.fileName_TB.Text)
+                                         ex.BeginInvoke(New Action(Sub() ex.StartButton.PerformClick()))
+                                     End If
+                                 End Sub,
+                                 Sub() Call New _8b_RemoveDatamodel_WF().ShowDialog())
+        Console.WriteLine("EXT " & String.Join(Environment.NewLine, seen))
+        Console.WriteLine(String.Join(", ", IO.Directory.GetFiles(dir)))
+        F.OnUi(Sub()
+                   Dim wb = F.App.Workbooks.Open(IO.Path.Combine(dir, "Src_Extracted.xlsx"))
+                   For Each ws As Excel.Worksheet In wb.Worksheets
+                       Console.WriteLine(ws.Name & " pivots " & ws.PivotTables.Count)
+                       Console.WriteLine(Dump(ws))
+                   Next
+                   wb.Close(False)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DebugExtract()
+        F.OnUi(Sub()
+                   Dim pt = NewPivot(False, {"Region"}, {"Year"})
+                   Dim ws = DirectCast(pt.Parent, Excel.Worksheet)
+                   ws.Range("F2").Formula = "=B5*2"
+                   ws.Range("F1").Formula = "=INDIRECT(""B5"")"
+                   Console.WriteLine("F1 " & ws.Range("F1").Value2 & " F2 " & ws.Range("F2").Value2 & " B5 " & ws.Range("B5").Value2)
+                   Dim ok As Boolean
+                   ws.Copy(After:=ws)
+                   Dim c As Excel.Worksheet = F.App.ActiveSheet
+                   Console.WriteLine("copy " & c.Name & " " & c.Range("A5").Value2 & " pv " & c.PivotTables.Count)
+                   Z04_Functions_Specific.RemoveFiltersAndHardcode(c, False)
+                   Console.WriteLine("after " & c.Name & " " & c.Range("A5").Value2 & " pv " & c.PivotTables.Count)
+                   Dim nb2 = F.App.Workbooks.Add()
+                   c.Move(Before:=nb2.Worksheets(1))
+                   c = nb2.Worksheets(1)
+                   Console.WriteLine("moved " & c.Name & " " & c.Range("A5").Value2 & " pv " & c.PivotTables.Count)
+                   Dim nb = Z04_Functions_Specific.ExtractSheetsToNewWorkbook(ws.Parent, New List(Of Excel.Worksheet) From {ws}, ok)
+                   Console.WriteLine("ok " & ok & " sheets " & nb.Worksheets.Count)
+                   For Each s As Excel.Worksheet In nb.Worksheets
+                       Console.WriteLine(s.Name)
+                       Console.WriteLine(Dump(s))
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DebugInd()
+        F.OnUi(Sub()
+                   Dim ws = F.NewSheet({Nothing, 30}, {"=B1*2", "=INDIRECT(""B1"")"})
+                   Console.WriteLine("IND A2 " & CStr(ws.Range("A2").Value2) & " B2 " & CStr(ws.Range("B2").Value2) & " ev " & CStr(F.App.Evaluate("INDIRECT(""B1"")").Value2))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExploreCubeValues()
+        F.OnUi(Sub()
+                   Dim ws = F.NewSheet({"=CUBEMEMBER(""ThisWorkbookDataModel"",""[Range].[Region].&[East]"")", "=1+1"})
+                   ws.Range("A1:B1").Select()
+               End Sub)
+        Dim seen = F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"), Sub() Z09_Functions_New.ConvertCubeFormulaToValuesinSelection())
+        Console.WriteLine("CUBE " & String.Join(Environment.NewLine, seen))
         Console.WriteLine(F.OnUi(Function() Dump(F.App.ActiveSheet)))
-        F.OnUi(Sub() F.Ribbon.convertPivotCTRL.CloseButton.PerformClick())
-        F.OnUi(Sub() F.Window.Hide())
     End Sub
 End Class
