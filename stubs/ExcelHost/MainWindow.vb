@@ -179,6 +179,21 @@ Public Class MainWindow
         ShowSelection()
     End Sub
 
+    ''' <summary>
+    ''' Excel's window is no form an add-in can close: only the window's own close command (its
+    ''' close box, Alt+F4) closes it, not code that closes the open forms.
+    ''' </summary>
+    Private _closeCommand As Boolean
+    Protected Overrides Sub WndProc(ByRef m As Message)
+        If m.Msg = &H112 AndAlso (m.WParam.ToInt64() And &HFFF0) = &HF060 Then _closeCommand = True
+        MyBase.WndProc(m)
+    End Sub
+    Protected Overrides Sub OnFormClosing(e As FormClosingEventArgs)
+        If e.CloseReason = CloseReason.UserClosing AndAlso Not _closeCommand Then e.Cancel = True
+        _closeCommand = False
+        MyBase.OnFormClosing(e)
+    End Sub
+
     Private Sub ShowSelection()
         Dim sel = TryCast(_host.Application.Selection, Excel.Range)
         If sel Is Nothing OrElse sel.Worksheet IsNot Sheet Then Return
