@@ -48,7 +48,15 @@ Public Class MainWindow
         AddHandler host.Application.SheetActivate, Sub(sh) BeginInvokeIfReady(AddressOf RefreshAll)
         AddHandler host.Application.SheetSelectionChange, Sub(sh, t) BeginInvokeIfReady(AddressOf ShowSelection)
         AddHandler host.Application.WindowActivate, Sub(wb, wn) BeginInvokeIfReady(AddressOf RefreshAll)
-        If host.Factory.TaskPanes IsNot Nothing Then AddHandler host.Factory.TaskPanes.Changed, Sub(s, e) DockPanes()
+        ' Docking a pane rebinds the grid, which moves its current cell: that is no selection by the user.
+        If host.Factory.TaskPanes IsNot Nothing Then AddHandler host.Factory.TaskPanes.Changed, Sub(s, e)
+                                                                                                  _syncing = True
+                                                                                                  Try
+                                                                                                      DockPanes()
+                                                                                                  Finally
+                                                                                                      _syncing = False
+                                                                                                  End Try
+                                                                                              End Sub
         AddHandler HandleCreated, Sub(s, e) host.Application.Hwnd = CInt(Handle)
         RefreshAll()
     End Sub
@@ -179,6 +187,21 @@ Public Class MainWindow
             _syncing = False
         End Try
         ShowSelection()
+    End Sub
+
+    ''' <summary>
+    ''' Excel's window is no form an add-in can close: only the window's own close command (its
+    ''' close box, Alt+F4) closes it, not code that closes the open forms.
+    ''' </summary>
+    Private _closeCommand As Boolean
+    Protected Overrides Sub WndProc(ByRef m As Message)
+        If m.Msg = &H112 AndAlso (m.WParam.ToInt64() And &HFFF0) = &HF060 Then _closeCommand = True
+        MyBase.WndProc(m)
+    End Sub
+    Protected Overrides Sub OnFormClosing(e As FormClosingEventArgs)
+        If e.CloseReason = CloseReason.UserClosing AndAlso Not _closeCommand Then e.Cancel = True
+        _closeCommand = False
+        MyBase.OnFormClosing(e)
     End Sub
 
     Private Sub ShowSelection()
