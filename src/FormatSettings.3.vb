@@ -68,7 +68,7 @@ Partial Public Class FormatSettings
             ShowWarningBox(String.Format("You cannot modify the properties of the 'Default' profile.{0}" &
                                          "Please activate a different profile under 'User Profiles'.",
                                          TwoLines()),
-                           "Default Profile", Me.Owner)
+                           "Default Profile", Me.Handle)
 
             Exit Sub
 
@@ -146,11 +146,11 @@ Partial Public Class FormatSettings
         PopCustomFormat()
         ' The profile's stored entry is set from the edited list before SaveJsonFormats runs.
         Globals.ThisAddIn.UserProfiles(Globals.ThisAddIn.activeProfileName).CustomFormatData = Globals.ThisAddIn.activeProfileCustomFormats
-        ' Renaming happens after the values are written, so the entry and both lists carry the
-        ' saveAsCB text at save time.
+        ' Renaming happens after the values are written, so the entry (without the "3: " list
+        ' number) and both lists carry the saveAsCB text at save time.
         RenameCustomFormat(saveAsCB.SelectedIndex)
         SaveJsonFormats()
-        ShowCompletedMessageBox("Completed! The format properties have been applied to '" & saveAsCB.Text & "' within the active profile '" & Globals.ThisAddIn.activeProfileName & "'.", "Formats Saved", Me.Owner)
+        ShowCompletedMessageBox("Completed! The format properties have been applied to '" & saveAsCB.Text & "' within the active profile '" & Globals.ThisAddIn.activeProfileName & "'.", "Formats Saved", Me.Handle)
 
     End Sub
     ''' <summary>
@@ -164,7 +164,7 @@ Partial Public Class FormatSettings
         ' from the stored entry in the middle of a save.
         isloaded = False
 
-        Globals.ThisAddIn.activeProfileCustomFormats(selind).customFormatName = saveAsCB.Text
+        Globals.ThisAddIn.activeProfileCustomFormats(selind).customFormatName = System.Text.RegularExpressions.Regex.Replace(saveAsCB.Text, "^\d+: ", "")
         ' RemoveAt followed by Insert at the same index replaces the item's text in place. selind
         ' must be a valid index in both this list and activeProfileCustomFormats, because the two
         ' are kept index-aligned.

@@ -18,7 +18,7 @@ Partial Public Class FormatSettings
             userInput = CStr(appInput)
             Return userInput
         Else
-            ShowWarningBox($"A maximum of {maxLength} characters is allowed.", "Invalid Input", Me.Owner)
+            ShowWarningBox($"A maximum of {maxLength} characters is allowed.", "Invalid Input", Me.Handle)
             Return userInput
         End If
     End Function
@@ -103,7 +103,7 @@ Partial Public Class FormatSettings
                 RowHeightNSNB.Value = firstNSTarget.entirerow.rowheight
                 ColWidthNSNB.Value = firstNSTarget.entirecolumn.columnwidth
 
-                ShowCompletedMessageBox($"Completed! A new range has been added and you can now customize the formats.{TwoLines()}Do not forget to click 'Save'.{TwoLines()}Note: Formats will be applied in the order of the ranges.", "Completed", Me.Owner)
+                ShowCompletedMessageBox($"Completed! A new range has been added and you can now customize the formats.{TwoLines()}Do not forget to click 'Save'.{TwoLines()}Note: Formats will be applied in the order of the ranges.", "Completed", Me.Handle)
             End If
         Catch ex As Exception
         End Try
@@ -132,7 +132,7 @@ Partial Public Class FormatSettings
                 selIndxPriorNS = newIndCol
                 NewSheetCB.SelectedIndex = newIndCol
             End If
-            ShowCompletedMessageBox($"Completed! The selected range has been removed.{TwoLines()}Do not forget to click 'Save'.", "Completed", Me.Owner)
+            ShowCompletedMessageBox($"Completed! The selected range has been removed.{TwoLines()}Do not forget to click 'Save'.", "Completed", Me.Handle)
         Catch ex As Exception
         End Try
 
