@@ -156,7 +156,7 @@ Partial Public Class FormatSettings
         ncf.OtherSettings.rowHeight = RowHeightNSNB.Value
         ncf.OtherSettings.colwidth = ColWidthNSNB.Value
 
-        If NewSheetCB.SelectedIndex = 0 Then newNS.sheetSettings.gridLines = GridlinesNSYes.Checked
+        If selIndxPriorNS = 0 Then newNS.sheetSettings.gridLines = GridlinesNSYes.Checked
     End Sub
     Private Sub NewSheetCB_SelectedIndexChanged(sender As Object, e As EventArgs) Handles NewSheetCB.SelectedIndexChanged
         ' Order matters: PopulateNewSheetCB compares against the old selIndxPriorNS to save the

@@ -116,8 +116,6 @@ Partial Public Class FormatSettings
             If NewSheetCB.SelectedIndex <> 0 Then
                 Dim rind = NewSheetCB.SelectedIndex
                 Dim remind = newNS.sheetSettings.cf(rind)
-                newNS.sheetSettings.cf.RemoveAt(rind)
-                NewSheetCB.Items.RemoveAt(rind)
 
                 ' Selection moves to the previous range; removing index 3 selects 2. Landing on 0
                 ' disables Button6, because that entry cannot be removed.
@@ -131,6 +129,10 @@ Partial Public Class FormatSettings
                 ' selection change is raised.
                 selIndxPriorNS = newIndCol
                 NewSheetCB.SelectedIndex = newIndCol
+                ' Removed once no longer selected: removing the selected item would raise the selection
+                ' change (under Mono) with index -1.
+                newNS.sheetSettings.cf.RemoveAt(rind)
+                NewSheetCB.Items.RemoveAt(rind)
             End If
             ShowCompletedMessageBox($"Completed! The selected range has been removed.{TwoLines()}Do not forget to click 'Save'.", "Completed", Me.Handle)
         Catch ex As Exception

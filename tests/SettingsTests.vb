@@ -277,7 +277,7 @@ Public Class SettingsTests
             CopyDefaultAs(form, "Mine")
             F.WithDialogs(Answer("Sheet1!C:C"), Sub()
                                                     form.TabControl1.SelectedIndex = 3
-                                                    form.GridlinesNSYes.Checked = False
+                                                    form.GridlinesNSYes.Checked = True
                                                     form.Button5.PerformClick()
                                                     form.ColWidthNSNB.Value = 20
                                                     form.ColWidthChkNS.Checked = True
@@ -286,11 +286,11 @@ Public Class SettingsTests
             F.OnUi(Sub()
                        Dim ns = F.AddIn.UserProfiles("Mine").CustomOtherSetting.sheetSettings
                        Assert.Equal({"Entire sheet", "A:A", "C:C"}, ns.cf.Select(Function(c) c.customFormatName).ToArray())
-                       Assert.False(ns.gridLines)
+                       Assert.True(ns.gridLines)
                        AddNewSheet()
                        Dim ws = DirectCast(F.App.ActiveSheet, Excel.Worksheet)
                        Assert.Equal(20.0, CDbl(ws.Range("C1").ColumnWidth), 1)
-                       Assert.False(F.App.ActiveWindow.DisplayGridlines)
+                       Assert.True(F.App.ActiveWindow.DisplayGridlines)
                    End Sub)
             ' Remove takes the selected range out again.
             F.WithDialogs(Answer(""), Sub()
