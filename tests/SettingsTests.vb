@@ -344,14 +344,16 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub GuidanceLinksGoToTheUrlOpenerAndTheUpdateCheckReportsItsError()
-        Dim seen = F.WithDialogs(Sub(d)
-                                     Dim g = TryCast(d, Guidance_WF)
-                                     If g Is Nothing Then AddInFixture.ClickButton(d, "OK") : Return
-                                     g.HomeButton.PerformClick()
-                                     g.UpdateButton.PerformClick()
-                                     g.cancel_Button.PerformClick()
-                                 End Sub, Sub() F.Ribbon.guidanceButton.PerformClick())
-        ' Mono 6.8's Process.Start finds xdg-open but does not run it for a URL: it throws, and the
+        Dim seen As New List(Of String)
+        F.WithDialogs(Sub(d)
+                          Dim g = DirectCast(d, Guidance_WF)
+                          seen = F.WithDialogs(Answer(""), Sub()
+                                                               g.HomeButton.PerformClick()
+                                                               g.UpdateButton.PerformClick()
+                                                           End Sub)
+                          g.cancel_Button.PerformClick()
+                      End Sub, Sub() F.Ribbon.guidanceButton.PerformClick())
+        ' Mono 6.8's Process.Start finds xdg-open but never runs it for a URL: it throws, and the
         ' link's own handler reports that the link could not be opened.
         Assert.Contains(seen, Function(t) t.Contains("Unable to access link."))
         Assert.Contains(seen, Function(t) t.Contains("Error"))
@@ -360,21 +362,18 @@ Public Class SettingsTests
     <Fact>
     Public Sub LicenseFormShowsNoLicenceAndTheNewKeyIsRefused()
         Dim fields As String = Nothing
-        Dim seen = F.WithDialogs(Sub(d)
-                                     If TypeOf d Is LicenseForm Then
-                                         Dim lf = DirectCast(d, LicenseForm)
-                                         fields = String.Concat(FindAll(Of TextBox)(lf).Select(Function(t) t.Text))
-                                         lf.StartButton.PerformClick()
-                                         lf.Close()
-                                     ElseIf TypeOf d Is ZZ_License_NewKey Then
-                                         Dim nk = DirectCast(d, ZZ_License_NewKey)
-                                         nk.textBoxKey.Text = "ABCD-1234"
-                                         nk.StartButton.PerformClick()
-                                         nk.cancel_Button.PerformClick()
-                                     Else
-                                         AddInFixture.ClickButton(d, "OK")
-                                     End If
-                                 End Sub, Sub() F.Ribbon.licenseButton.PerformClick())
+        Dim seen As New List(Of String)
+        F.WithDialogs(Sub(d)
+                          Dim lf = DirectCast(d, LicenseForm)
+                          fields = String.Concat(FindAll(Of TextBox)(lf).Select(Function(t) t.Text))
+                          F.WithDialogs(Sub(k)
+                                                   Dim nk = DirectCast(k, ZZ_License_NewKey)
+                                                   nk.textBoxKey.Text = "ABCD-1234"
+                                                   seen.AddRange(F.WithDialogs(Answer(""), Sub() nk.StartButton.PerformClick()))
+                                                   nk.cancel_Button.PerformClick()
+                                               End Sub, Sub() lf.StartButton.PerformClick())
+                          lf.Close()
+                      End Sub, Sub() F.Ribbon.licenseButton.PerformClick())
         Assert.Equal("", fields)
         Assert.Contains(seen, Function(t) t.Contains("The license key ""ABCD-1234"" is not valid."))
         F.OnUi(Sub() Assert.False(F.AddIn.validLicense))
