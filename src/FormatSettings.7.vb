@@ -11,7 +11,7 @@ Partial Public Class FormatSettings
             ' The name check ignores case, so 'default' or 'DEFAULT' is blocked too. It exits
             ' before anything in newNS or the profile is changed.
             Z10_Functions_FrontEnd_Messages.ShowWarningBox($"You cannot change the properties of the 'Default' profile.{Z10_Functions_FrontEnd_Messages.TwoLines}Please activate a different user profile through 'Settings' > 'User Profiles'.",
-"Default Profile", Me.Owner)
+"Default Profile", Me.Handle)
             Exit Sub
         End If
 
@@ -66,7 +66,7 @@ Partial Public Class FormatSettings
         SaveJsonFormats()
 
         Z10_Functions_FrontEnd_Messages.ShowCompletedMessageBox("Settings have been saved within the active profile '" & Globals.ThisAddIn.activeProfileName & "'.",
-"Formats Saved", Me.Owner)
+"Formats Saved", Me.Handle)
     End Sub
     ''' <summary>
     ''' Loads cf(SelectedIndex) into the controls. The prior entry must be saved first, because the
@@ -156,7 +156,7 @@ Partial Public Class FormatSettings
         ncf.OtherSettings.rowHeight = RowHeightNSNB.Value
         ncf.OtherSettings.colwidth = ColWidthNSNB.Value
 
-        If NewSheetCB.SelectedIndex = 0 Then newNS.sheetSettings.gridLines = GridlinesNSYes.Checked
+        If selIndxPriorNS = 0 Then newNS.sheetSettings.gridLines = GridlinesNSYes.Checked
     End Sub
     Private Sub NewSheetCB_SelectedIndexChanged(sender As Object, e As EventArgs) Handles NewSheetCB.SelectedIndexChanged
         ' Order matters: PopulateNewSheetCB compares against the old selIndxPriorNS to save the

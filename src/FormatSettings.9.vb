@@ -18,7 +18,7 @@ Partial Public Class FormatSettings
             userInput = CStr(appInput)
             Return userInput
         Else
-            ShowWarningBox($"A maximum of {maxLength} characters is allowed.", "Invalid Input", Me.Owner)
+            ShowWarningBox($"A maximum of {maxLength} characters is allowed.", "Invalid Input", Me.Handle)
             Return userInput
         End If
     End Function
@@ -103,7 +103,7 @@ Partial Public Class FormatSettings
                 RowHeightNSNB.Value = firstNSTarget.entirerow.rowheight
                 ColWidthNSNB.Value = firstNSTarget.entirecolumn.columnwidth
 
-                ShowCompletedMessageBox($"Completed! A new range has been added and you can now customize the formats.{TwoLines()}Do not forget to click 'Save'.{TwoLines()}Note: Formats will be applied in the order of the ranges.", "Completed", Me.Owner)
+                ShowCompletedMessageBox($"Completed! A new range has been added and you can now customize the formats.{TwoLines()}Do not forget to click 'Save'.{TwoLines()}Note: Formats will be applied in the order of the ranges.", "Completed", Me.Handle)
             End If
         Catch ex As Exception
         End Try
@@ -116,8 +116,6 @@ Partial Public Class FormatSettings
             If NewSheetCB.SelectedIndex <> 0 Then
                 Dim rind = NewSheetCB.SelectedIndex
                 Dim remind = newNS.sheetSettings.cf(rind)
-                newNS.sheetSettings.cf.RemoveAt(rind)
-                NewSheetCB.Items.RemoveAt(rind)
 
                 ' Selection moves to the previous range; removing index 3 selects 2. Landing on 0
                 ' disables Button6, because that entry cannot be removed.
@@ -131,8 +129,12 @@ Partial Public Class FormatSettings
                 ' selection change is raised.
                 selIndxPriorNS = newIndCol
                 NewSheetCB.SelectedIndex = newIndCol
+                ' Removed once no longer selected: removing the selected item would raise the selection
+                ' change (under Mono) with index -1.
+                newNS.sheetSettings.cf.RemoveAt(rind)
+                NewSheetCB.Items.RemoveAt(rind)
             End If
-            ShowCompletedMessageBox($"Completed! The selected range has been removed.{TwoLines()}Do not forget to click 'Save'.", "Completed", Me.Owner)
+            ShowCompletedMessageBox($"Completed! The selected range has been removed.{TwoLines()}Do not forget to click 'Save'.", "Completed", Me.Handle)
         Catch ex As Exception
         End Try
 
