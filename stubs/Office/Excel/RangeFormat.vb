@@ -19,6 +19,11 @@ Namespace Microsoft.Office.Interop.Excel
             Next
         End Sub
 
+        ''' <summary>Implements the Find's format test: cell (r, c) has every property set in Application.FindFormat.</summary>
+        Private Sub MatchFindFormat(r As Integer, c As Integer, ByRef matches As Boolean)
+            matches = Application.FindFormat.Matches(_ws, r, c)
+        End Sub
+
         Public ReadOnly Property Font As Font
             Get
                 Return New Font(Me)

@@ -1,0 +1,160 @@
+Imports Project_Sloth
+
+''' <summary>
+''' J50 to J59: the selection, copy and paste, sort, group, compare and tidy panes and forms, each
+''' opened as its ribbon handler opens it (behind the licence check), on a workbook the test builds;
+''' then the rules they rest on.
+''' </summary>
+<Collection("AddIn")>
+Public Class SelectionTests
+    Private ReadOnly F As AddInFixture
+    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+
+    Public Sub New(fixture As AddInFixture)
+        F = fixture
+    End Sub
+
+    Private Function Sel() As String
+        Return DirectCast(F.App.Selection, Excel.Range).Address(0, 0)
+    End Function
+
+    ''' <summary>The cells of the selection, row by row.</summary>
+    Private Function SelCells() As String
+        Return String.Join(",", DirectCast(F.App.Selection, Excel.Range).Cells.Cast(Of Excel.Range).OrderBy(Function(c) c.Row).ThenBy(Function(c) c.Column).Select(Function(c) c.Address(0, 0)))
+    End Function
+
+    ''' <summary>The ribbon's own handler of that name as an EventHandler.</summary>
+    Private Function Handler(name As String) As EventHandler
+        Dim m = GetType(Ribbon1).GetMethod(name, Flags)
+        If m.GetParameters().Length = 0 Then Return Sub(s, e) m.Invoke(F.Ribbon, Nothing)
+        Return CType([Delegate].CreateDelegate(GetType(EventHandler), F.Ribbon, m), EventHandler)
+    End Function
+
+    ''' <summary>Runs a private routine of o (a ribbon routine, or a pane's handler).</summary>
+    Private Shared Function CallPrivate(o As Object, name As String, ParamArray args As Object()) As Object
+        Return o.GetType().GetMethod(name, Flags).Invoke(o, args)
+    End Function
+
+    ''' <summary>A control of a pane or form by its field name.</summary>
+    Private Shared Function Ctl(Of T)(o As Object, name As String) As T
+        Return DirectCast(o.GetType().GetField(name, Flags Or Reflection.BindingFlags.Public).GetValue(o), T)
+    End Function
+
+    ''' <summary>
+    ''' Panes load once shown: the host's window is shown while work runs (dialogs answered with
+    ''' answer, by default OK), then hidden again. The texts of the dialogs seen are returned.
+    ''' </summary>
+    Private Function WithPane(work As Action, Optional answer As Action(Of Form) = Nothing) As List(Of String)
+        F.OnUi(Sub() F.Window.Show())
+        Try
+            Return F.WithDialogs(If(answer, Sub(d) AddInFixture.ClickButton(d, "OK")), work)
+        Finally
+            F.OnUi(Sub() F.Window.Hide())
+        End Try
+    End Function
+
+    ''' <summary>Answers an InputBox with the address given, any other dialog with OK.</summary>
+    Private Shared Function Typing(address As String) As Action(Of Form)
+        Return Sub(d)
+                   Dim box = d.Controls.Find("AnswerBox", True).FirstOrDefault()
+                   If box IsNot Nothing Then
+                       box.Text = address
+                       AddInFixture.ClickButton(d, "OK")
+                   Else
+                       AddInFixture.ClickButton(d, If(AddInFixture.DialogText(d).Contains("Yes"), "Yes", "OK"))
+                   End If
+               End Sub
+    End Function
+
+    Private Sub OpenSuperSelect()
+        F.Ribbon.InitializeAndShowTaskPane(Of SuperSelect)(F.Ribbon.superSelectCTRL, F.Ribbon.superSelectTaskpane, "Super Select", Handler("SuperSelect_RequestClose"), Handler("SuperSelect_VisibleChanged"), True)
+    End Sub
+
+    ' ---- J50 Super Select -------------------------------------------------------------------
+
+    <Fact>
+    Public Sub SuperSelectTextSearchSelectsMatchesOrTheOthers()
+        Dim ws As Excel.Worksheet = Nothing
+        Dim found As New List(Of String)
+        Dim seen = WithPane(Sub()
+                                ws = F.NewSheet({"apple", 1}, {"=""Apple""&1", "pear"}, {"pear", "Apple"})
+                                ws.Range("A1:B3").Select()
+                                OpenSuperSelect()
+                                Dim p = F.Ribbon.superSelectCTRL
+                                Application.DoEvents()
+                                p.searchValueTB.Text = "apple"
+                                p.SelectButton.PerformClick()
+                                found.Add(Sel())
+                                p.MatchCaseCheckBox.Checked = True
+                                p.SelectButton.PerformClick()
+                                found.Add(Sel())
+                                p.MatchCaseCheckBox.Checked = False
+                                p.FormulasCheckBox.Checked = False
+                                p.ExactMatchCheckBox.Checked = True
+                                p.RadioButton2.Checked = True
+                                p.SelectButton.PerformClick()
+                                found.Add(Sel())
+                                p.CloseButton.PerformClick()
+                            End Sub)
+        Assert.Equal({"A1:A2,B3", "A1", "A2:A3,B1:B2"}, found)
+        Assert.Contains(seen, Function(t) t.Contains("3 cells have been found"))
+        Assert.Null(F.Ribbon.superSelectCTRL)
+    End Sub
+
+    <Fact>
+    Public Sub SuperSelectOtherSearchByEveryNthRowHeightOutlineAndColours()
+        Dim found As New List(Of String)
+        Dim seen = WithPane(Sub()
+                     Dim ws = F.NewSheet({1, 2, 3}, {4, 5, 6}, {7, 8, 9}, {10, 11, 12}, {13, 14, 15})
+                     ws.Range("B2").Interior.Color = RGB(255, 0, 0)
+                     ws.Range("C4").Interior.Color = RGB(255, 0, 0)
+                     ws.Range("A3").Font.Color = RGB(0, 0, 255)
+                     ws.Range("A5").IndentLevel = 2
+                     ws.Rows(4).RowHeight = 30
+                     ws.Rows("2:3").OutlineLevel = 2
+                     ws.Range("A1:C5").Select()
+                     OpenSuperSelect()
+                     Dim p = F.Ribbon.superSelectCTRL
+                     Application.DoEvents()
+                     For Each b In {p.ExpandOptionsButton, p.everyNButton, p.MiscButton, p.sizeButton, p.outlineButton}
+                         b.PerformClick()
+                     Next
+                     p.RowNChk.Checked = True
+                     p.RowNNB.Value = 2
+                     p.selectOtherButton.PerformClick()
+                     found.Add(SelCells())
+                     p.RowNChk.Checked = False
+                     p.cellColorChk.Checked = True
+                     p.cellColorCB.BackColor = Drawing.Color.FromArgb(255, 0, 0)
+                     p.selectOtherButton.PerformClick()
+                     found.Add(SelCells())
+                     p.cellColorChk.Checked = False
+                     p.FontColorChk.Checked = True
+                     p.fontColorCB.BackColor = Drawing.Color.FromArgb(0, 0, 255)
+                     p.selectOtherButton.PerformClick()
+                     found.Add(SelCells())
+                     p.FontColorChk.Checked = False
+                     p.indentationChk.Checked = True
+                     p.indentationNB.Value = 2
+                     p.selectOtherButton.PerformClick()
+                     found.Add(SelCells())
+                     p.indentationChk.Checked = False
+                     p.rowHeightChk.Checked = True
+                     p.rowHeightNB.Value = 20
+                     p.rowHeightRuleCB.SelectedItem = ">"
+                     p.selectOtherButton.PerformClick()
+                     found.Add(SelCells())
+                     p.rowHeightChk.Checked = False
+                     p.RowOutlineChk.Checked = True
+                     p.rowOutlineRuleCB.SelectedItem = "="
+                     p.rowOutlineCB.SelectedItem = "2"
+                     p.selectOtherButton.PerformClick()
+                     found.Add(SelCells())
+                     p.RadioButton3.Checked = True
+                     p.selectOtherButton.PerformClick()
+                     found.Add(SelCells())
+                     p.CloseButton.PerformClick()
+                 End Sub)
+        Assert.Equal({"A1,B1,C1,A3,B3,C3,A5,B5,C5", "B2,C4", "A3", "A5", "A4,B4,C4", "A2,B2,C2,A3,B3,C3", "A1,B1,C1,A4,B4,C4,A5,B5,C5"}, found)
+    End Sub
+End Class
