@@ -132,14 +132,15 @@ Public Class MainWindow
     Private Sub DockPanes()
         Dim panes = _host.Factory.TaskPanes
         _panes.Controls.Clear()
-        Dim width = 0
+        ' The side panel takes its width before the panes go in, so a pane is sized before it
+        ' loads, as Excel sizes a task pane before showing it.
+        _panes.Width = panes.Where(Function(p) p.Visible).Select(Function(p) Math.Min(p.Width, 450)).DefaultIfEmpty(0).Max()
         For Each p In panes
             If Not p.Visible Then Continue For
+            p.Control.Size = _panes.ClientSize
             p.Control.Dock = DockStyle.Fill
             _panes.Controls.Add(p.Control)
-            width = Math.Max(width, Math.Min(p.Width, 450))
         Next
-        _panes.Width = width
     End Sub
 
     ' ---- grid ----------------------------------------------------------------------------------
