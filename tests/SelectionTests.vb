@@ -157,4 +157,76 @@ Public Class SelectionTests
                  End Sub)
         Assert.Equal({"A1,B1,C1,A3,B3,C3,A5,B5,C5", "B2,C4", "A3", "A5", "A4,B4,C4", "A2,B2,C2,A3,B3,C3", "A1,B1,C1,A4,B4,C4,A5,B5,C5"}, found)
     End Sub
+    ' ---- J51 Modify Selection ----------------------------------------------------------------
+
+    Private Sub OpenModifySelection()
+        F.Ribbon.InitializeAndShowTaskPane(Of ModifySelection)(F.Ribbon.modifySelectCTRL, F.Ribbon.modifySelectTaskpane, "Modify Selection", Handler("ModifySelect_RequestClose"), Handler("ModifySelect_VisibleChanged"), True)
+    End Sub
+
+    ''' <summary>Answers Form1 (enter a number) with n() and OK, any other dialog with OK.</summary>
+    Private Shared Function Number(n As Func(Of Integer)) As Action(Of Form)
+        Return Sub(d)
+                   Dim box = d.Controls.Find("NumericUpDown1", True).SingleOrDefault()
+                   If box IsNot Nothing Then DirectCast(box, NumericUpDown).Value = n()
+                   AddInFixture.ClickButton(d, "OK")
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub ModifySelectionMovesResizesAlignsTransposesAndFollowsTheSelection()
+        Dim steps As New List(Of String)
+        Dim n = 2
+        WithPane(Sub()
+                     Dim ws = F.NewSheet({1})
+                     ws.Range("A1:B2,D5").Select()
+                     OpenModifySelection()
+                     Dim p = F.Ribbon.modifySelectCTRL
+                     Application.DoEvents()
+                     p.moveRowDownButton.PerformClick()
+                     steps.Add(Sel())
+                     p.resizeColAddButton.PerformClick()
+                     steps.Add(Sel())
+                     p.resizeRowCustomButton.PerformClick()
+                     steps.Add(Sel())
+                     n = -1 ' off the sheet: the selection stays
+                     p.moveColCustomButton.PerformClick()
+                     steps.Add(Sel())
+                     p.resizeEntireRowButton.PerformClick()
+                     steps.Add(Sel())
+                     ' The user selects other cells: the pane goes on from them.
+                     ws.Range("B2:C3,E7,A9").Select()
+                     p.keepRowRefsButton.PerformClick()
+                     steps.Add(Sel())
+                     ws.Range("B2:C3,E7").Select()
+                     p.keepColRefsButton.PerformClick()
+                     steps.Add(Sel())
+                     ws.Range("B2:C3,E7").Select()
+                     p.transposeButton.PerformClick()
+                     steps.Add(Sel())
+                     p.CloseButton.PerformClick()
+                 End Sub, Number(Function() n))
+        Assert.Equal({"A2:B3,D6", "A2:C3,D6:E6", "A2:C5,D6:E8", "A2:C5,D6:E8", "2:5,6:8", "B2:C3,B7:C8,B9:C10", "B2:C3,E2:F3", "B2:C3,G5"}, steps)
+        Assert.Null(F.Ribbon.modifySelectCTRL)
+    End Sub
+
+    <Fact>
+    Public Sub ModifySelectionKeepsVisibleHiddenBlankFilledValueOrFormulaCells()
+        Dim steps As New List(Of String)
+        Dim seen = WithPane(Sub()
+                                Dim ws = F.NewSheet({1, Nothing}, {"=A1", 2}, {Nothing, "x"})
+                                ws.Rows(2).Hidden = True
+                                ws.Range("A1:B3").Select()
+                                OpenModifySelection()
+                                Dim p = F.Ribbon.modifySelectCTRL
+                                Application.DoEvents()
+                                For Each b In {p.visibleCellsOnlyButton, p.blanksButton, p.selInitialRNGButton, p.NonVisibleCellsOnlyButton, p.selInitialRNGButton, p.NonBlanksButton, p.FormulasOnlyButton, p.selInitialRNGButton, p.ValuesOnlyButton, p.blanksButton}
+                                    b.PerformClick()
+                                    steps.Add(SelCells())
+                                Next
+                                p.CloseButton.PerformClick()
+                            End Sub)
+        Assert.Equal({"A1,B1,A3,B3", "B1,A3", "A1,B1,A2,B2,A3,B3", "A2,B2", "A1,B1,A2,B2,A3,B3", "A1,A2,B2,B3", "A2", "A1,B1,A2,B2,A3,B3", "A1,B2,B3", "A1,B2,B3"}, steps)
+        ' Blanks of cells that hold no blank: the selection stays and the user is told.
+        Assert.Contains(seen, Function(t) t.Contains("No blank cells found"))
+    End Sub
 End Class
