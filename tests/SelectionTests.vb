@@ -229,4 +229,71 @@ Public Class SelectionTests
         ' Blanks of cells that hold no blank: the selection stays and the user is told.
         Assert.Contains(seen, Function(t) t.Contains("No blank cells found"))
     End Sub
+    ' ---- J52 Copy & Paste ---------------------------------------------------------------------
+
+    Private Sub OpenCopyPaste()
+        F.Ribbon.InitializeAndShowTaskPane(Of CopyPaste)(F.Ribbon.copyPasteCTRL, F.Ribbon.copyPasteTaskpane, "Copy && Paste", Handler("copyPaste_RequestClose"), Handler("copyPaste_VisibleChanged"), True)
+    End Sub
+
+    ''' <summary>The formulas (or constants) of a block, rows by "|", cells by ",".</summary>
+    Private Shared Function Formulas(r As Excel.Range) As String
+        Return String.Join("|", r.Rows.Cast(Of Excel.Range).Select(Function(row) String.Join(",", row.Cells.Cast(Of Excel.Range).Select(Function(c) CStr(c.Formula)))))
+    End Function
+
+    <Fact>
+    Public Sub CopyPasteTilesValuesWhenTheTargetIsAMultipleOfTheSource()
+        Dim ws As Excel.Worksheet = Nothing
+        Dim seen = WithPane(Sub()
+                                ws = F.NewSheet({1, "=A1*2"})
+                                ws.Range("A1:B1").Select()
+                                OpenCopyPaste()
+                                Dim p = F.Ribbon.copyPasteCTRL
+                                Application.DoEvents()
+                                p.valuesChk.Checked = True
+                                ws.Range("D1:G2").Select()
+                                p.PasteButton.PerformClick()
+                                ' Three columns are no multiple of two: one block at the top left.
+                                ws.Range("D4:F4").Select()
+                                p.PasteButton.PerformClick()
+                                p.CloseButton.PerformClick()
+                            End Sub)
+        Assert.Equal("1,2,1,2|1,2,1,2", Formulas(ws.Range("D1:G2")))
+        Assert.Equal("1,2,", Formulas(ws.Range("D4:F4")))
+        Assert.Equal("D4:F4", Sel())
+        Assert.Contains(seen, Function(t) t.Contains("The contents have been pasted"))
+        Assert.Null(F.Ribbon.copyPasteCTRL)
+    End Sub
+
+    <Fact>
+    Public Sub CopyPastePastesFormulasTransposedLinksConstantFormulasAndCuts()
+        Dim ws As Excel.Worksheet = Nothing
+        WithPane(Sub()
+                     ws = F.NewSheet({1, "=A1*2"}, {3, "=A2*2"})
+                     ws.Range("A1:B2").Select()
+                     OpenCopyPaste()
+                     Dim p = F.Ribbon.copyPasteCTRL
+                     Application.DoEvents()
+                     ' Formulas (the default) move their references; transposed.
+                     p.transposeChk.Checked = True
+                     ws.Range("D1").Select()
+                     p.PasteButton.PerformClick()
+                     p.transposeChk.Checked = False
+                     p.linksChk.Checked = True
+                     ws.Range("D4").Select()
+                     p.PasteButton.PerformClick()
+                     p.formulasConstantChk.Checked = True
+                     ws.Range("D7").Select()
+                     p.PasteButton.PerformClick()
+                     p.cutChk.Checked = True
+                     ws.Range("G1").Select()
+                     p.PasteButton.PerformClick()
+                     p.CloseButton.PerformClick()
+                 End Sub)
+        Assert.Equal("1,3|=D1*2,=E1*2", Formulas(ws.Range("D1:E2")))
+        ' The cut moved A1:B2 to G1:H2: the links and formulas that point there follow, as in Excel.
+        Assert.Equal("=G1,=H1|=G2,=H2", Formulas(ws.Range("D4:E5")))
+        Assert.Equal("1,=G1*2|3,=G2*2", Formulas(ws.Range("D7:E8")))
+        Assert.Equal("1,=G1*2|3,=G2*2", Formulas(ws.Range("G1:H2")))
+        Assert.Equal(",|,", Formulas(ws.Range("A1:B2")))
+    End Sub
 End Class

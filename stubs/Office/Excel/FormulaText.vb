@@ -213,21 +213,40 @@ Namespace Microsoft.Office.Interop.Excel
         ''' <summary>A formula copied by (dr, dc): its relative references move along; off the sheet they become #REF!.</summary>
         Friend Function Shift(formula As String, dr As Integer, dc As Integer) As String
             If (dr = 0 AndAlso dc = 0) OrElse Not formula.StartsWith("=") Then Return formula
+            Return MapRefs(formula, False, 1, 1, Function(x) ShiftRef(x, dr, dc))
+        End Function
+
+        ''' <summary>One reference of a formula moved by (dr, dc): its relative parts move along.</summary>
+        Private Function ShiftRef(x As CellRef, dr As Integer, dc As Integer) As String
+            If x.Kind <> 2 Then
+                If Not x.AbsR1 Then x.R1 += dr
+                If Not x.AbsR2 Then x.R2 += dr
+            End If
+            If x.Kind <> 1 Then
+                If Not x.AbsC1 Then x.C1 += dc
+                If Not x.AbsC2 Then x.C2 += dc
+            End If
+            If (x.Kind <> 2 AndAlso (Math.Min(x.R1, x.R2) < 1 OrElse Math.Max(x.R1, x.R2) > RangeAddress.MaxRows)) OrElse
+               (x.Kind <> 1 AndAlso (Math.Min(x.C1, x.C2) < 1 OrElse Math.Max(x.C1, x.C2) > RangeAddress.MaxColumns)) Then
+                Return x.Prefix & "#REF!"
+            End If
+            Return WriteA1(x)
+        End Function
+
+        ''' <summary>
+        ''' A formula carried from cell (rs, cs) to (rt, ct) by a transposing paste: a wholly relative
+        ''' cell reference points to the transposed cell (its row and column offsets swap), as in
+        ''' Excel; other references move as in Shift.
+        ''' </summary>
+        Friend Function TransposeShift(formula As String, rs As Integer, cs As Integer, rt As Integer, ct As Integer) As String
+            If Not formula.StartsWith("=") Then Return formula
             Return MapRefs(formula, False, 1, 1,
                            Function(x)
-                               If x.Kind <> 2 Then
-                                   If Not x.AbsR1 Then x.R1 += dr
-                                   If Not x.AbsR2 Then x.R2 += dr
-                               End If
-                               If x.Kind <> 1 Then
-                                   If Not x.AbsC1 Then x.C1 += dc
-                                   If Not x.AbsC2 Then x.C2 += dc
-                               End If
-                               If (x.Kind <> 2 AndAlso (Math.Min(x.R1, x.R2) < 1 OrElse Math.Max(x.R1, x.R2) > RangeAddress.MaxRows)) OrElse
-                                  (x.Kind <> 1 AndAlso (Math.Min(x.C1, x.C2) < 1 OrElse Math.Max(x.C1, x.C2) > RangeAddress.MaxColumns)) Then
-                                   Return x.Prefix & "#REF!"
-                               End If
-                               Return WriteA1(x)
+                               If x.Kind <> 0 OrElse x.AbsR1 OrElse x.AbsR2 OrElse x.AbsC1 OrElse x.AbsC2 Then Return ShiftRef(x, rt - rs, ct - cs)
+                               Dim r1 = x.R1, r2 = x.R2
+                               x.R1 = rt + x.C1 - cs : x.R2 = rt + x.C2 - cs
+                               x.C1 = ct + r1 - rs : x.C2 = ct + r2 - rs
+                               Return ShiftRef(x, 0, 0)
                            End Function)
         End Function
 

@@ -394,7 +394,7 @@ Namespace Microsoft.Office.Interop.Excel
                             If formats Then XLCell(r, c).Style = snap.Styles.Cell(i + 1, j + 1).Style
                             If Not contents Then Continue For
                             Dim content As Object = v
-                            If f IsNot Nothing AndAlso paste <> XlPasteType.xlPasteValues Then content = FormulaText.Shift(f, r - s.Row1 - i, c - s.Col1 - j)
+                            If f IsNot Nothing AndAlso paste <> XlPasteType.xlPasteValues Then content = If(transpose, FormulaText.TransposeShift(f, s.Row1 + i, s.Col1 + j, r, c), FormulaText.Shift(f, r - s.Row1 - i, c - s.Col1 - j))
                             If op <> XlPasteSpecialOperation.xlPasteSpecialOperationNone Then content = Combine(r, c, op, content)
                             If content IsNot Nothing Then PutContent(r, c, content)
                         Next
