@@ -53,19 +53,6 @@ Public Class SelectionTests
         End Try
     End Function
 
-    ''' <summary>Answers an InputBox with the address given, any other dialog with OK.</summary>
-    Private Shared Function Typing(address As String) As Action(Of Form)
-        Return Sub(d)
-                   Dim box = d.Controls.Find("AnswerBox", True).FirstOrDefault()
-                   If box IsNot Nothing Then
-                       box.Text = address
-                       AddInFixture.ClickButton(d, "OK")
-                   Else
-                       AddInFixture.ClickButton(d, If(AddInFixture.DialogText(d).Contains("Yes"), "Yes", "OK"))
-                   End If
-               End Sub
-    End Function
-
     Private Sub OpenSuperSelect()
         F.Ribbon.InitializeAndShowTaskPane(Of SuperSelect)(F.Ribbon.superSelectCTRL, F.Ribbon.superSelectTaskpane, "Super Select", Handler("SuperSelect_RequestClose"), Handler("SuperSelect_VisibleChanged"), True)
     End Sub
@@ -295,5 +282,58 @@ Public Class SelectionTests
         Assert.Equal("1,=G1*2|3,=G2*2", Formulas(ws.Range("D7:E8")))
         Assert.Equal("1,=G1*2|3,=G2*2", Formulas(ws.Range("G1:H2")))
         Assert.Equal(",|,", Formulas(ws.Range("A1:B2")))
+    End Sub
+    ' ---- J53 Sort rows, J54 Sort columns -----------------------------------------------------
+
+    ''' <summary>Answers each InputBox with the next address of the queue, any other dialog with OK.</summary>
+    Private Shared Function Typing(ParamArray addresses As String()) As Action(Of Form)
+        Dim queue As New Queue(Of String)(addresses)
+        Return Sub(d)
+                   Dim box = TryCast(d, Excel.InputBoxDialog)
+                   If box IsNot Nothing Then box.AnswerBox.Text = queue.Dequeue()
+                   AddInFixture.ClickButton(d, "OK")
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub SortRowsSortsEachSubrangeByOneColumnPlainOrAbsolute()
+        Dim ws As Excel.Worksheet = Nothing
+        Dim plain = "", absolute = ""
+        Dim seen = WithPane(Sub()
+                                ws = F.NewSheet({1, 5}, {2, -9}, {3, "=3+4"}, {}, {4, 1}, {5, 2})
+                                ws.Range("A1").Select()
+                                CallPrivate(F.Ribbon, "OpenSortRowTaskpane")
+                                Dim p = F.Ribbon.SortRowsCTRL
+                                Application.DoEvents()
+                                plain = String.Join(";", p.ListView1.Items.Cast(Of ListViewItem).Select(Function(it) it.Text & "/" & it.SubItems(1).Text))
+                                p.StartSortingButton.PerformClick()
+                                plain &= " " & Formulas(ws.Range("A1:B6"))
+                                p.ComboBox1.SelectedIndex = 2
+                                p.StartSortingButton.PerformClick()
+                                absolute = Formulas(ws.Range("A1:B6"))
+                                p.CloseButton.PerformClick()
+                            End Sub, Typing("Sheet1!A1:B3,A5:B6", "Sheet1!B1"))
+        Assert.Equal("A1:B3/Column B;A5:B6/Column B 3,=3+4|1,5|2,-9|,|5,2|4,1", plain)
+        ' By size: -9 first; the cells are restored from their ABS wrappers.
+        Assert.Equal("2,-9|3,=3+4|1,5|,|5,2|4,1", absolute)
+        Assert.Contains(seen, Function(t) t.Contains("2 subranges have been sorted"))
+        Assert.Null(F.Ribbon.SortRowsCTRL)
+    End Sub
+
+    <Fact>
+    Public Sub SortColumnsSortsEachSubrangeByOneRow()
+        Dim ws As Excel.Worksheet = Nothing
+        WithPane(Sub()
+                     ws = F.NewSheet({1, 2, 3, Nothing, 4, 5}, {5, -9, 7, Nothing, 1, 2})
+                     ws.Range("A1").Select()
+                     CallPrivate(F.Ribbon, "OpenSortColTaskpane")
+                     Dim p = F.Ribbon.SortColumnsCTRL
+                     Application.DoEvents()
+                     p.ComboBox1.SelectedIndex = 1
+                     p.StartSortingButton.PerformClick()
+                     p.CloseButton.PerformClick()
+                 End Sub, Typing("Sheet1!A1:C2,E1:F2", "Sheet1!A2"))
+        Assert.Equal("2,1,3,,4,5|-9,5,7,,1,2", Formulas(ws.Range("A1:F2")))
+        Assert.Null(F.Ribbon.SortColumnsCTRL)
     End Sub
 End Class
