@@ -336,4 +336,26 @@ Public Class SelectionTests
         Assert.Equal("2,1,3,,4,5|-9,5,7,,1,2", Formulas(ws.Range("A1:F2")))
         Assert.Null(F.Ribbon.SortColumnsCTRL)
     End Sub
+    ' ---- J55 Group similar data --------------------------------------------------------------
+
+    <Fact>
+    Public Sub GroupDataAddsSummarizingRowsAndOutlinesEachGroup()
+        Dim ws As Excel.Worksheet = Nothing
+        Dim seen = WithPane(Sub()
+                                ws = F.NewSheet({"Assets", "Current", "Cash"}, {"Assets", "Current", "Bank"}, {"Assets", "Fixed", "PPE"}, {"Liab", "Current", "Loans"})
+                                ws.Range("A1").Select()
+                                ' Fewer than four cells: refused before a pane is built.
+                                CallPrivate(F.Ribbon, "OpenToMappingPane")
+                                Assert.Null(F.Ribbon.AddSimilarItemsCTRL)
+                                CallPrivate(F.Ribbon, "OpenToMappingPane")
+                                F.Ribbon.AddSimilarItemsCTRL.StartButton.PerformClick()
+                            End Sub, Typing("Sheet1!A1:A3", "Sheet1!A1:C4"))
+        Assert.Equal("Assets,,|,Current,|Assets,Current,Cash|Assets,Current,Bank|,Fixed,|Assets,Fixed,PPE|Liab,,|,Current,|Liab,Current,Loans",
+                     Formulas(ws.Range("A1:C9")))
+        Assert.Equal({1, 2, 3, 3, 2, 3, 1, 2, 3}, Enumerable.Range(1, 9).Select(Function(r) CInt(ws.Rows(r).OutlineLevel)))
+        Assert.Equal("A1:C9", Sel())
+        Assert.Contains(seen, Function(t) t.Contains("at least 4 cells"))
+        Assert.Contains(seen, Function(t) t.Contains("5 summarizing rows have been added"))
+        Assert.Null(F.Ribbon.AddSimilarItemsCTRL)
+    End Sub
 End Class

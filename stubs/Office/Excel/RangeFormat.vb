@@ -208,6 +208,22 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
+        ''' <summary>Groups whole rows or columns: each goes one outline level deeper (at most eight), as Excel.</summary>
+        Public Function Group() As Object
+            For Each a In AreaList
+                If ColumnWise Then
+                    For Each c In _ws.ColumnsIn(a.Col1, a.Col2)
+                        c.OutlineLevel = Math.Min(c.OutlineLevel + 1, 7)
+                    Next
+                Else
+                    For Each r In _ws.RowsIn(a.Row1, a.Row2)
+                        r.OutlineLevel = Math.Min(r.OutlineLevel + 1, 7)
+                    Next
+                End If
+            Next
+            Return True
+        End Function
+
         ''' <summary>Fits rows (a Rows collection or whole rows) to their content, else columns to the content of the range's rows.</summary>
         Public Function AutoFit() As Object
             For Each a In AreaList
