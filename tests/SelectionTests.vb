@@ -46,10 +46,12 @@ Public Class SelectionTests
     ''' </summary>
     Private Function WithPane(work As Action, Optional answer As Action(Of Form) = Nothing) As List(Of String)
         F.OnUi(Sub() F.Window.Show())
+        Dim before = F.OnUi(Function() Application.OpenForms.Count)
         Try
             Return F.WithDialogs(If(answer, Sub(d) AddInFixture.ClickButton(d, "OK")), work)
         Finally
             F.OnUi(Sub() F.Window.Hide())
+            Assert.Equal("", F.OnUi(Function() String.Join(",", Application.OpenForms.Cast(Of Form).Skip(before).Select(Function(x) x.GetType().Name & ":" & x.IsDisposed))))
         End Try
     End Function
 
@@ -357,5 +359,47 @@ Public Class SelectionTests
         Assert.Contains(seen, Function(t) t.Contains("at least 4 cells"))
         Assert.Contains(seen, Function(t) t.Contains("5 summarizing rows have been added"))
         Assert.Null(F.Ribbon.AddSimilarItemsCTRL)
+    End Sub
+    ' ---- J56 Compare columns -----------------------------------------------------------------
+
+    ''' <summary>Lets the UI thread run for a while (timers tick).</summary>
+    Private Shared Sub Pump(ms As Integer)
+        Dim until = Date.Now.AddMilliseconds(ms)
+        While Date.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    <Fact>
+    Public Sub CompareColumnsListsSelectsAndInsertsTheMissingItems()
+        Dim ws As Excel.Worksheet = Nothing
+        Dim listed = "", selected = "", after = ""
+        Dim seen = WithPane(Sub()
+                                ws = F.NewSheet({"Rev", Nothing, "Rev"}, {"COGS", Nothing, "Opex"}, {"Opex", Nothing, "Other"}, {"Tax"})
+                                ws.Range("A1").Select()
+                                F.Ribbon.CompareColsButton.PerformClick()
+                                Dim p = F.Ribbon.CompareColsCTRL
+                                Application.DoEvents()
+                                Dim items = p.ListView1.Items.Cast(Of ListViewItem)
+                                listed = String.Join(";", items.Select(Function(it) String.Join("/", it.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))))
+                                For Each it In items
+                                    it.Selected = True
+                                Next
+                                Pump(200)
+                                selected = SelCells()
+                                p.InsertButton.PerformClick()
+                                after = CStr(p.ListView1.Items.Count)
+                                p.CloseButton.PerformClick()
+                            End Sub, Typing("Sheet1!A1:A4", "Sheet1!C1:C3"))
+        Assert.Equal("COGS/A2/Column B;Tax/A4/Column B;Other/C3/Column A", listed)
+        Assert.Equal("A2,C3,A4", selected)
+        ' Each goes in below the nearest item above it that the other column holds; the rows
+        ' inserted for column B moved column A's range too.
+        Assert.Equal("Rev,,COGS,,Opex,Tax,Other", String.Join(",", ws.Range("A1:A7").Cells.Cast(Of Excel.Range).Select(Function(c) CStr(c.Value2))))
+        Assert.Equal("Rev,COGS,Opex,Tax,Other,,", String.Join(",", ws.Range("C1:C7").Cells.Cast(Of Excel.Range).Select(Function(c) CStr(c.Value2))))
+        Assert.Equal("0", after)
+        Assert.Contains(seen, Function(t) t.Contains("3 items have been inserted"))
+        Assert.Null(F.Ribbon.CompareColsCTRL)
     End Sub
 End Class

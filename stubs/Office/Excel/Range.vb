@@ -22,6 +22,7 @@ Namespace Microsoft.Office.Interop.Excel
             _ws = ws
             AreaList = areas
             Me.Mode = mode
+            ws?.Hold(Me)
         End Sub
 
         Friend Sub New(ws As Worksheet, r1 As Integer, c1 As Integer, r2 As Integer, c2 As Integer, Optional mode As RangeMode = RangeMode.Cells)

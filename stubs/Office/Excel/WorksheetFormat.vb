@@ -45,6 +45,33 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         ''' <summary>Rows from r1 to r2 that differ from the default (all rows for a short stretch), so long stretches make no row objects.</summary>
+        ''' <summary>The Range objects made on this sheet still in use: inserting whole rows or columns moves them, as Excel moves a range a program holds.</summary>
+        Private ReadOnly _held As New List(Of WeakReference(Of Range))
+
+        Friend Sub Hold(r As Range)
+            If _held.Count >= 4096 Then _held.RemoveAll(Function(w) Not w.TryGetTarget(Nothing))
+            _held.Add(New WeakReference(Of Range)(r))
+        End Sub
+
+        ''' <summary>After n whole rows (columns) went in before row (column) at: each held area below (right of) it moves along, one across it grows.</summary>
+        Friend Sub MoveHeld(at As Integer, n As Integer, columns As Boolean)
+            Dim seen As New HashSet(Of List(Of RangeArea))
+            For Each w In _held
+                Dim r As Range = Nothing
+                If Not w.TryGetTarget(r) OrElse Not seen.Add(r.AreaList) Then Continue For
+                For i = 0 To r.AreaList.Count - 1
+                    Dim a = r.AreaList(i)
+                    If columns AndAlso Not a.IsWholeRows Then
+                        If a.Col1 >= at Then r.AreaList(i) = New RangeArea(a.Row1, a.Col1 + n, a.Row2, Math.Min(a.Col2 + n, RangeAddress.MaxColumns))
+                        If a.Col1 < at AndAlso a.Col2 >= at Then r.AreaList(i) = New RangeArea(a.Row1, a.Col1, a.Row2, Math.Min(a.Col2 + n, RangeAddress.MaxColumns))
+                    ElseIf Not columns AndAlso Not a.IsWholeColumns Then
+                        If a.Row1 >= at Then r.AreaList(i) = New RangeArea(a.Row1 + n, a.Col1, Math.Min(a.Row2 + n, RangeAddress.MaxRows), a.Col2)
+                        If a.Row1 < at AndAlso a.Row2 >= at Then r.AreaList(i) = New RangeArea(a.Row1, a.Col1, Math.Min(a.Row2 + n, RangeAddress.MaxRows), a.Col2)
+                    End If
+                Next
+            Next
+        End Sub
+
         Friend Function RowsIn(r1 As Integer, r2 As Integer) As IEnumerable(Of IXLRow)
             If r2 - r1 < 10000 Then Return Enumerable.Range(r1, r2 - r1 + 1).Select(Function(r) XL.Row(r))
             Return XL.Rows().Where(Function(r) r.RowNumber() >= r1 AndAlso r.RowNumber() <= r2).ToList()
