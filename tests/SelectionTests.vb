@@ -402,4 +402,40 @@ Public Class SelectionTests
         Assert.Contains(seen, Function(t) t.Contains("3 items have been inserted"))
         Assert.Null(F.Ribbon.CompareColsCTRL)
     End Sub
+    ' ---- J57 Clean workbook, J58 Add text to formula, J59 Period labels ----------------------
+
+    ''' <summary>Opens a form the way the ribbon's ShowForm does, after the licence check.</summary>
+    Private Function ShowRibbonForm(Of T As Form)() As T
+        GetType(Ribbon1).GetMethod("ShowForm", Flags).MakeGenericMethod(GetType(T)).Invoke(F.Ribbon, Nothing)
+        Return Application.OpenForms.OfType(Of T)().Single()
+    End Function
+
+    <Fact>
+    Public Sub CleanWorkbookCollapsesGroupsSelectsA1AndZoomsEverySheet()
+        Dim ws As Excel.Worksheet = Nothing, other As Excel.Worksheet = Nothing
+        Dim selections As New List(Of String)
+        Dim seen = WithPane(Sub()
+                                ws = F.NewSheet({1}, {2}, {3}, {4})
+                                other = DirectCast(ws.Parent.Worksheets.Add(After:=ws), Excel.Worksheet)
+                                For Each sh In {ws, other}
+                                    sh.Activate()
+                                    sh.Rows("2:3").OutlineLevel = 2
+                                    sh.Range("C4").Select()
+                                Next
+                                ws.Activate()
+                                Dim form = ShowRibbonForm(Of CleanWB)()
+                                form.RadioButton11.Checked = True
+                                form.zoomLevelNB.Value = 150
+                                form.StartButton.PerformClick()
+                                form.Close()
+                                For Each sh In {other, ws}
+                                    sh.Activate()
+                                    selections.Add(Sel() & "/" & F.App.ActiveWindow.Zoom)
+                                Next
+                            End Sub)
+        Assert.Equal({"A1/150", "A1/150"}, selections)
+        Assert.True(CBool(ws.Rows(2).Hidden) AndAlso CBool(other.Rows(3).Hidden))
+        Assert.False(CBool(ws.Rows(4).Hidden))
+        Assert.Contains(seen, Function(t) t.Contains("applied to all sheets in the workbook"))
+    End Sub
 End Class

@@ -422,6 +422,8 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
             Set(value As Object)
                 If _activeSheet IsNot Nothing Then _zoom(_activeSheet) = value
+                ' Sheets selected together (grouped) all take the zoom, as in Excel.
+                If _selectedSheets IsNot Nothing Then _selectedSheets.ForEach(Sub(s) _zoom(s) = value)
             End Set
         End Property
 
