@@ -438,4 +438,39 @@ Public Class SelectionTests
         Assert.False(CBool(ws.Rows(4).Hidden))
         Assert.Contains(seen, Function(t) t.Contains("applied to all sheets in the workbook"))
     End Sub
+
+    <Fact>
+    Public Sub AddTextToFormulaWrapsEveryCellOfTheSelection()
+        Dim ws As Excel.Worksheet = Nothing
+        Dim seen = F.WithDialogs(Sub(d)
+                                     Dim form = TryCast(d, AddToFormula)
+                                     If form Is Nothing Then
+                                         AddInFixture.ClickButton(d, "OK")
+                                         Return
+                                     End If
+                                     ' Clicked once the form is up (the dialogs the clicks open get
+                                     ' answered): first with no text (the form says so and stays
+                                     ' open; it starts with an apostrophe), then with text before
+                                     ' and after.
+                                     Dim later As New Timer With {.Interval = 200}
+                                     AddHandler later.Tick, Sub()
+                                                                later.Stop()
+                                                                form.TextBox1.Text = ""
+                                                                form.Button1.PerformClick()
+                                                                form.TextBox1.Text = "="
+                                                                form.TextBox2.Text = "*$D$1"
+                                                                form.Button1.PerformClick()
+                                                            End Sub
+                                     later.Start()
+                                 End Sub,
+                                 Sub()
+                                     ws = F.NewSheet({"=B1", 2}, {5})
+                                     ws.Range("A1:A2").Select()
+                                     Dim dialog As New AddToFormula
+                                     dialog.ShowDialog()
+                                 End Sub)
+        Assert.Equal("=B1*$D$1|=5*$D$1", Formulas(ws.Range("A1:A2")))
+        Assert.Contains(seen, Function(t) t.Contains("You must specify a text to proceed."))
+        Assert.Contains(seen, Function(t) t.Contains("The text has been added."))
+    End Sub
 End Class
