@@ -473,4 +473,37 @@ Public Class SelectionTests
         Assert.Contains(seen, Function(t) t.Contains("You must specify a text to proceed."))
         Assert.Contains(seen, Function(t) t.Contains("The text has been added."))
     End Sub
+
+    ''' <summary>Fills the period form for the selection and clicks Add.</summary>
+    Private Sub AddPeriods(year As String, month As String, day As String, asDate As Boolean)
+        Dim form = ShowRibbonForm(Of AddPeriodNameLabels)()
+        form.ComboBox1.SelectedItem = year
+        form.ComboBox2.SelectedItem = month
+        form.ComboBox3.SelectedItem = day
+        If asDate Then
+            form.Date_Format_Yes.Checked = True
+            form.Date_Format_Long.Checked = True
+        Else
+            form.Date_Format1.Checked = True
+        End If
+        form.Button1.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub PeriodLabelsAddMonthTextsOrMonthEndDates()
+        Dim ws As Excel.Worksheet = Nothing
+        Dim seen = WithPane(Sub()
+                                ws = F.NewSheet({})
+                                ws.Range("B1:D1").Select()
+                                AddPeriods("2024", "11", "First Day", False)
+                                ' Month ends run through a leap February.
+                                ws.Range("B3:B5").Select()
+                                AddPeriods("2024", "1", "Last Day", True)
+                            End Sub)
+        Assert.Equal("Nov-24,Dec-24,Jan-25", String.Join(",", ws.Range("B1:D1").Cells.Cast(Of Excel.Range).Select(Function(c) CStr(c.Value2))))
+        Assert.Equal({#2024-01-31#.ToOADate(), #2024-02-29#.ToOADate(), #2024-03-31#.ToOADate()}, ws.Range("B3:B5").Cells.Cast(Of Excel.Range).Select(Function(c) CDbl(c.Value2)))
+        Assert.Equal("dd/mm/yyyy", CStr(ws.Range("B4").NumberFormat))
+        Assert.Contains(seen, Function(t) t.Contains("3 period name labels have been added"))
+        Assert.Empty(Application.OpenForms.OfType(Of AddPeriodNameLabels)())
+    End Sub
 End Class
