@@ -506,4 +506,27 @@ Public Class SelectionTests
         Assert.Contains(seen, Function(t) t.Contains("3 period name labels have been added"))
         Assert.Empty(Application.OpenForms.OfType(Of AddPeriodNameLabels)())
     End Sub
+
+    <Fact>
+    Public Sub CopyPastePairsOrSpacesMultiAreaCopies()
+        Dim ws As Excel.Worksheet = Nothing
+        WithPane(Sub()
+                                ws = F.NewSheet({1}, {Nothing}, {3})
+                                ws.Range("A1,A3").Select()
+                                OpenCopyPaste()
+                                Dim p = F.Ribbon.copyPasteCTRL
+                                Application.DoEvents()
+                                p.valuesChk.Checked = True
+                                ' Pairs: copy area i goes to paste area i.
+                                ws.Range("C5,D7").Select()
+                                p.PasteButton.PerformClick()
+                                ' Keeps the spacing of the copy areas from each paste cell.
+                                p.consRowandColDistancesChk.Checked = True
+                                ws.Range("E1").Select()
+                                p.PasteButton.PerformClick()
+                                p.CloseButton.PerformClick()
+                            End Sub)
+        Assert.Equal("1,,|,,|,3,", Formulas(ws.Range("C5:E7")))
+        Assert.Equal("1||3", Formulas(ws.Range("E1:E3")))
+    End Sub
 End Class
