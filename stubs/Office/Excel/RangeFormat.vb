@@ -19,6 +19,11 @@ Namespace Microsoft.Office.Interop.Excel
             Next
         End Sub
 
+        ''' <summary>Implements the Find's format test: cell (r, c) has every property set in Application.FindFormat.</summary>
+        Private Sub MatchFindFormat(r As Integer, c As Integer, ByRef matches As Boolean)
+            matches = Application.FindFormat.Matches(_ws, r, c)
+        End Sub
+
         Public ReadOnly Property Font As Font
             Get
                 Return New Font(Me)
@@ -203,6 +208,22 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
+        ''' <summary>Groups whole rows or columns: each goes one outline level deeper (at most eight), as Excel.</summary>
+        Public Function Group() As Object
+            For Each a In AreaList
+                If ColumnWise Then
+                    For Each c In _ws.ColumnsIn(a.Col1, a.Col2)
+                        c.OutlineLevel = Math.Min(c.OutlineLevel + 1, 7)
+                    Next
+                Else
+                    For Each r In _ws.RowsIn(a.Row1, a.Row2)
+                        r.OutlineLevel = Math.Min(r.OutlineLevel + 1, 7)
+                    Next
+                End If
+            Next
+            Return True
+        End Function
+
         ''' <summary>Fits rows (a Rows collection or whole rows) to their content, else columns to the content of the range's rows.</summary>
         Public Function AutoFit() As Object
             For Each a In AreaList
@@ -248,7 +269,8 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>
         ''' Inserts blank cells the size of each area, shifting the rest down (whole rows, or by default) or right
-        ''' (whole columns, or xlShiftToRight). Formulas follow the moved cells, and this range moves with its cells, as in Excel.
+        ''' (whole columns, or xlShiftToRight). Formulas follow the moved cells, and this range moves with its cells;
+        ''' for whole rows or columns every range held on the sheet moves (or grows across them), as in Excel.
         ''' </summary>
         Public Function Insert(Optional Shift As Object = Nothing, Optional CopyOrigin As Object = Nothing) As Object
             Dim xl = _ws.XL
@@ -258,10 +280,10 @@ Namespace Microsoft.Office.Interop.Excel
                             (Not a.IsWholeRows AndAlso Shift IsNot Nothing AndAlso CInt(Shift) = XlInsertShiftDirection.xlShiftToRight)
                 If right Then
                     If a.IsWholeColumns Then xl.Column(a.Col1).InsertColumnsBefore(a.Cols) Else xl.Range(a.Row1, a.Col1, a.Row2, a.Col2).InsertColumnsBefore(a.Cols)
-                    AreaList(i) = New RangeArea(a.Row1, a.Col1 + a.Cols, a.Row2, a.Col2 + a.Cols)
+                    If a.IsWholeColumns Then _ws.MoveHeld(a.Col1, a.Cols, True) Else AreaList(i) = New RangeArea(a.Row1, a.Col1 + a.Cols, a.Row2, a.Col2 + a.Cols)
                 Else
                     If a.IsWholeRows Then xl.Row(a.Row1).InsertRowsAbove(a.Rows) Else xl.Range(a.Row1, a.Col1, a.Row2, a.Col2).InsertRowsAbove(a.Rows)
-                    AreaList(i) = New RangeArea(a.Row1 + a.Rows, a.Col1, a.Row2 + a.Rows, a.Col2)
+                    If a.IsWholeRows Then _ws.MoveHeld(a.Row1, a.Rows, False) Else AreaList(i) = New RangeArea(a.Row1 + a.Rows, a.Col1, a.Row2 + a.Rows, a.Col2)
                 End If
             Next
             Return True
