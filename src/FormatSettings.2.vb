@@ -426,7 +426,7 @@ Partial Public Class FormatSettings
             Me.RowHeightNB.Value = dx.RowHeight
             Me.ColWidthNB.Value = dx.ColumnWidth
             UncheckAllCustomFormats()
-            ShowCompletedMessageBox($"The properties have been populated from the cell.{TwoLines()}Select the properties you'd like to include in the formatting shortcut, choose the shortcut and click 'Save'.{TwoLines()}For better flexibility, we recommend keeping it simple and breaking complex formats into multiple shortcuts if needed.", "Format Properties Updated", Me.Handle)
+            ShowCompletedMessageBox($"The properties have been populated from the cell.{TwoLines()}Select the properties you'd like to include in the formatting shortcut, choose the shortcut and click 'Save'.{TwoLines()}For better flexibility, we recommend keeping it simple and breaking complex formats into multiple shortcuts if needed.", "Format Properties Updated", Owner)
 
         Catch ex As Exception
             GeneralErrorBox(ex)

@@ -68,7 +68,7 @@ Partial Public Class FormatSettings
             ShowWarningBox(String.Format("You cannot modify the properties of the 'Default' profile.{0}" &
                                          "Please activate a different profile under 'User Profiles'.",
                                          TwoLines()),
-                           "Default Profile", Me.Handle)
+                           "Default Profile", Me.Owner)
 
             Exit Sub
 
@@ -150,7 +150,7 @@ Partial Public Class FormatSettings
         ' number) and both lists carry the saveAsCB text at save time.
         RenameCustomFormat(saveAsCB.SelectedIndex)
         SaveJsonFormats()
-        ShowCompletedMessageBox("Completed! The format properties have been applied to '" & saveAsCB.Text & "' within the active profile '" & Globals.ThisAddIn.activeProfileName & "'.", "Formats Saved", Me.Handle)
+        ShowCompletedMessageBox("Completed! The format properties have been applied to '" & saveAsCB.Text & "' within the active profile '" & Globals.ThisAddIn.activeProfileName & "'.", "Formats Saved", Me.Owner)
 
     End Sub
     ''' <summary>

@@ -112,7 +112,7 @@ Partial Public Class FormatSettings
             Dim errorterm = ifErrorCB.Text()
             Globals.ThisAddIn.activeProfileOtherSettings.ifErrorTerm = errorterm
             SaveJsonFormats()
-            ShowCompletedMessageBox("Completed! The error message of the 'Add IFERROR to Formula' tool has been updated to:" & TwoLines() & errorterm, "Error Output Updated", Me.Handle)
+            ShowCompletedMessageBox("Completed! The error message of the 'Add IFERROR to Formula' tool has been updated to:" & TwoLines() & errorterm, "Error Output Updated", Owner)
 
         Catch ex As Exception
 
@@ -175,7 +175,7 @@ Partial Public Class FormatSettings
                 SymbolsSaveButton.Enabled = False
                 Label1.Visible = True
                 ShowCompletedMessageBox("The user profile '" & Globals.ThisAddIn.activeProfileName & "' is now active." & Environment.NewLine & Environment.NewLine &
-                                    "Changes to the default profile are not possible. Please create a copy of the default profile should you wish to customize it.", "Active Profile Changed", Me.Handle)
+                                    "Changes to the default profile are not possible. Please create a copy of the default profile should you wish to customize it.", "Active Profile Changed", Owner)
 
 
             Else
@@ -186,7 +186,7 @@ Partial Public Class FormatSettings
 
                 ShowCompletedMessageBox("The user profile '" & Globals.ThisAddIn.activeProfileName & "' is now active." & TwoLines() &
                                         "All customizations, including Formats, Chart Formats, IFERROR output, and Symbols, will now be applied based on this profile." & TwoLines() &
-                                    "This includes formats applied by the 'Convert PivotTable', 'Add Subtotal Lines', and 'Create Bridge Chart' features.", "Active Profile Changed", Me.Handle)
+                                    "This includes formats applied by the 'Convert PivotTable', 'Add Subtotal Lines', and 'Create Bridge Chart' features.", "Active Profile Changed", Owner)
             End If
 
 
@@ -227,12 +227,12 @@ Partial Public Class FormatSettings
 
         ' Both guards compare without regard to case, so "default" is also refused.
         If profileName.Equals("Default", StringComparison.OrdinalIgnoreCase) Then
-            ShowWarningBox("You cannot delete the 'Default' profile.", "Default Profile", Me.Handle)
+            ShowWarningBox("You cannot delete the 'Default' profile.", "Default Profile", Owner)
             Return
         End If
 
         If profileName.Equals(Globals.ThisAddIn.activeProfileName, StringComparison.OrdinalIgnoreCase) Then
-            ShowWarningBox("You cannot delete the active profile." & TwoLines() & "Activate another profile first.", "Active Profile", Me.Handle)
+            ShowWarningBox("You cannot delete the active profile." & TwoLines() & "Activate another profile first.", "Active Profile", Owner)
             Return
         End If
 
@@ -241,7 +241,7 @@ Partial Public Class FormatSettings
         Globals.ThisAddIn.UserProfiles.Remove(profileName)
         ActiveProfileCB.Items.Remove(profileName)
         ListView1.Items.Remove(ListView1.SelectedItems(0))
-        ShowCompletedMessageBox("Profile '" & profileName & "' has been deleted.", "Profile Deleted", Me.Handle)
+        ShowCompletedMessageBox("Profile '" & profileName & "' has been deleted.", "Profile Deleted", Owner)
     End Sub
 
     Private Sub Button3_Click_1(sender As Object, e As EventArgs) Handles copyProfileButton.Click
@@ -250,7 +250,7 @@ Partial Public Class FormatSettings
 
             'Limit number of created profiles
             If Globals.ThisAddIn.UserProfiles.Count > 5 Then
-                ShowWarningBox("You cannot create more than 5 custom profiles.", "Too Many Profiles", Me.Handle)
+                ShowWarningBox("You cannot create more than 5 custom profiles.", "Too Many Profiles", Owner)
                 Exit Sub
             End If
 
@@ -268,7 +268,7 @@ Partial Public Class FormatSettings
             If String.IsNullOrEmpty(CStr(userChoice)) OrElse TypeOf userChoice Is Boolean Then Exit Sub
 
             If Globals.ThisAddIn.UserProfiles.ContainsKey(userChoice) Then
-                ShowWarningBox("A profile with this name already exists." & TwoLines() & "Choose a different name.", "Name Already Exists", Me.Handle)
+                ShowWarningBox("A profile with this name already exists." & TwoLines() & "Choose a different name.", "Name Already Exists", Owner)
                 Exit Sub
             End If
 
@@ -327,7 +327,7 @@ Partial Public Class FormatSettings
 
             If sfd.ShowDialog() = DialogResult.OK Then
                 File.WriteAllText(sfd.FileName, jsonData)
-                ShowCompletedMessageBox("Completed! The profile has been exported.", "Completed", Me.Handle)
+                ShowCompletedMessageBox("Completed! The profile has been exported.", "Completed", Owner)
             End If
         End Using
     End Sub
@@ -555,7 +555,7 @@ Partial Public Class FormatSettings
 
 
             PopulateChartBoxes(activeElement)
-            ShowCompletedMessageBox("Properties have been populated based on selected chart." & TwoLines() & "Don't forget to check the ones you want to include and click 'Save'.", "Format Properties Updated", Me.Handle)
+            ShowCompletedMessageBox("Properties have been populated based on selected chart." & TwoLines() & "Don't forget to check the ones you want to include and click 'Save'.", "Format Properties Updated", Owner)
         Catch ex As Exception
             GeneralErrorBox(ex)
 

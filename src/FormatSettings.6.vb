@@ -371,7 +371,7 @@ Partial Public Class FormatSettings
         ' The check ignores case, so "default" and "DEFAULT" are blocked too.
         If Globals.ThisAddIn.activeProfileName.Equals("Default", StringComparison.OrdinalIgnoreCase) Then
             ShowWarningBox("You cannot change the properties of the 'Default' profile." & TwoLines() & "Please activate a different " _
-                           & "user profile through 'Settings' > 'User Profiles'.", "Default Profile", Me.Handle)
+                           & "user profile through 'Settings' > 'User Profiles'.", "Default Profile", Owner)
             Exit Sub
         End If
 
@@ -386,7 +386,7 @@ Partial Public Class FormatSettings
         SaveJsonFormats()
 
 
-        ShowCompletedMessageBox("Settings have been saved as '" & changeChartFormatTypeCB.Text & "' within the active profile '" & Globals.ThisAddIn.activeProfileName & "'.", "Formats Saved", Me.Handle)
+        ShowCompletedMessageBox("Settings have been saved as '" & changeChartFormatTypeCB.Text & "' within the active profile '" & Globals.ThisAddIn.activeProfileName & "'.", "Formats Saved", Owner)
     End Sub
 
     ''' <summary>

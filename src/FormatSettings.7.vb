@@ -11,7 +11,7 @@ Partial Public Class FormatSettings
             ' The name check ignores case, so 'default' or 'DEFAULT' is blocked too. It exits
             ' before anything in newNS or the profile is changed.
             Z10_Functions_FrontEnd_Messages.ShowWarningBox($"You cannot change the properties of the 'Default' profile.{Z10_Functions_FrontEnd_Messages.TwoLines}Please activate a different user profile through 'Settings' > 'User Profiles'.",
-"Default Profile", Me.Handle)
+"Default Profile", Me.Owner)
             Exit Sub
         End If
 
@@ -66,7 +66,7 @@ Partial Public Class FormatSettings
         SaveJsonFormats()
 
         Z10_Functions_FrontEnd_Messages.ShowCompletedMessageBox("Settings have been saved within the active profile '" & Globals.ThisAddIn.activeProfileName & "'.",
-"Formats Saved", Me.Handle)
+"Formats Saved", Me.Owner)
     End Sub
     ''' <summary>
     ''' Loads cf(SelectedIndex) into the controls. The prior entry must be saved first, because the

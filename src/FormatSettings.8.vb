@@ -24,7 +24,7 @@ Partial Public Class FormatSettings
             saveAsCB.Items.Insert(positionToAdd, New_name)
             saveAsCB.SelectedIndex = positionToAdd
             isloaded = True
-            ShowCompletedMessageBox("Completed! The new name comes into effect after clicking 'Save' and restarting Excel.", "Rename", Me.Handle)
+            ShowCompletedMessageBox("Completed! The new name comes into effect after clicking 'Save' and restarting Excel.", "Rename", Me.Owner)
         End If
 
     End Sub
@@ -45,7 +45,7 @@ Partial Public Class FormatSettings
             empty = CStr(userInput)
             Return empty
         Else
-            ShowWarningBox("The name must not contain any other characters other than A-Z letters, numbers and spaces. A maximum of 50 characters is alowed.", "Invalid Input", Me.Handle)
+            ShowWarningBox("The name must not contain any other characters other than A-Z letters, numbers and spaces. A maximum of 50 characters is alowed.", "Invalid Input", Me.Owner)
             Return empty
         End If
     End Function
@@ -86,7 +86,7 @@ Partial Public Class FormatSettings
             saveChartsCB.Items.Insert(positionToAdd, New_name)
             saveChartsCB.SelectedIndex = positionToAdd
             isloaded = True
-            ShowCompletedMessageBox("Completed! The new name comes into effect after clicking 'Save' and restarting Excel.", "Rename", Me.Handle)
+            ShowCompletedMessageBox("Completed! The new name comes into effect after clicking 'Save' and restarting Excel.", "Rename", Me.Owner)
 
         End If
     End Sub
@@ -107,7 +107,7 @@ Partial Public Class FormatSettings
         ' The Default profile is refused, ignoring case, before any input is asked for, so nothing
         ' in the list changes.
         If Globals.ThisAddIn.activeProfileName.Equals("Default", StringComparison.OrdinalIgnoreCase) Then
-            ShowWarningBox("You cannot modify the properties of the 'Default' profile." & TwoLines() & "Please activate a different profile under 'User Profiles'.", "Default Profile", Me.Handle)
+            ShowWarningBox("You cannot modify the properties of the 'Default' profile." & TwoLines() & "Please activate a different profile under 'User Profiles'.", "Default Profile", Me.Owner)
             Exit Sub
         End If
 
@@ -125,7 +125,7 @@ Partial Public Class FormatSettings
             ' This runs after the new symbol is in the list, and it uses the same index.
             ChangeSymbols(positionToAdd)
             isloaded = True
-            ShowCompletedMessageBox("Completed! The changes come into effect after restarting Excel.", "Completed", Me.Handle)
+            ShowCompletedMessageBox("Completed! The changes come into effect after restarting Excel.", "Completed", Me.Owner)
         End If
 
     End Sub

@@ -18,7 +18,7 @@ Partial Public Class FormatSettings
             userInput = CStr(appInput)
             Return userInput
         Else
-            ShowWarningBox($"A maximum of {maxLength} characters is allowed.", "Invalid Input", Me.Handle)
+            ShowWarningBox($"A maximum of {maxLength} characters is allowed.", "Invalid Input", Me.Owner)
             Return userInput
         End If
     End Function
@@ -103,7 +103,7 @@ Partial Public Class FormatSettings
                 RowHeightNSNB.Value = firstNSTarget.entirerow.rowheight
                 ColWidthNSNB.Value = firstNSTarget.entirecolumn.columnwidth
 
-                ShowCompletedMessageBox($"Completed! A new range has been added and you can now customize the formats.{TwoLines()}Do not forget to click 'Save'.{TwoLines()}Note: Formats will be applied in the order of the ranges.", "Completed", Me.Handle)
+                ShowCompletedMessageBox($"Completed! A new range has been added and you can now customize the formats.{TwoLines()}Do not forget to click 'Save'.{TwoLines()}Note: Formats will be applied in the order of the ranges.", "Completed", Me.Owner)
             End If
         Catch ex As Exception
         End Try
@@ -134,7 +134,7 @@ Partial Public Class FormatSettings
                 newNS.sheetSettings.cf.RemoveAt(rind)
                 NewSheetCB.Items.RemoveAt(rind)
             End If
-            ShowCompletedMessageBox($"Completed! The selected range has been removed.{TwoLines()}Do not forget to click 'Save'.", "Completed", Me.Handle)
+            ShowCompletedMessageBox($"Completed! The selected range has been removed.{TwoLines()}Do not forget to click 'Save'.", "Completed", Me.Owner)
         Catch ex As Exception
         End Try
 

@@ -15,7 +15,7 @@ Public Class AddInFixture
     Private _invoker As Control
     Private _startFailure As Exception
     Public Host As ExcelHost.AddInHost
-    ''' <summary>The host's window, created but not shown: Application.Hwnd is its handle.</summary>
+    ''' <summary>The host's window, created but not shown.</summary>
     Public Window As ExcelHost.MainWindow
     ''' <summary>The dialogs start-up showed (the update check's), answered with OK.</summary>
     Public StartupDialogs As New List(Of String)

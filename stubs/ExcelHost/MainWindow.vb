@@ -15,6 +15,7 @@ Public Class MainWindow
         .SelectionMode = DataGridViewSelectionMode.CellSelect, .RowHeadersWidth = 60}
     Private ReadOnly _sheetTabs As New TabControl() With {.Dock = DockStyle.Bottom, .Height = 24, .Alignment = TabAlignment.Bottom}
     Private ReadOnly _panes As New Panel() With {.Dock = DockStyle.Left, .Width = 0}
+    Private ReadOnly _excelWindow As New Control()
     Private _syncing As Boolean
     Private Const GridRows As Integer = 60, GridCols As Integer = 20
 
@@ -57,7 +58,9 @@ Public Class MainWindow
                                                                                                       _syncing = False
                                                                                                   End Try
                                                                                               End Sub
-        AddHandler HandleCreated, Sub(s, e) host.Application.Hwnd = CInt(Handle)
+        ' Application.Hwnd stands for Excel's own window, which is no managed form: a form the add-in
+        ' shows with it as owner gets no managed Owner, as under Excel.
+        host.Application.Hwnd = CInt(_excelWindow.Handle)
         RefreshAll()
     End Sub
 
