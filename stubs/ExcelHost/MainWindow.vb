@@ -44,7 +44,6 @@ Public Class MainWindow
         AddHandler _grid.CellEndEdit, AddressOf Grid_CellEndEdit
         AddHandler _grid.CellBeginEdit, AddressOf Grid_CellBeginEdit
         AddHandler _grid.SelectionChanged, AddressOf Grid_SelectionChanged
-        AddHandler _grid.KeyDown, AddressOf Grid_KeyDown
         AddHandler _sheetTabs.SelectedIndexChanged, AddressOf SheetTabs_SelectedIndexChanged
         AddHandler host.Application.SheetActivate, Sub(sh) BeginInvokeIfReady(AddressOf RefreshAll)
         AddHandler host.Application.SheetSelectionChange, Sub(sh, t) BeginInvokeIfReady(AddressOf ShowSelection)
@@ -253,15 +252,16 @@ Public Class MainWindow
         RefreshAll()
     End Sub
 
-    ''' <summary>Ctrl+V pastes clipboard text into the active cell, as Excel does.</summary>
-    Private Sub Grid_KeyDown(sender As Object, e As KeyEventArgs)
-        If e.Control AndAlso e.KeyCode = Keys.V AndAlso Clipboard.ContainsText() Then
+    ''' <summary>Ctrl+V anywhere in the window pastes clipboard text into the active cell, as Excel does.</summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+        If keyData = (Keys.Control Or Keys.V) AndAlso Not _grid.IsCurrentCellInEditMode AndAlso Clipboard.ContainsText() Then
             Dim cell = _host.Application.ActiveCell
             If cell IsNot Nothing Then cell.Value = Clipboard.GetText()
-            e.Handled = True
             RefreshAll()
+            Return True
         End If
-    End Sub
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
 
     Private Sub SheetTabs_SelectedIndexChanged(sender As Object, e As EventArgs)
         If _syncing OrElse _sheetTabs.SelectedTab Is Nothing Then Return
