@@ -77,12 +77,6 @@ Namespace LicenseSpring
             _config = config
         End Sub
 
-        Public ReadOnly Property IsInitialized As Boolean
-            Get
-                Return _config IsNot Nothing
-            End Get
-        End Property
-
         Public Function GetProductDetails(includeLatestVersion As Boolean, includeCustomFields As Boolean) As ProductDetails
             If _config Is Nothing Then Throw New LicenseSpringException("The licence manager is not initialized.")
             Return New ProductDetails()

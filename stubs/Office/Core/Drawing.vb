@@ -54,7 +54,6 @@ Namespace Microsoft.Office.Core
 
     Public Class TextFrame2
         Public ReadOnly Property TextRange As TextRange2
-        Public Property HasText As MsoTriState = MsoTriState.msoTrue
 
         Friend Sub New(font As Font2)
             TextRange = New TextRange2(font)

@@ -25,12 +25,9 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property DisplayAlerts As Boolean = True
         Public Property AskToUpdateLinks As Boolean = True
         Public Property Interactive As Boolean = True
-        Public Property EditDirectlyInCell As Boolean = True
         Public Property Calculation As XlCalculation = XlCalculation.xlCalculationAutomatic
         Public ReadOnly Property CalculationState As XlCalculationState = XlCalculationState.xlDone
         Public Property CutCopyMode As Object = False
-        Public Property StatusBar As Object = False
-        Public Property DisplayStatusBar As Boolean = True
         Public Property Cursor As XlMousePointer = XlMousePointer.xlDefault
         Public ReadOnly Property Name As String = "Microsoft Excel"
         Public ReadOnly Property Version As String = "16.0"
@@ -276,8 +273,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function Run(Macro As Object, ParamArray args() As Object) As Object
             Return Nothing
         End Function
-        Public Sub Quit()
-        End Sub
 
         Friend Sub OnSheetSelectionChange(sh As Worksheet, target As Range)
             If Not EnableEvents Then Return

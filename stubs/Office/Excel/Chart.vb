@@ -90,7 +90,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Height As Double
         Public Property Placement As XlPlacement = XlPlacement.xlMoveAndSize
         Public Property Visible As Boolean = True
-        Public Property Locked As Boolean = True
         Friend Property LockAspectRatio As Microsoft.Office.Core.MsoTriState = Microsoft.Office.Core.MsoTriState.msoFalse
 
         Friend Sub New(ws As Worksheet, name As String, left As Double, top As Double, width As Double, height As Double)
@@ -176,7 +175,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property ChartArea As ChartArea
         Public ReadOnly Property PlotArea As PlotArea
         Public Property PlotVisibleOnly As Boolean = True
-        Public Property HasDataTable As Boolean
         ''' <summary>Set when the chart plots a pivot table (SetSourceData on its cells): a pivot chart.</summary>
         Public ReadOnly Property PivotLayout As PivotLayout
 
@@ -445,8 +443,6 @@ Namespace Microsoft.Office.Interop.Excel
         Private ReadOnly _points As New List(Of Point)
         Public Property AxisGroup As XlAxisGroup = XlAxisGroup.xlPrimary
         Public ReadOnly Property Format As New ChartFormat()
-        Public Property MarkerStyle As Integer = -4105
-        Public Property Smooth As Boolean
 
         Friend Sub New(chart As Chart)
             _chart = chart

@@ -8,10 +8,6 @@ Namespace Microsoft.Office.Interop.Excel
     ''' <summary>An OLE BGR colour with the theme settings Excel keeps beside it.</summary>
     Public Class ColorFormat
         Public Property RGB As Integer
-        Public Property ObjectThemeColor As Integer
-        Public Property SchemeColor As Integer
-        Public Property TintAndShade As Single
-        Public Property Brightness As Single
     End Class
 
     ''' <summary>Format of a chart part: fill, line and text frame.</summary>
@@ -189,7 +185,6 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class Legend
         Inherits ChartPart
         Public Property Position As Integer = XlLegendPosition.xlLegendPositionBottom
-        Public Property IncludeInLayout As Boolean = True
         Friend Sub New(owner As Chart)
             MyBase.New(owner)
         End Sub
@@ -254,7 +249,6 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class TickLabels
         Inherits ChartPart
         Public Property NumberFormat As String = "General"
-        Public Property NumberFormatLinked As Boolean = True
         Public Property Orientation As Integer = -4105
         Public Property Offset As Integer = 100
         Friend Sub New(owner As Chart)
@@ -281,8 +275,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property MajorTickMark As XlTickMark = XlTickMark.xlTickMarkOutside
         Public Property MinorTickMark As XlTickMark = XlTickMark.xlTickMarkNone
         Public Property TickLabelPosition As XlTickLabelPosition = XlTickLabelPosition.xlTickLabelPositionNextToAxis
-        Public Property MinimumScaleIsAuto As Boolean = True
-        Public Property MaximumScaleIsAuto As Boolean = True
 
         Friend Sub New(owner As Chart, type As XlAxisType, group As XlAxisGroup)
             MyBase.New(owner)
@@ -356,10 +348,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Position As XlDataLabelPosition = XlDataLabelPosition.xlLabelPositionBestFit
         Public Property ShowValue As Boolean = True
         Public Property ShowRange As Boolean
-        Public Property ShowSeriesName As Boolean
-        Public Property ShowCategoryName As Boolean
-        Public Property ShowPercentage As Boolean
-        Public Property ShowLegendKey As Boolean
         Public Property NumberFormat As String = "General"
 
         Friend Sub New(owner As Chart, series As Series)
@@ -378,7 +366,6 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class Point
         Inherits ChartPart
-        Public Property HasDataLabel As Boolean
         Friend Sub New(owner As Chart)
             MyBase.New(owner)
         End Sub

@@ -213,17 +213,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return text
         End Function
 
-        ''' <summary>A formula's text with R1C1 references, seen from (row, col); a constant is left as it is.</summary>
-        Public Function ToR1C1(formula As String, row As Integer, col As Integer) As String
-            If Not formula.StartsWith("=") Then Return formula
-            Return MapRefs(formula, False, row, col, Function(x) WriteR1C1(x, row, col))
-        End Function
-
-        Public Function FromR1C1(formula As String, row As Integer, col As Integer) As String
-            If Not formula.StartsWith("=") Then Return formula
-            Return MapRefs(formula, True, row, col, AddressOf WriteA1)
-        End Function
-
         ''' <summary>Application.ConvertFormula: style A1/R1C1, optionally making references absolute/relative (XlReferenceType 1-4).</summary>
         Public Function ConvertFormula(formula As String, fromStyle As XlReferenceStyle, toStyle As Object, toAbsolute As Object, relativeTo As Range) As String
             Dim row = If(relativeTo Is Nothing, 1, relativeTo.Row), col = If(relativeTo Is Nothing, 1, relativeTo.Column)

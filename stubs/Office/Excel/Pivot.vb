@@ -99,7 +99,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Headers As New List(Of String)
         Friend Records As New List(Of Object())
         Public ReadOnly Property SourceType As XlPivotTableSourceType
-        Public Property RefreshOnFileOpen As Boolean
 
         Friend Sub New(wb As Workbook, type As XlPivotTableSourceType, source As Range)
             _wb = wb
@@ -437,11 +436,6 @@ Namespace Microsoft.Office.Interop.Excel
                 _pt.Layout()
             End Set
         End Property
-
-        Public Sub ClearAllFilters()
-            HiddenItems.Clear()
-            _pt.Layout()
-        End Sub
     End Class
 
     Public Class PivotItems
@@ -530,7 +524,6 @@ Namespace Microsoft.Office.Interop.Excel
         Private _subtotalsAtTop As Boolean = True
         Private _rowGrand As Boolean = True, _colGrand As Boolean = True
         Private _nullString As String = ""
-        Private _manual As Boolean
         ' the cells of the last layout: TableRange1, TableRange2, body, row labels, column labels, page fields
         Private _t1, _t2, _body, _rowRng, _colRng, _pageRng As RangeArea?
         Public Property Name As String
@@ -733,21 +726,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Layout()
             End Set
         End Property
-        Public Property ManualUpdate As Boolean
-            Get
-                Return _manual
-            End Get
-            Set(value As Boolean)
-                _manual = value
-                If Not value Then Layout()
-            End Set
-        End Property
 
-        Public Function RefreshTable() As Boolean
-            Cache.Read()
-            Layout()
-            Return True
-        End Function
         Public Sub Update()
             Layout()
         End Sub
@@ -948,7 +927,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>Draws the table into the sheet's cells (clearing what the last layout drew) and keeps its ranges.</summary>
         Friend Sub Layout()
-            If _manual OrElse Not _ws.PivotList.Contains(Me) Then Return
+            If Not _ws.PivotList.Contains(Me) Then Return
             Dim xl = _ws.XL
             If _t2.HasValue Then
                 Dim o = _t2.Value

@@ -387,29 +387,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public Property Formula2Local As Object
-            Get
-                Return Formula
-            End Get
-            Set(v As Object)
-                Formula = v
-            End Set
-        End Property
-
-        Public Property FormulaR1C1 As Object
-            Get
-                Return ReadGrid(Function(r, c) FormulaText.ToR1C1(CellFormula(r, c), r, c))
-            End Get
-            Set(v As Object)
-                For Each p In CellPoints().ToList()
-                    Dim x = If(TypeOf v Is Array, Nothing, v)
-                    Dim s = TryCast(x, String)
-                    If s IsNot Nothing AndAlso s.StartsWith("=") Then x = FormulaText.FromR1C1(s, p.Row, p.Col)
-                    SetCellText(p.Row, p.Col, x)
-                Next
-            End Set
-        End Property
-
         ''' <summary>True when every cell has a formula, False when none, Nothing (Null) when mixed.</summary>
         Public ReadOnly Property HasFormula As Object
             Get
@@ -419,12 +396,6 @@ Namespace Microsoft.Office.Interop.Excel
                     If anyF AndAlso anyC Then Return DBNull.Value
                 Next
                 Return anyF
-            End Get
-        End Property
-
-        Public ReadOnly Property HasArray As Boolean
-            Get
-                Return False
             End Get
         End Property
 

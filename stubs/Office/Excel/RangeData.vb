@@ -1,4 +1,4 @@
-' Part of the Excel stand-in's Range: the work on cell data — Find/FindNext/FindPrevious/Replace,
+' Part of the Excel stand-in's Range: the work on cell data — Find/FindNext/Replace,
 ' SpecialCells, Copy/Cut/PasteSpecial (the Application's copy buffer), Sort, AutoFilter and the
 ' dependents' tracer arrows (ShowDependents/NavigateArrow), computed from the workbooks' formulas.
 Imports System.Runtime.InteropServices
@@ -77,10 +77,6 @@ Namespace Microsoft.Office.Interop.Excel
         ''' <summary>Goes on with the last Find's settings after the cell given (wrapping round).</summary>
         Public Function FindNext(Optional After As Object = Nothing) As Range
             Return FindFrom(TryCast(After, Range), False)
-        End Function
-
-        Public Function FindPrevious(Optional After As Object = Nothing) As Range
-            Return FindFrom(TryCast(After, Range), True)
         End Function
 
         ''' <summary>The first match after (or before) the cell After, wrapping round the range; Nothing when none.</summary>

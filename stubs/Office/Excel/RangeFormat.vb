@@ -63,15 +63,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public Property NumberFormatLocal As Object
-            Get
-                Return NumberFormat
-            End Get
-            Set(value As Object)
-                NumberFormat = value
-            End Set
-        End Property
-
         Public Property HorizontalAlignment As Object
             Get
                 Return GetStyleValue("HorizontalAlignment")

@@ -175,10 +175,6 @@ Namespace Microsoft.Office.Interop.Excel
             Saved = True
         End Sub
 
-        Public Sub SaveCopyAs(Filename As Object)
-            XL.SaveAs(IO.Path.GetFullPath(CStr(Filename)))
-        End Sub
-
         Public Sub Close(Optional SaveChanges As Object = Nothing, Optional Filename As Object = Nothing, Optional RouteWorkbook As Object = Nothing)
             If _app.OnWorkbookBeforeClose(Me) Then Return
             If SaveChanges IsNot Nothing AndAlso CBool(SaveChanges) Then
@@ -335,14 +331,6 @@ Namespace Microsoft.Office.Interop.Excel
         Private ReadOnly _selection As New Dictionary(Of Worksheet, Object)
         Private ReadOnly _activeCell As New Dictionary(Of Worksheet, Range)
         Private ReadOnly _zoom As New Dictionary(Of Worksheet, Object)
-        Private ReadOnly _gridlines As New Dictionary(Of Worksheet, Boolean)
-        Public Property ScrollRow As Integer = 1
-        Public Property ScrollColumn As Integer = 1
-        Public Property DisplayHeadings As Boolean = True
-        Public Property DisplayFormulas As Boolean = False
-        Public Property DisplayWorkbookTabs As Boolean = True
-        Public Property WindowState As XlWindowState = XlWindowState.xlMaximized
-        Public Property FreezePanes As Boolean
         Public Property Visible As Boolean = True
 
         Friend Sub New(wb As Workbook)
@@ -435,12 +423,6 @@ Namespace Microsoft.Office.Interop.Excel
             Set(value As Boolean)
                 If _activeSheet IsNot Nothing Then _activeSheet.XL.ShowGridLines = value
             End Set
-        End Property
-
-        Public ReadOnly Property VisibleRange As Range
-            Get
-                Return _activeSheet.Range(_activeSheet.Cells(ScrollRow, ScrollColumn), _activeSheet.Cells(ScrollRow + 40, ScrollColumn + 20))
-            End Get
         End Property
 
         Public Sub Activate()

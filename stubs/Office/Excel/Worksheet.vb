@@ -36,12 +36,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public ReadOnly Property CodeName As String
-            Get
-                Return XL.Name
-            End Get
-        End Property
-
         Public ReadOnly Property Index As Integer
             Get
                 Return _wb.SheetList.IndexOf(Me) + 1

@@ -118,7 +118,7 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Partial Public Class Application
-        ''' <summary>The last Find's settings: FindNext/FindPrevious reuse them, and a Find that leaves LookIn/LookAt/SearchOrder out too, as Excel.</summary>
+        ''' <summary>The last Find's settings: FindNext reuses them, and a Find that leaves LookIn/LookAt/SearchOrder out too, as Excel.</summary>
         Friend FindWhat As String = ""
         Friend FindLookIn As Integer = XlFindLookIn.xlFormulas
         Friend FindLookAt As Integer = XlLookAt.xlPart

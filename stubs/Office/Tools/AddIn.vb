@@ -89,7 +89,6 @@ Namespace Microsoft.Office.Tools
     Public Class Factory
         Private ReadOnly _hostItems As New Dictionary(Of String, Object)
         Private ReadOnly _ribbonFactory As New Ribbon.RibbonFactory()
-        Public Event TaskPanesChanged As EventHandler
 
         Public Sub SetHostItem(cookie As String, item As Object)
             _hostItems(cookie) = item

@@ -13,7 +13,6 @@ Namespace Microsoft.Office.Tools.Ribbon
 
     Public Class RibbonControlId
         Public Property ControlIdType As RibbonControlIdType
-        Public Property OfficeId As String
     End Class
 
     Public Class RibbonControlEventArgs
@@ -76,7 +75,6 @@ Namespace Microsoft.Office.Tools.Ribbon
         Public Property SuperTip As String
         Public Property Description As String
         Public Property ShowImage As Boolean
-        Public Property ShowLabel As Boolean = True
         Public Property ControlSize As Microsoft.Office.Core.RibbonControlSize = Microsoft.Office.Core.RibbonControlSize.RibbonControlSizeRegular
         Public Property Image As Image
         Public ReadOnly Property ControlId As New RibbonControlId()
