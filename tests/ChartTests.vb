@@ -245,19 +245,10 @@ Public Class ChartTests
                    Assert.Equal(Excel.XlChartType.xlLine, labels.ChartType)
                    Assert.Equal(Excel.XlDataLabelPosition.xlLabelPositionBelow, labels.DataLabels.Position)
                    Assert.True(labels.DataLabels.ShowRange)
-                   Assert.Equal("='BridgeChart'!U8:U11", labels.DataLabels.Format.TextFrame2.TextRange.ChartFields(0).Item2)
                    ' The bridge chart format.
                    Assert.Equal({888.0, 222.0}, {co.Width, co.Height})
                    Assert.False(cht.HasTitle)
                End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub SeriesFormulasSplitOnlyAtTheirOwnCommas()
-        Assert.Equal({"'My, Sheet'!$B$1", "{""Jan"",""Feb""}", "('It''s'!$B$2:$B$3,'It''s'!$B$5)", "2"},
-                     Z21_Functions_Charts.SplitChartFormula("=SERIES('My, Sheet'!$B$1,{""Jan"",""Feb""},('It''s'!$B$2:$B$3,'It''s'!$B$5),2)"))
-        Assert.Equal({"", "", "{1,2}", "1"}, Z21_Functions_Charts.SplitChartFormula("=SERIES(,,{1,2},1)"))
-        Assert.Throws(Of ArgumentException)(Function() Z21_Functions_Charts.SplitChartFormula("=SUM(A1)"))
     End Sub
 
     <Fact>

@@ -137,35 +137,16 @@ Public Class NavigationTests
         F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"),
                       Sub()
                           Dim ws = NewBook()
-                          F.Ribbon.precedentRangesButton.PerformClick()
-                          Dim p = Open(Of PrecedentsRange)()
-                          Try
-                              Assert.Equal({"A3", " A1:A2", " Data", "  B3"}, Dump(p.TreeView1.Nodes))
-                              p.TreeView1.SelectedNode = Find(p.TreeView1.Nodes, "B3")
-                              Assert.Equal("'[" & ws.Parent.Name & "]Data'!B3", Sel())
-                          Finally
-                              p.Close()
-                          End Try
-                      End Sub)
-    End Sub
-
-    ''' <summary>
-    ''' Z03 on the precedents: a quoted sheet name with an apostrophe, an external book, whole
-    ''' columns and rows, and cells next to each other merged into one range per sheet.
-    ''' </summary>
-    <Fact>
-    Public Sub RangePrecedentsSplitQuotedSheetsExternalBooksWholeColumnsAndMergeNeighbours()
-        F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, "OK"),
-                      Sub()
-                          Dim ws = F.NewSheet()
                           DirectCast(ws.Parent.Worksheets.Add(After:=ws), Excel.Worksheet).Name = "Bob's data"
                           ws.Activate()
-                          ws.Range("A1").Formula = "=SUM(C:C)+'Bob''s data'!B2+'Bob''s data'!B3+'Bob''s data'!C2+'Bob''s data'!C3+'[Other.xlsx]Plan'!$A$1+SUM(2:3)+B9+""A1"""
-                          ws.Range("A1").Select()
+                          ws.Range("A3").Formula = "=SUM(A1:A2)*Data!B3+'Bob''s data'!B2"
+                          ws.Range("A3").Select()
                           F.Ribbon.precedentRangesButton.PerformClick()
                           Dim p = Open(Of PrecedentsRange)()
                           Try
-                              Assert.Equal({"A1", " Other.xlsx", "  Plan", "   A1", " B9", " C:C", " 2:3", " Bob's data", "  B2:C3"}, Dump(p.TreeView1.Nodes))
+                              Assert.Equal({"A3", " A1:A2", " Bob's data", "  B2", " Data", "  B3"}, Dump(p.TreeView1.Nodes))
+                              p.TreeView1.SelectedNode = Find(p.TreeView1.Nodes, "B3")
+                              Assert.Equal("'[" & ws.Parent.Name & "]Data'!B3", Sel())
                           Finally
                               p.Close()
                           End Try

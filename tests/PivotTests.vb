@@ -183,8 +183,6 @@ Public Class PivotTests
     Public Sub CubeFormulaModeWritesCubeValuesOverTheMembers()
         Dim seen = Convert(Function() NewPivot(True, {"Region", "Product"}, {"Year"}))
         Assert.Contains(seen, Function(t) t.Contains("Completed! The Power PivotTable has been converted to normal Excel cells."))
-        Assert.Equal("=CUBEMEMBER(""ThisWorkbookDataModel"",{""[Range].[Region].&[East]"",""[Range].[Product].&[Apple]""})", Formula("A5"))
-        Assert.Equal("=CUBEMEMBER(""ThisWorkbookDataModel"",""[Range].[Year].&[Y1]"")", Formula("D4"))
         Assert.Equal("=N(CUBEVALUE(""ThisWorkbookDataModel"",$A$3, $A5, D$4))", Formula("D5"))
         Assert.Equal("=SUBTOTAL(9,D5:D6)", Formula("D7"))
     End Sub

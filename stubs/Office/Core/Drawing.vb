@@ -37,18 +37,16 @@ Namespace Microsoft.Office.Core
         Public ReadOnly Property Fill As New FillFormat()
     End Class
 
-    ''' <summary>The text of a chart part and its font; chart fields inserted are kept as (type, formula).</summary>
+    ''' <summary>The text of a chart part and its font.</summary>
     Public Class TextRange2
         Public Property Text As String = ""
         Public ReadOnly Property Font As Font2
-        Public ReadOnly Property ChartFields As New List(Of Tuple(Of MsoChartFieldType, String))
 
         Friend Sub New(font As Font2)
             Me.Font = font
         End Sub
 
         Public Sub InsertChartField(ChartFieldType As MsoChartFieldType, Optional Formula As String = "", Optional Position As Integer = -1)
-            ChartFields.Add(Tuple.Create(ChartFieldType, Formula))
         End Sub
     End Class
 

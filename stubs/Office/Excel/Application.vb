@@ -32,16 +32,12 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property Name As String = "Microsoft Excel"
         Public ReadOnly Property Version As String = "16.0"
         Public ReadOnly Property FindFormat As New CellFormat()
-        Public ReadOnly Property ReplaceFormat As New CellFormat()
         ''' <summary>The handle of the host's window; the host sets it once its window exists.</summary>
         Public Property Hwnd As Integer
 
         ''' <summary>The copy buffer of Range.Copy / Range.Cut, read by PasteSpecial.</summary>
         Friend Property CopySource As Range
         Friend Property CopyIsCut As Boolean
-
-        ''' <summary>Answers the InputBox the way the host lets a user answer it. Tests may replace it.</summary>
-        Public Property InputBoxHandler As Func(Of String, String, Object, Integer, Object)
 
         Public Sub New()
             Workbooks = New Workbooks(Me)
@@ -244,8 +240,7 @@ Namespace Microsoft.Office.Interop.Excel
                                  Optional Left As Object = Nothing, Optional Top As Object = Nothing, Optional HelpFile As Object = Nothing,
                                  Optional HelpContextID As Object = Nothing, Optional Type As Object = Nothing) As Object
             Dim t As Integer = If(Type Is Nothing, 2, CInt(Type))
-            Dim handler = If(InputBoxHandler, AddressOf InputBoxDialog.Show)
-            Return handler(Prompt, If(Title Is Nothing, "Input", CStr(Title)), [Default], t)
+            Return InputBoxDialog.Show(Prompt, If(Title Is Nothing, "Input", CStr(Title)), [Default], t)
         End Function
 
         ''' <summary>Turns the text a user typed in an InputBox into what Excel returns for its Type.</summary>
@@ -270,9 +265,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub SendKeys(Keys As Object, Optional Wait As Object = Nothing)
             System.Windows.Forms.SendKeys.SendWait(CStr(Keys))
         End Sub
-        Public Function Run(Macro As Object, ParamArray args() As Object) As Object
-            Return Nothing
-        End Function
 
         Friend Sub OnSheetSelectionChange(sh As Worksheet, target As Range)
             If Not EnableEvents Then Return

@@ -1,4 +1,4 @@
-' Part of the Excel stand-in: Application.FindFormat / ReplaceFormat (the format a Find matches).
+' Part of the Excel stand-in: Application.FindFormat (the format a Find matches).
 ' It keeps the format properties set on it; a cell matches when it has all of them.
 Namespace Microsoft.Office.Interop.Excel
     Public Class CellFormat

@@ -125,11 +125,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Return DrawingLayout.CellAt(_ws, Left, Top)
             End Get
         End Property
-        Public ReadOnly Property BottomRightCell As Range
-            Get
-                Return DrawingLayout.CellAt(_ws, Left + Width, Top + Height)
-            End Get
-        End Property
 
         Public Sub [Select](Optional Replace As Object = Nothing)
             Chart.Select()

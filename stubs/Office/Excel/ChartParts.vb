@@ -235,14 +235,9 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class PlotArea
         Inherits ChartPart
-        Public Property InsideLeft As Double
-        Public Property InsideTop As Double
-        Public Property InsideWidth As Double
-        Public Property InsideHeight As Double
         Friend Sub New(owner As Chart, width As Double, height As Double)
             MyBase.New(owner)
             Left = 5 : Top = 5 : Me.Width = Math.Max(0, width - 10) : Me.Height = Math.Max(0, height - 10)
-            InsideLeft = 30 : InsideTop = 10 : InsideWidth = Math.Max(0, width - 40) : InsideHeight = Math.Max(0, height - 40)
         End Sub
     End Class
 

@@ -3,28 +3,17 @@ Namespace Microsoft.Office.Interop.Excel
     Public Enum XlCalculation
         xlCalculationAutomatic = -4105
         xlCalculationManual = -4135
-        xlCalculationSemiautomatic = 2
     End Enum
     Public Enum XlCalculationState
-        xlCalculating = 1
         xlDone = 0
-        xlPending = 2
     End Enum
     Public Enum XlMousePointer
         xlDefault = -4143
-        xlWait = 2
-        xlNorthwestArrow = 1
-        xlIBeam = 3
     End Enum
     Public Enum XlSheetVisibility
         xlSheetHidden = 0
         xlSheetVeryHidden = 2
         xlSheetVisible = -1
-    End Enum
-    Public Enum XlWindowState
-        xlMaximized = -4137
-        xlMinimized = -4140
-        xlNormal = -4143
     End Enum
     Public Enum XlReferenceStyle
         xlA1 = 1
@@ -35,15 +24,6 @@ Namespace Microsoft.Office.Interop.Excel
     Public Enum XlAutoFilterOperator
         xlAnd = 1
         xlOr = 2
-        xlTop10Items = 3
-        xlBottom10Items = 4
-        xlTop10Percent = 5
-        xlBottom10Percent = 6
-        xlFilterValues = 7
-        xlFilterCellColor = 8
-        xlFilterFontColor = 9
-        xlFilterIcon = 10
-        xlFilterDynamic = 11
     End Enum
     Public Enum XlAxisGroup
         xlPrimary = 1
@@ -52,7 +32,6 @@ Namespace Microsoft.Office.Interop.Excel
     Public Enum XlAxisType
         xlCategory = 1
         xlValue = 2
-        xlSeriesAxis = 3
     End Enum
     Public Enum XlBorderWeight
         xlHairline = 1
@@ -61,7 +40,6 @@ Namespace Microsoft.Office.Interop.Excel
         xlThick = 4
     End Enum
     Public Enum XlBordersIndex
-        xlDiagonalDown = 5
         xlDiagonalUp = 6
         xlEdgeLeft = 7
         xlEdgeTop = 8
@@ -76,44 +54,21 @@ Namespace Microsoft.Office.Interop.Excel
         xlCellTypeBlanks = 4
         xlCellTypeLastCell = 11
         xlCellTypeVisible = 12
-        xlCellTypeComments = -4144
         xlCellTypeAllFormatConditions = -4172
-        xlCellTypeSameFormatConditions = -4173
         xlCellTypeAllValidation = -4174
-        xlCellTypeSameValidation = -4175
     End Enum
     Public Enum XlSpecialCellsValue
-        xlNumbers = 1
-        xlTextValues = 2
-        xlLogical = 4
         xlErrors = 16
     End Enum
     Public Enum XlChartType
         xlColumnClustered = 51
         xlColumnStacked = 52
-        xlColumnStacked100 = 53
-        xlBarClustered = 57
-        xlBarStacked = 58
         xlLine = 4
-        xlLineMarkers = 65
-        xlLineStacked = 63
         xlPie = 5
-        xlXYScatter = -4169
-        xlArea = 1
-        xlAreaStacked = 76
         xlDoughnut = -4120
-        xlCombination = -4111
     End Enum
     Public Enum XlConnectionType
-        xlConnectionTypeOLEDB = 1
-        xlConnectionTypeODBC = 2
-        xlConnectionTypeXMLMAP = 3
-        xlConnectionTypeTEXT = 4
-        xlConnectionTypeWEB = 5
-        xlConnectionTypeDATAFEED = 6
         xlConnectionTypeMODEL = 7
-        xlConnectionTypeWORKSHEET = 8
-        xlConnectionTypeNOSOURCE = 9
     End Enum
     Public Enum XlConsolidationFunction
         xlAverage = -4106
@@ -127,24 +82,16 @@ Namespace Microsoft.Office.Interop.Excel
         xlSum = -4157
         xlVar = -4164
         xlVarP = -4165
-        xlUnknown = 1000
         xlDistinctCount = 11
     End Enum
     Public Enum XlDataLabelPosition
-        xlLabelPositionCenter = -4108
         xlLabelPositionAbove = 0
         xlLabelPositionBelow = 1
-        xlLabelPositionLeft = -4131
-        xlLabelPositionRight = -4152
-        xlLabelPositionOutsideEnd = 2
-        xlLabelPositionInsideEnd = 3
-        xlLabelPositionInsideBase = 4
         xlLabelPositionBestFit = 5
     End Enum
     Public Enum XlDisplayDrawingObjects
         xlDisplayShapes = -4104
         xlHide = 3
-        xlPlaceholders = 2
     End Enum
     Public Enum XlFileFormat
         xlOpenXMLWorkbook = 51
@@ -172,18 +119,6 @@ Namespace Microsoft.Office.Interop.Excel
     Public Enum XlFormatConditionType
         xlCellValue = 1
         xlExpression = 2
-        xlColorScale = 3
-        xlDatabar = 4
-        xlTop10 = 5
-        xlIconSets = 6
-        xlUniqueValues = 8
-        xlTextString = 9
-        xlBlanksCondition = 10
-        xlTimePeriod = 11
-        xlAboveAverageCondition = 12
-        xlNoBlanksCondition = 13
-        xlErrorsCondition = 16
-        xlNoErrorsCondition = 17
     End Enum
     Public Enum XlHAlign
         xlHAlignCenter = -4108
@@ -208,11 +143,6 @@ Namespace Microsoft.Office.Interop.Excel
     End Enum
     Public Enum XlDeleteShiftDirection
         xlShiftToLeft = -4159
-        xlShiftUp = -4162
-    End Enum
-    Public Enum XlInsertFormatOrigin
-        xlFormatFromLeftOrAbove = 0
-        xlFormatFromRightOrBelow = 1
     End Enum
     Public Enum XlLayoutRowType
         xlCompactRow = 0
@@ -231,13 +161,9 @@ Namespace Microsoft.Office.Interop.Excel
     End Enum
     Public Enum XlLink
         xlExcelLinks = 1
-        xlOLELinks = 2
-        xlPublishers = 5
-        xlSubscribers = 6
     End Enum
     Public Enum XlLinkType
         xlLinkTypeExcelLinks = 1
-        xlLinkTypeOLELinks = 2
     End Enum
     Public Enum XlLookAt
         xlWhole = 1
@@ -255,17 +181,9 @@ Namespace Microsoft.Office.Interop.Excel
         xlPasteAllExceptBorders = 7
         xlPasteFormats = -4122
         xlPasteFormulas = -4123
-        xlPasteComments = -4144
         xlPasteValues = -4163
-        xlPasteColumnWidths = 8
-        xlPasteValidation = 6
-        xlPasteFormulasAndNumberFormats = 11
-        xlPasteValuesAndNumberFormats = 12
-        xlPasteAllUsingSourceTheme = 13
-        xlPasteAllMergingConditionalFormats = 14
     End Enum
     Public Enum XlPattern
-        xlPatternAutomatic = -4105
         xlPatternChecker = 9
         xlPatternCrissCross = 16
         xlPatternDown = -4121
@@ -303,8 +221,6 @@ Namespace Microsoft.Office.Interop.Excel
         xlRepeatLabels = 2
     End Enum
     Public Enum XlPivotTableSourceType
-        xlScenario = 4
-        xlConsolidation = 3
         xlDatabase = 1
         xlExternal = 2
         xlPivotTable = -4148
@@ -324,11 +240,9 @@ Namespace Microsoft.Office.Interop.Excel
     End Enum
     Public Enum XlSortDataOption
         xlSortNormal = 0
-        xlSortTextAsNumbers = 1
     End Enum
     Public Enum XlSortMethod
         xlPinYin = 1
-        xlStroke = 2
     End Enum
     Public Enum XlSortOrder
         xlAscending = 1
@@ -342,12 +256,6 @@ Namespace Microsoft.Office.Interop.Excel
         xlGuess = 0
         xlYes = 1
         xlNo = 2
-    End Enum
-    Public Enum XlSortOn
-        xlSortOnValues = 0
-        xlSortOnCellColor = 1
-        xlSortOnFontColor = 2
-        xlSortOnIcon = 3
     End Enum
     Public Enum XlSubtototalLocationType
         xlAtTop = 1
@@ -371,13 +279,6 @@ Namespace Microsoft.Office.Interop.Excel
         xlUnderlineStyleNone = -4142
         xlUnderlineStyleSingle = 2
         xlUnderlineStyleSingleAccounting = 4
-    End Enum
-    Public Enum XlSheetType
-        xlChart = -4109
-        xlDialogSheet = -4116
-        xlExcel4IntlMacroSheet = 4
-        xlExcel4MacroSheet = 3
-        xlWorksheet = -4167
     End Enum
     Public Enum XlCutCopyMode
         xlCopy = 1

@@ -95,11 +95,6 @@ Namespace Microsoft.Office.Interop.Excel
                 DN.Name = value
             End Set
         End Property
-        Public ReadOnly Property NameLocal As String
-            Get
-                Return Name
-            End Get
-        End Property
         Public Property RefersTo As Object
             Get
                 Return "=" & DN.RefersTo
@@ -108,11 +103,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Dim s = CStr(value)
                 DN.RefersTo = If(s.StartsWith("="), s.Substring(1), s)
             End Set
-        End Property
-        Public ReadOnly Property RefersToLocal As Object
-            Get
-                Return RefersTo
-            End Get
         End Property
         Public Property Value As String
             Get

@@ -762,11 +762,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Return Cells(_rowRng, "RowRange")
             End Get
         End Property
-        Public ReadOnly Property ColumnRange As Range
-            Get
-                Return Cells(_colRng, "ColumnRange")
-            End Get
-        End Property
         Public ReadOnly Property PageRange As Range
             Get
                 Return Cells(_pageRng, "PageRange")

@@ -100,11 +100,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Return If(_chart IsNot Nothing, _chart.TopLeftCell, _cell)
             End Get
         End Property
-        Public ReadOnly Property BottomRightCell As Range
-            Get
-                Return If(_chart IsNot Nothing, _chart.BottomRightCell, _cell)
-            End Get
-        End Property
         Public Property Left As Double
             Get
                 Return If(_chart IsNot Nothing, _chart.Left, DrawingLayout.ColumnLeft(_cell.Worksheet, _cell.Column + 1))
