@@ -302,6 +302,8 @@ Module ToolboxB
 
                 ReleaseComObjects(area)
             Next
+            ' Rows at indent 0 or outline level 1 are written too, as level 1.
+            If mergedAddressList.Count > 0 Then mergedAddressListByLevel(1) = mergedAddressList
 
             updateText = "Applying Formatting..."
             maxProgress = 0

@@ -56,7 +56,7 @@ Module Z03_Functions_RangeAddresses
     ''' Replaces every "..." string literal by spaces of the same length, so positions still match
     ''' the original text.
     ''' </summary>
-    Private Function BlankStringLiterals(formula As String) As String
+    Public Function BlankStringLiterals(formula As String) As String
         Return Regex.Replace(formula, """[^""]*""", Function(m) New String(" "c, m.Length))
     End Function
 

@@ -219,7 +219,7 @@ Module _1c_ToolboxC
     End Sub
 
     Private Function NeedTranspose(range1 As Excel.Range, range2 As Excel.Range) As Boolean
-        Return range1.Rows.Count = range2.Columns.Count And range1.Columns.Count = range2.Rows.Count
+        Return range1.Rows.Count = range2.Columns.Count And range1.Columns.Count = range2.Rows.Count And range1.Rows.Count <> range2.Rows.Count
     End Function
 
     Public Sub CopyExactFormula()
@@ -380,9 +380,9 @@ Module _1c_ToolboxC
                             Dim value As String = refCell.Formula
                             Dim numericValue As Double
                             ' The referenced formula is inlined without its "=". With A1 holding
-                            ' "=B1*2", the formula "=A1+C1" becomes "=B1*2+C1".
+                            ' "=B1*2", the formula "=A1+C1" becomes "=(B1*2)+C1".
                             If value.StartsWith("=") AndAlso value.Length > 1 Then
-                                value = value.Substring(1) ' Eliminate the leading "="
+                                value = "(" & value.Substring(1) & ")" ' Eliminate the leading "=" and keep the precedence
                             Else
                                 ' Check if the value is not a number, then enclose it in literal quotes
                                 If Not Double.TryParse(value, numericValue) Then
@@ -393,9 +393,10 @@ Module _1c_ToolboxC
                                 End If
                             End If
 
-                            ' Every occurrence of the address text in the formula is replaced, not
-                            ' only the first.
-                            formula = formula.Replace(cellContent, value)
+                            ' Only the matched reference is replaced, where it stands: B1 in
+                            ' "=B1+B10" leaves B10 and text in quotes as they are.
+                            Dim refPos As Integer = BlankStringLiterals(formula).IndexOf(cellContent)
+                            formula = formula.Remove(refPos, cellContent.Length).Insert(refPos, value)
                             WriteToFormulaOrFormula2(formula, cell)
                             successfulTransformationCount += 1
                         End If
@@ -569,7 +570,7 @@ Module _1c_ToolboxC
             If highlighted = 0 Then
                 ShowWarningBox("No differences have been found. Both ranges contain the same items.", "No Differences Found")
             Else
-                ShowCompletedMessageBox($"Completed! {highlighted} cell{SHaveHas(highlighted)} with items missing in the other range {haveHasFlag(highlighted)} been highlighted.", "Completed")
+                ShowCompletedMessageBox($"Completed! {highlighted} cell{singularPluralFlag(highlighted)} with items missing in the other range {haveHasFlag(highlighted)} been highlighted.", "Completed")
             End If
         Catch ex As Exception
             OptimizedMode(False)
