@@ -806,7 +806,7 @@ Module FormulasModule
 
             If outputcell Is Nothing Then Exit Sub
 
-            If CheckInputValidity(rangeB, rowCriteriaCt) = False Then Exit Sub
+            If CheckInputValidity(outputcell, rowCriteriaCt) = False Then Exit Sub
 
             outputcell.Worksheet.Activate()
             outputcell.Select()

@@ -400,9 +400,11 @@ Module SumAndSubtotals
                                 .interior.color = ColorTranslator.ToOle(Color.Red)
                             End With
                         Next
-                    Else
-                        OutputFromArrayToRng(rngList(rngidx), origFormulaList(rngidx), True)
                     End If
+                Next
+            Else
+                For rngidx = 0 To rngList.Count - 1
+                    OutputFromArrayToRng(rngList(rngidx), origFormulaList(rngidx), True)
                 Next
             End If
         End If

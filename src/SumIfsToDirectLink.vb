@@ -45,7 +45,7 @@ Module SumIfsToDirectLink
         Dim critRangesStr As New List(Of String)
         Dim critValsStr As New List(Of String)
 
-        Dim i As Integer = 0
+        Dim evalCases As New List(Of EvaluationCase)
 
         For prmDex As Integer = 1 To paramList.Count - 1 Step 2
             critRangesStr.Add(paramList(prmDex))
@@ -82,9 +82,10 @@ Module SumIfsToDirectLink
                 valueStr = "0"
             End If
 
-            ' i is one operator case shared by all criteria. A criterion that starts with an
-            ' operator sets it; one without leaves it unchanged.
+            ' Each criterion has its own operator case; one without an operator is EqualTo.
+            Dim i As Integer = 0
             HasMathOperatorAtStart(i, valueStr)
+            evalCases.Add(i)
 
             critValsStr.Add(valueStr)
 
@@ -143,7 +144,7 @@ Module SumIfsToDirectLink
             Next
         End If
 
-        Dim cellsInSumIfs As List(Of String) = FindCellsInSumIfs(sumRange, critRanges, critValsStr, i)
+        Dim cellsInSumIfs As List(Of String) = FindCellsInSumIfs(sumRange, critRanges, critValsStr, evalCases)
 
         ' finally, prepare the DirectLinks
         Dim targetWs As String = sumRange.Worksheet.Name
@@ -250,7 +251,7 @@ Module SumIfsToDirectLink
         End If
     End Sub
 
-    Public Function FindCellsInSumIfs(sumRange As Excel.Range, criteriaRanges As List(Of Excel.Range), criteriaValues As List(Of String), evalCase As EvaluationCase) As List(Of String)
+    Public Function FindCellsInSumIfs(sumRange As Excel.Range, criteriaRanges As List(Of Excel.Range), criteriaValues As List(Of String), evalCase As List(Of EvaluationCase)) As List(Of String)
         Dim currentColName As String = colNumbToLet(sumRange.Column)
         Dim originalSumRange As Object = GetValuesArrayFromArea(sumRange, False)
         Dim currentRow As Integer = sumRange.Row
@@ -290,21 +291,27 @@ Module SumIfsToDirectLink
 
         Return resultCells
     End Function
-    Private Function AllCriteriaMatch(rowIdx As Integer, colIdx As Integer, criteriaArray As List(Of Object), criteriaValues As List(Of String), evalCase As EvaluationCase) As Boolean
+    Private Function AllCriteriaMatch(rowIdx As Integer, colIdx As Integer, criteriaArray As List(Of Object), criteriaValues As List(Of String), evalCase As List(Of EvaluationCase)) As Boolean
         ' Now we have the value of the element. Convert the cell string and compare if the criteria value is met
         ' Check current value at array index [i, j] against criteria A criteria range value value.
         For i As Integer = 0 To criteriaArray.Count - 1
-            Dim valueThisCell As String = ""
+            Dim valueThisCell As Object = ""
 
             ' An empty criteria cell is compared as "".
             If Not criteriaArray(i)(rowIdx, colIdx) Is Nothing Then
                 valueThisCell = criteriaArray(i)(rowIdx, colIdx).ToString
             End If
-            Dim valueThisCriteria As String = criteriaValues(i).ToString
+            Dim valueThisCriteria As Object = criteriaValues(i).ToString
+            ' Two numbers are compared as numbers, so 100 > 15; anything else as text.
+            Dim cellNumber, criteriaNumber As Double
+            If Double.TryParse(valueThisCell, cellNumber) AndAlso Double.TryParse(valueThisCriteria, criteriaNumber) Then
+                valueThisCell = cellNumber
+                valueThisCriteria = criteriaNumber
+            End If
 
             ' Check the evaluation case for the criteria cell go through the enumerator and check
 
-            Select Case evalCase
+            Select Case evalCase(i)
                 Case EvaluationCase.EqualTo
                     If valueThisCriteria <> valueThisCell Then
                         Return False

@@ -152,16 +152,21 @@ Public Class FormulaAndFormatTests
 
     <Fact>
     Public Sub CreateSumIfsBuildsTheFormulaFromFourPrompts()
+        Dim ws = F.OnUi(Function() F.NewSheet({"Name", "Region", Nothing, "Amount", Nothing, "North"},
+                                              {"a", "North", Nothing, 10, Nothing, "North"},
+                                              {"b", "South", Nothing, 20},
+                                              {"c", "North", Nothing, 30},
+                                              {"d", "South", Nothing, 40}))
         Run(Sub()
-                Dim ws = F.NewSheet({"Name", "Region", Nothing, "Amount", Nothing, "North"},
-                                    {"a", "North", Nothing, 10, Nothing, "North"},
-                                    {"b", "South", Nothing, 20},
-                                    {"c", "North", Nothing, 30},
-                                    {"d", "South", Nothing, 40})
                 F.Ribbon.CreateSumIfsButton.PerformClick()
                 Assert.Equal("=SUMIFS($D$2:$D$5,$B$2:$B$5,$F2)", CStr(ws.Range("G2").Formula))
                 Assert.Equal(40.0, CDbl(ws.Range("G2").Value))
             End Sub, "D2:D5", "B2", "F2", "G2")
+        ' As many criteria cells as criteria ranges: one too few or one too many is refused.
+        Dim seen = Run(Sub() F.Ribbon.CreateSumIfsButton.PerformClick(), "D2:D5", "A2,B2", "F2", "H2")
+        seen.AddRange(Run(Sub() F.Ribbon.CreateSumIfsButton.PerformClick(), "D2:D5", "B2", "F1:F2", "H2"))
+        Assert.Equal(2, seen.Where(Function(t) t.Contains("The number of criteria does not match")).Count())
+        Assert.Equal("", F.OnUi(Function() CStr(ws.Range("H2").Formula)))
     End Sub
 
     <Fact>
@@ -184,15 +189,47 @@ Public Class FormulaAndFormatTests
                 Dim ws = F.NewSheet({"North", "x", 10, Nothing, "=SUMIFS(C1:C4,A1:A4,""<>North"")", "South"},
                                     {"South", "y", 20, Nothing, "=SUMIFS(C1:C4,A1:A4,F1)"},
                                     {"North", "y", 30, Nothing, "=SUMIFS(C1:C4,A1:A4,""North"",B1:B4,""y"")"},
-                                    {"East", "y", 40, Nothing, "=SUMIFS(C1:C4,A1:A4,""Nowhere"")"})
-                ws.Range("E1:E4").Select()
+                                    {"East", "y", 40, Nothing, "=SUMIFS(C1:C4,A1:A4,""Nowhere"")"},
+                                    {Nothing, Nothing, Nothing, Nothing, "=SUMIFS(C1:C4,A1:A4,""North"",C1:C4,"">15"")"},
+                                    {Nothing, Nothing, Nothing, Nothing, "=SUMIFS(C1:C4,C1:C4,"">5"")"})
+                ws.Range("E1:E6").Select()
                 TransformSumIfsToDirectLink()
                 Assert.Equal("=SUM(C2,C4)", CStr(ws.Range("E1").Formula).ToUpper())
                 Assert.Equal("=C2", CStr(ws.Range("E2").Formula).ToUpper())
                 Assert.Equal("=C3", CStr(ws.Range("E3").Formula).ToUpper())
                 ' No matching cell leaves the SUMIFS as it was.
                 Assert.Equal("=SUMIFS(C1:C4,A1:A4,""NOWHERE"")", CStr(ws.Range("E4").Formula).ToUpper())
+                ' Each criterion keeps its own operator; numbers are compared as numbers (10 > 5).
+                Assert.Equal("=C3", CStr(ws.Range("E5").Formula).ToUpper())
+                Assert.Equal("=SUM(C1:C4)", CStr(ws.Range("E6").Formula).ToUpper())
             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The converter compares without wildcards, so "a*" finds one of SUMIFS' two cells: asked
+    ''' about the different value, No keeps every area's SUMIFS, Yes converts them all and marks
+    ''' the difference.
+    ''' </summary>
+    <Fact>
+    Public Sub SumIfsConversionWithDifferentValuesKeepsOrMarksAsAnswered()
+        Dim ws = F.OnUi(Function() F.NewSheet({"ab", 10, Nothing, Nothing, "=SUMIFS(B1:B2,A1:A2,""a*"")", Nothing, "=SUMIFS(B1:B2,A1:A2,""ab"")"},
+                                              {"a*", 20}))
+        Dim convert = Function(reply As String) F.WithDialogs(Sub(d) AddInFixture.ClickButton(d, If(AddInFixture.DialogText(d).Contains("?"), reply, "OK")),
+                                                              Sub()
+                                                                  ws.Range("E1,G1").Select()
+                                                                  TransformSumIfsToDirectLink()
+                                                              End Sub)
+        Assert.Contains(convert("No"), Function(t) t.Contains("Different Values"))
+        F.OnUi(Sub()
+                   Assert.Equal("=SUMIFS(B1:B2,A1:A2,""A*"")", CStr(ws.Range("E1").Formula).ToUpper())
+                   Assert.Equal("=SUMIFS(B1:B2,A1:A2,""AB"")", CStr(ws.Range("G1").Formula).ToUpper())
+               End Sub)
+        Assert.Contains(convert("Yes"), Function(t) t.Contains("Different Values"))
+        F.OnUi(Sub()
+                   Assert.Equal("=B2", CStr(ws.Range("E1").Formula).ToUpper())
+                   Assert.Equal(CDbl(Drawing.ColorTranslator.ToOle(Drawing.Color.Red)), CDbl(ws.Range("E1").Interior.Color))
+                   Assert.Equal("=B1", CStr(ws.Range("G1").Formula).ToUpper())
+               End Sub)
     End Sub
 
     <Fact>
