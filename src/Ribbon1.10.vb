@@ -333,10 +333,10 @@ Partial Public Class Ribbon1
             Dim laEndCells As Excel.Range = Nothing
 
             OptimizedMode(True)
-            ' One token list per input row. Rows without CUBEMEMBER keep an empty list and produce
-            ' blank cells.
+            ' One token list per input cell (the input is one row or one column). Cells without
+            ' CUBEMEMBER keep an empty list and produce blank cells.
             Dim myList As New List(Of List(Of String))
-            For i = 0 To myRange.Rows.Count - 1
+            For i = 0 To myRange.Cells.Count - 1
                 Dim myInternalList As New List(Of String)
                 myList.Add(myInternalList)
             Next
@@ -368,10 +368,11 @@ Partial Public Class Ribbon1
                         ' =CUBEMEMBER("C","[A].[x]","[A].[y]") this gives "[A].[x]","[A].[y]",
                         ' which splits into two single-member formulas.
                         Dim myInputPart = myInput.Substring(myStarterPos - 1, myEndPos2 - myStarterPos + 3)
-                        myList(i) = SplitOutsideBrackets(myInputPart)
+                        ' i + j is the cell's place in the input, as one of them is always 0.
+                        myList(i + j) = SplitOutsideBrackets(myInputPart)
 
-                        If max < myList(i).Count Then
-                            max = myList(i).Count
+                        If max < myList(i + j).Count Then
+                            max = myList(i + j).Count
                         End If
                     End If
                 Next
@@ -429,7 +430,7 @@ Partial Public Class Ribbon1
             laEndCells.Formula = laEndCells.Formula
             laEndCells.Select()
 
-            ShowCompletedMessageBox("Completed! The criteria in the CUBEMEMBER functions have been replaced with cell references. The criteria are now included in the referenced cells.", "Completed", Nothing)
+            ShowCompletedMessageBox("Completed! The nested CUBEMEMBER functions have been split. Each criterion is now in a separate cell.", "Completed", Nothing)
         Catch ex As Exception
             OptimizedMode(False)
             GeneralErrorBox(ex)
@@ -497,7 +498,7 @@ Partial Public Class Ribbon1
             ' handles each area on its own.
             For Each loArea As Excel.Range In myRange.Areas
                 ' A failing area is skipped without a message and the other areas still run.
-                ' hasFunction records that an area was written back, not that it held a CUBEVALUE.
+                ' hasFunction records that a cell was wrapped.
                 Try
                     Dim targetRange = GetRangeWithValues(loArea, "*")
 
@@ -511,12 +512,12 @@ Partial Public Class Ribbon1
                             If targetArray(i, j).startswith("=") AndAlso targetArray(i, j).Contains("CUBEVALUE") Then
                                 Dim myNewFormula As String = targetArray(i, j)
                                 targetArray(i, j) = "=N(" & myNewFormula.Substring(1) & ")"
+                                hasFunction = True
                             End If
                         Next
                     Next
 
                     OutputFromArrayToRng(targetRange, targetArray, True)
-                    hasFunction = True
                 Catch ex As Exception
                 End Try
             Next
