@@ -65,6 +65,7 @@ Partial Public Class FormatSettings
         ' Label1 is only ever shown here and is never hidden again by this form.
         If Globals.ThisAddIn.activeProfileName = "Default" Then
             Label1.Visible = True
+            ifErrorCB.Enabled = False
         End If
     End Sub
 

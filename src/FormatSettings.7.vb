@@ -60,8 +60,8 @@ Partial Public Class FormatSettings
         'grid lines
         newNS.sheetSettings.gridLines = GridlinesNSYes.Checked
 
-        'update relevant user profile custom format settings object
-        Globals.ThisAddIn.activeProfileOtherSettings = New _9ZZ_CustomSettings(newNS)
+        'update the new-sheet settings of the relevant user profile
+        Globals.ThisAddIn.activeProfileOtherSettings.sheetSettings = New _9ZZ_CustomSettings.SheetProperties(newNS.sheetSettings)
         Globals.ThisAddIn.UserProfiles(Globals.ThisAddIn.activeProfileName).CustomOtherSetting = Globals.ThisAddIn.activeProfileOtherSettings
         SaveJsonFormats()
 

@@ -267,6 +267,44 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub IfErrorTermIsLockedForDefaultAndKeptByTheNewSheetSave()
+        Dim form As FormatSettings = Nothing
+        Try
+            F.OnUi(Sub() form = OpenSettings())
+            ' With Default active from the start, the box takes no term: typed in and left.
+            F.WithDialogs(Answer(""), Sub()
+                                          form.TabControl1.SelectedIndex = 2
+                                          form.ifErrorCB.Focus()
+                                          form.ifErrorCB.Text = "zzz"
+                                          form.SymbolsCB.Focus()
+                                      End Sub)
+            F.OnUi(Sub()
+                       Assert.Equal("n.a.", F.AddIn.UserProfiles("Default").CustomOtherSetting.ifErrorTerm)
+                       form.TabControl1.SelectedIndex = 0
+                   End Sub)
+            CopyDefaultAs(form, "Mine")
+            F.WithDialogs(Answer("→"), Sub()
+                                           form.TabControl1.SelectedIndex = 2
+                                           form.ifErrorCB.Focus()
+                                           form.ifErrorCB.Text = "n/v"
+                                           form.SymbolsCB.Focus()
+                                           form.SymbolsCB.SelectedIndex = 0
+                                           form.SymbolsSaveButton.PerformClick()
+                                           form.TabControl1.SelectedIndex = 3
+                                           form.SaveNSFormats.PerformClick()
+                                       End Sub)
+            F.OnUi(Sub()
+                       Dim mine = F.AddIn.UserProfiles("Mine").CustomOtherSetting
+                       Assert.Equal({"n/v", "→"}, {mine.ifErrorTerm, mine.symbols(0)})
+                       Assert.Same(mine, F.AddIn.activeProfileOtherSettings)
+                       Assert.Contains("""ifErrorTerm"":""n/v""", Project_Sloth.My.MySettings.Default.CustomFormatsUserprofilesJSON)
+                   End Sub)
+        Finally
+            Reset(form)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NewSheetRangesAndGridlinesAreSavedAndUsedByNewSheet()
         Dim form As FormatSettings = Nothing
         Try
