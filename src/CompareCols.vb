@@ -94,8 +94,8 @@ Public Class CompareCols : Implements Ribbon1.ICloseRequestable
     ''' <summary>
     ''' Inserts the chosen rows of src (0-based offsets) into trg, each right below the last trg cell
     ''' holding the nearest item above it in src that trg has, or on top of trg when there is none.
-    ''' Entire rows are inserted so that the lines beside trg (such as a P&amp;L) stay whole. trg is
-    ''' returned grown by the inserted rows, and the function returns the trg offsets the rows went in
+    ''' Each goes in as a cell of trg's column, shifting the cells below it down. trg is returned
+    ''' grown by the inserted cells, and the function returns the trg offsets the cells went in
     ''' before.
     ''' </summary>
     Private Function InsertMissing(src As Range, ByRef trg As Range, chosen As List(Of Integer)) As List(Of Integer)
@@ -123,7 +123,7 @@ Public Class CompareCols : Implements Ribbon1.ICloseRequestable
         ' last first, which leaves them in src order.
         Dim ordered = inserts.OrderBy(Function(x) x.Item1).ToList()
         For n As Integer = ordered.Count - 1 To 0 Step -1
-            ws.Cells(startRow + ordered(n).Item1, col).EntireRow.Insert(XlInsertShiftDirection.xlShiftDown)
+            ws.Cells(startRow + ordered(n).Item1, col).Insert(XlInsertShiftDirection.xlShiftDown)
             ws.Cells(startRow + ordered(n).Item1, col).Value2 = ordered(n).Item2
         Next
 

@@ -43,7 +43,7 @@ Public Class CreateLinksToSheetsForm
         ' and replaced.
         ReleaseComObjects(oRng)
         oRng = newOutputRng
-        TextBox1.Text = String.Format("{0}'!{1}", oRng.Worksheet.Name, oRng.Address(0, 0))
+        TextBox1.Text = String.Format("'{0}'!{1}", oRng.Worksheet.Name, oRng.Address(0, 0))
         StartButton.Focus()
         StartButton.Select()
     End Sub

@@ -254,7 +254,7 @@ Public Class Worksheets : Implements Ribbon1.ICloseRequestable
                 If noError Then
                     Dim savepath As String = IO.Path.Combine(folderpath, ws.Name & ".xlsx")
                     Dim duplicateCounter As Integer = 1
-                    While IO.File.Exists(savepath) OrElse IsWorkbookOpen(IO.Path.GetFileName(savepath))
+                    While IO.File.Exists(savepath) OrElse IsWorkbookOpen(savepath)
                         savepath = IO.Path.Combine(folderpath, ws.Name & "(" & duplicateCounter & ").xlsx")
                         duplicateCounter += 1
                     End While

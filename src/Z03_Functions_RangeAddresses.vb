@@ -265,8 +265,8 @@ Module Z03_Functions_RangeAddresses
     End Function
 
     ''' <summary>
-    ''' "A1", "'Sheet'!A1" or "'[Book]Sheet'!A1" according to the case. Apostrophes in the sheet
-    ''' name are doubled.
+    ''' "A1", "'Sheet'!A1" or "'[Book]Sheet'!A1" according to the case, on every
+    ''' area of a list such as "A1,B3". Apostrophes in the sheet name are doubled.
     ''' </summary>
     Public Function CreateCellReferenceByCase(refCase As ReferenceCase, wbName As String, wsName As String, cellAddress As String) As String
         Dim sheet As String = wsName
@@ -275,9 +275,9 @@ Module Z03_Functions_RangeAddresses
             Case ReferenceCase.SameWorkbookSameWorksheet
                 Return cellAddress
             Case ReferenceCase.SameWorkbookDiffWorksheet
-                Return "'" & sheet & "'!" & cellAddress
+                Return "'" & sheet & "'!" & cellAddress.Replace(",", ",'" & sheet & "'!")
             Case Else
-                Return "'[" & wbName & "]" & sheet & "'!" & cellAddress
+                Return "'[" & wbName & "]" & sheet & "'!" & cellAddress.Replace(",", ",'[" & wbName & "]" & sheet & "'!")
         End Select
     End Function
 

@@ -216,9 +216,9 @@ Module Z04_Functions_Ranges
             firstCol = firstCol + offCol
             lastCol = lastCol + offCol
         End If
-        ' A result starting at row 0 or ending at column 0 has no valid address, so the input
+        ' A result starting above row 1 or left of column 1 has no valid address, so the input
         ' range is returned unchanged.
-        If firstRow = 0 OrElse lastCol = 0 Then
+        If firstRow < 1 OrElse firstCol < 1 OrElse lastCol = 0 Then
             ReleaseComObjects(resWS)
             Return rng
         Else

@@ -177,7 +177,7 @@ Public Class SelectionTests
                      steps.Add(Sel())
                      p.resizeRowCustomButton.PerformClick()
                      steps.Add(Sel())
-                     n = -1 ' off the sheet: the selection stays
+                     n = -1 ' A2:C5 would leave the sheet: it stays, D6:E8 moves
                      p.moveColCustomButton.PerformClick()
                      steps.Add(Sel())
                      p.resizeEntireRowButton.PerformClick()
@@ -192,9 +192,17 @@ Public Class SelectionTests
                      ws.Range("B2:C3,E7").Select()
                      p.transposeButton.PerformClick()
                      steps.Add(Sel())
+                     ' Three columns left of, or three rows above, A1:B2: that area stays, others move.
+                     ws.Range("A1:B2").Select()
+                     n = -3
+                     p.moveColCustomButton.PerformClick()
+                     steps.Add(Sel())
+                     ws.Range("A1:B2,D5:E6").Select()
+                     p.moveRowCustomButton.PerformClick()
+                     steps.Add(Sel())
                      p.CloseButton.PerformClick()
                  End Sub, Number(Function() n))
-        Assert.Equal({"A2:B3,D6", "A2:C3,D6:E6", "A2:C5,D6:E8", "A2:C5,D6:E8", "2:5,6:8", "B2:C3,B7:C8,B9:C10", "B2:C3,E2:F3", "B2:C3,G5"}, steps)
+        Assert.Equal({"A2:B3,D6", "A2:C3,D6:E6", "A2:C5,D6:E8", "A2:C5,C6:D8", "2:5,6:8", "B2:C3,B7:C8,B9:C10", "B2:C3,E2:F3", "B2:C3,G5", "A1:B2", "A1:B2,D2:E3"}, steps)
         Assert.Null(F.Ribbon.modifySelectCTRL)
     End Sub
 
@@ -394,10 +402,10 @@ Public Class SelectionTests
                             End Sub, Typing("Sheet1!A1:A4", "Sheet1!C1:C3"))
         Assert.Equal("COGS/A2/Column B;Tax/A4/Column B;Other/C3/Column A", listed)
         Assert.Equal("A2,C3,A4", selected)
-        ' Each goes in below the nearest item above it that the other column holds; the rows
-        ' inserted for column B moved column A's range too.
-        Assert.Equal("Rev,,COGS,,Opex,Tax,Other", String.Join(",", ws.Range("A1:A7").Cells.Cast(Of Excel.Range).Select(Function(c) CStr(c.Value2))))
-        Assert.Equal("Rev,COGS,Opex,Tax,Other,,", String.Join(",", ws.Range("C1:C7").Cells.Cast(Of Excel.Range).Select(Function(c) CStr(c.Value2))))
+        ' Each goes into its own column below the nearest item above it that the other column
+        ' holds, so the two lists line up.
+        Assert.Equal("Rev,COGS,Opex,Tax,Other,", String.Join(",", ws.Range("A1:A6").Cells.Cast(Of Excel.Range).Select(Function(c) CStr(c.Value2))))
+        Assert.Equal("Rev,COGS,Opex,Tax,Other,", String.Join(",", ws.Range("C1:C6").Cells.Cast(Of Excel.Range).Select(Function(c) CStr(c.Value2))))
         Assert.Equal("0", after)
         Assert.Contains(seen, Function(t) t.Contains("3 items have been inserted"))
         Assert.Null(F.Ribbon.CompareColsCTRL)
