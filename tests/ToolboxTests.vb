@@ -195,12 +195,14 @@ Public Class ToolboxTests
 
     <Fact>
     Public Sub CreateHyperlinkLinksEachFormulaCellToItsFirstReference()
-        Dim ws = Sheet({"=C3+D4", 5})
-        F.OnUi(Sub() ws.Range("A1:B1").Select())
+        Dim ws = Sheet({"=C3+D4", 5, "=SUM(C1:C2)"})
+        F.OnUi(Sub() ws.Range("A1:C1").Select())
         Run(Sub() CreateHyperlink(GetSelectedRange(F.App)), {})
         F.OnUi(Sub()
-                   Assert.Equal(1, ws.Hyperlinks.Count)
+                   Assert.Equal(2, ws.Hyperlinks.Count)
                    Assert.Matches("^(Sheet1!)?C3$", CStr(ws.Range("A1").Hyperlinks(1).SubAddress))
+                   Assert.Equal("", ws.Range("C1").Hyperlinks(1).Address)
+                   Assert.Matches("^(Sheet1!)?C1:C2$", CStr(ws.Range("C1").Hyperlinks(1).SubAddress))
                End Sub)
     End Sub
 

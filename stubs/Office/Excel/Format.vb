@@ -531,7 +531,8 @@ Namespace Microsoft.Office.Interop.Excel
             Dim last As Hyperlink = Nothing
             For Each p In rng.CellPoints().ToList()
                 Dim cell = rng.XLCell(p.Row, p.Col)
-                Dim link = If(addr = "", New XLHyperlink(subAddr, tip),
+                ' InternalAddress set as such: ClosedXML would read e.g. "C1:C2" as a URI.
+                Dim link = If(addr = "", New XLHyperlink(subAddr, tip) With {.InternalAddress = subAddr},
                               New XLHyperlink(New Uri(addr & If(subAddr = "", "", "#" & subAddr), UriKind.RelativeOrAbsolute), tip))
                 cell.SetHyperlink(link)
                 If TypeOf TextToDisplay Is String Then
@@ -593,7 +594,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim cell = Link.Cell
             Dim tip = Link.Tooltip
             Link.Delete()
-            cell.SetHyperlink(If(addr = "", New XLHyperlink(subAddr, tip), New XLHyperlink(New Uri(addr & If(subAddr = "", "", "#" & subAddr), UriKind.RelativeOrAbsolute), tip)))
+            cell.SetHyperlink(If(addr = "", New XLHyperlink(subAddr, tip) With {.InternalAddress = subAddr}, New XLHyperlink(New Uri(addr & If(subAddr = "", "", "#" & subAddr), UriKind.RelativeOrAbsolute), tip)))
         End Sub
 
         Public ReadOnly Property Range As Range
