@@ -265,6 +265,7 @@ Public Class FormulaAndFormatTests
                 Assert.True(form.IsDisposed)
                 Assert.Equal("=INDIRECT(""'""&$C1&""'!B1"")*2", CStr(ws.Range("A1").Formula))
                 Assert.Equal("=INDIRECT(""'""&$C2&""'!B2"")*2", CStr(ws.Range("A2").Formula))
+                Assert.Equal(14.0, ws.Range("A2").Value)
                 Assert.Equal("Jan", CStr(ws.Range("C2").Value))
             End Sub, "A1:A2", "C1:C2")
     End Sub

@@ -177,6 +177,11 @@ Public Class PivotTests
         Assert.Equal("=IFERROR(GETPIVOTDATA(""Amount"",'Pivot'!$A$3,$C$4,$C5,$D$4,$D5,$E$3,E$4),0)", Formula("E5"))
         Assert.Equal(10.0, Value("E5"))
         Assert.Equal(60.0, Value("F10"))
+        ' the subtotal and grand total rows add up the GETPIVOTDATA cells above
+        Assert.Equal("=SUBTOTAL(9,E5:E11)", Formula("E12"))
+        Assert.Equal(30.0, Value("E7"))
+        Assert.Equal(70.0, Value("E12"))
+        Assert.Equal(140.0, Value("F12"))
     End Sub
 
     <Fact>
@@ -307,6 +312,7 @@ Public Class PivotTests
                            Assert.Equal("East", ws.Range("A5").Value2)
                            Assert.Equal(110.0, ws.Range("C6").Value2)
                            Assert.False(CBool(ws.Range("F1").HasFormula))
+                           Assert.Equal(30.0, ws.Range("F1").Value2)
                            Assert.Equal("=B5*2", ws.Range("F2").Formula)
                        Finally
                            wb.Close(False)

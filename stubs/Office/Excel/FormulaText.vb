@@ -319,7 +319,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim nm = ws.Parent.Names.Find(text, ws)
             If nm IsNot Nothing Then Return Evaluate(ws, CStr(nm.RefersTo))
             Try
-                Return Range.ToObject(ws.XL.Evaluate(Resolve(ws, text)), True)
+                Return Range.ToObject(WithResolvedCells(ws.Parent, Function() ws.XL.Evaluate(Resolve(ws, text))), True)
             Catch ex As Exception
                 Return Range.ErrorCode(XLError.NameNotRecognized)
             End Try
@@ -376,8 +376,9 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
 
         ''' <summary>
-        ''' Replaces what ClosedXML can't evaluate: CELL("address", ref) by its text, INDIRECT(text) by
-        ''' the reference, GETPIVOTDATA by the pivot table's value (#REF! when it shows none).
+        ''' Replaces what ClosedXML can't evaluate: CELL("address" or "filename", ref) by its text,
+        ''' INDIRECT(text) by the reference, GETPIVOTDATA by the pivot table's value (#REF! when it
+        ''' shows none), a reference to another open book by its values.
         ''' </summary>
         Private Function Resolve(ws As Worksheet, text As String) As String
             For Each fn In {"CELL", "INDIRECT", "GETPIVOTDATA"}
@@ -390,9 +391,11 @@ Namespace Microsoft.Office.Interop.Excel
                     If close < 0 Then Exit Do
                     Dim args = SplitArgs(text.Substring(open + 1, close - open - 1))
                     Dim repl As String = Nothing
-                    If fn = "CELL" AndAlso args.Count = 2 AndAlso String.Equals(TryCast(Evaluate(ws, args(0)), String), "address", StringComparison.OrdinalIgnoreCase) Then
+                    If fn = "CELL" AndAlso args.Count = 2 Then
+                        Dim info = TryCast(Evaluate(ws, args(0)), String)
                         Dim r = ReferenceOf(ws, args(1))
-                        If r IsNot Nothing Then repl = """" & CellAddress(ws, r) & """"
+                        If r IsNot Nothing AndAlso String.Equals(info, "address", StringComparison.OrdinalIgnoreCase) Then repl = """" & CellAddress(ws, r) & """"
+                        If r IsNot Nothing AndAlso String.Equals(info, "filename", StringComparison.OrdinalIgnoreCase) Then repl = """" & FileName(r).Replace("""", """""") & """"
                     ElseIf fn = "INDIRECT" Then
                         Dim r = ReferenceOf(ws, text.Substring(start, close - start + 1))
                         If r IsNot Nothing Then repl = If(r.Worksheet Is ws, "", r.Worksheet.XLQuotedName & "!") & r.Address()
@@ -408,7 +411,61 @@ Namespace Microsoft.Office.Interop.Excel
                     End If
                 Loop
             Next
-            Return text
+            Return MapRefs(text, False, 1, 1, Function(x) If(x.Book = "" OrElse x.Kind <> 0, Nothing, Values(RefSheet(x, ws), x.Area)))
+        End Function
+
+        ''' <summary>A rectangle of another book's values as formula text: one value or an array constant (Nothing for a book not open).</summary>
+        Private Function Values(sh As Worksheet, a As RangeArea) As String
+            If sh Is Nothing Then Return Nothing
+            Dim one = Function(v As XLCellValue) As String
+                          Select Case v.Type
+                              Case XLDataType.Blank : Return "0"
+                              Case XLDataType.Boolean : Return If(v.GetBoolean(), "TRUE", "FALSE")
+                              Case XLDataType.Text : Return """" & v.GetText().Replace("""", """""") & """"
+                              Case XLDataType.Error : Return v.ToString()
+                          End Select
+                          Return v.GetUnifiedNumber().ToString("R", Globalization.CultureInfo.InvariantCulture)
+                      End Function
+            Dim rows = Enumerable.Range(a.Row1, a.Rows).Select(Function(r) String.Join(",", Enumerable.Range(a.Col1, a.Cols).Select(Function(c) one(CellValue(sh, sh.XL.Cell(r, c))))))
+            If a.Rows = 1 AndAlso a.Cols = 1 Then Return rows.First()
+            Return "{" & String.Join(";", rows) & "}"
+        End Function
+
+        Private ReadOnly ResolvePattern As New Regex("(?<![\w.])(?:INDIRECT|CELL|GETPIVOTDATA)\s*\(|\[\d+\]", RegexOptions.IgnoreCase)
+        Private ReadOnly Resolving As New HashSet(Of Workbook)
+
+        ''' <summary>A cell's value as Excel shows it, also where its formula or one it depends on needs the stand-in (WithResolvedCells).</summary>
+        Friend Function CellValue(ws As Worksheet, cell As IXLCell) As XLCellValue
+            If Not cell.HasFormula Then Return cell.Value
+            Return WithResolvedCells(ws.Parent, Function() cell.Value)
+        End Function
+
+        ''' <summary>
+        ''' Runs read while the formula cells of wb that ClosedXML can't compute (INDIRECT, CELL,
+        ''' GETPIVOTDATA, other books) hold the values Resolve gives them, so that ClosedXML's formulas
+        ''' over them see those; their formulas are put back after. They are computed in sheet order.
+        ''' </summary>
+        Friend Function WithResolvedCells(Of T)(wb As Workbook, read As Func(Of T)) As T
+            If Resolving.Contains(wb) Then Return read()
+            Dim cells = (From s In wb.SheetList From c In s.XL.CellsUsed(XLCellsUsedOptions.Contents)
+                         Where c.HasFormula AndAlso ResolvePattern.IsMatch(c.FormulaA1) Select s, c, f = c.FormulaA1).ToList()
+            If cells.Count = 0 Then Return read()
+            Resolving.Add(wb)
+            Try
+                ' Blank first: ClosedXML fails every read of a book while one formula refers to another book.
+                cells.ForEach(Sub(x) x.c.Value = Blank.Value)
+                For Each x In cells
+                    Try
+                        x.c.Value = x.s.XL.Evaluate(Resolve(x.s, FromStored("=" & x.f, wb).Substring(1)), x.c.Address.ToStringRelative())
+                    Catch ex As Exception
+                        x.c.Value = XLError.NameNotRecognized
+                    End Try
+                Next
+                Return read()
+            Finally
+                cells.ForEach(Sub(x) x.c.FormulaA1 = x.f)
+                Resolving.Remove(wb)
+            End Try
         End Function
 
         ''' <summary>GETPIVOTDATA(data field, a cell of the table, field, item, …) from the stand-in's pivot table.</summary>
@@ -439,6 +496,13 @@ Namespace Microsoft.Office.Interop.Excel
                 If depth = 0 Then Return i
             Next
             Return -1
+        End Function
+
+        ''' <summary>CELL("filename"): folder, [book] and sheet of the reference; "" while its book is unsaved, as in Excel.</summary>
+        Private Function FileName(r As Range) As String
+            Dim wb = r.Worksheet.Parent
+            If wb.Path = "" Then Return ""
+            Return wb.Path & IO.Path.DirectorySeparatorChar & "[" & wb.Name & "]" & r.Worksheet.Name
         End Function
 
         ''' <summary>CELL("address"): $C$2 on the same sheet, [Book]Sheet!$C$2 elsewhere.</summary>

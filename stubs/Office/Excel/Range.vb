@@ -324,8 +324,7 @@ Namespace Microsoft.Office.Interop.Excel
         Private Function ReadValue(r As Integer, c As Integer, asDate As Boolean) As Object
             Dim cell = _ws.XL.Cell(r, c)
             Try
-                If cell.HasFormula AndAlso cell.FormulaA1.IndexOf("GETPIVOTDATA", StringComparison.OrdinalIgnoreCase) >= 0 Then Return FormulaText.Evaluate(_ws, cell.FormulaA1)
-                Return ToObject(cell.Value, asDate)
+                Return ToObject(FormulaText.CellValue(_ws, cell), asDate)
             Catch ex As Exception
                 Return ErrorCode(XLError.NameNotRecognized)
             End Try
