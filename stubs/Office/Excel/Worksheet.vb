@@ -159,6 +159,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim copied = XL.CopyTo(target.XL, newName, pos)
             Dim ws As New Worksheet(target, copied)
             target.SheetList.Insert(pos - 1, ws)
+            If target IsNot _wb Then LinkBack(ws)
             CopyObjectsTo(ws)
             If Before Is Nothing AndAlso After Is Nothing Then
                 ' the new workbook's own first sheet goes, as Excel makes a book of the copy alone
@@ -167,6 +168,20 @@ Namespace Microsoft.Office.Interop.Excel
                 first.XL.Delete()
             End If
             ws.Activate()
+        End Sub
+
+        ''' <summary>A copy in another book: its references to the sheets left behind link to this book ('[Book1]Sales'!B4), as in Excel.</summary>
+        Private Sub LinkBack(copy As Worksheet)
+            For Each cell In copy.XL.CellsUsed(XLCellsUsedOptions.Contents).Where(Function(c) c.HasFormula)
+                Dim f = FormulaText.MapRefs(FormulaText.FromStored("=" & cell.FormulaA1, _wb), False, 1, 1,
+                    Function(x)
+                        If x.Book <> "" OrElse x.Sheet = "" OrElse String.Equals(x.Sheet, Name, StringComparison.OrdinalIgnoreCase) Then Return Nothing
+                        x.Book = _wb.Name
+                        x.BookPath = If(_wb.Path = "", "", _wb.Path & IO.Path.DirectorySeparatorChar)
+                        Return FormulaText.WriteA1(x)
+                    End Function)
+                cell.FormulaA1 = FormulaText.ToStored(f, copy.Parent).Substring(1)
+            Next
         End Sub
 
         Public Sub Move(Optional Before As Object = Nothing, Optional After As Object = Nothing)

@@ -82,15 +82,19 @@ Namespace Microsoft.Office.Interop.Excel
             Return arr
         End Function
 
-        ''' <summary>Points the references to book Name at NewName instead; to this workbook itself they become internal.</summary>
+        ''' <summary>
+        ''' Points the references to book Name at NewName instead, those whose sheet NewName has (all when
+        ''' it is not open); to this workbook itself they become internal.
+        ''' </summary>
         Public Sub ChangeLink(Name As String, NewName As String, Optional Type As Object = Nothing)
             Dim changed = False
             Dim toSelf = String.Equals(IO.Path.GetFileName(NewName), Me.Name, StringComparison.OrdinalIgnoreCase)
+            Dim target = If(toSelf, Me, _app.Workbooks.Find(IO.Path.GetFileName(NewName)))
             For Each cell In FormulaCells()
                 Dim f = FormulaText.FromStored("=" & cell.FormulaA1, Me)
                 Dim g = FormulaText.MapRefs(f, False, 1, 1,
                     Function(x)
-                        If Not IsBook(x, Name) Then Return Nothing
+                        If Not IsBook(x, Name) OrElse (target IsNot Nothing AndAlso target.FindSheet(x.Sheet) Is Nothing) Then Return Nothing
                         changed = True
                         x.Book = If(toSelf, "", IO.Path.GetFileName(NewName))
                         x.BookPath = If(toSelf OrElse Not IO.Path.IsPathRooted(NewName), "", IO.Path.GetDirectoryName(NewName) & IO.Path.DirectorySeparatorChar)
@@ -107,7 +111,7 @@ Namespace Microsoft.Office.Interop.Excel
                 If Not FormulaText.Refs(FormulaText.FromStored("=" & cell.FormulaA1, Me)).Any(Function(x) IsBook(x, Name)) Then Continue For
                 Dim v As XLCellValue
                 Try
-                    v = cell.Value
+                    v = FormulaText.CellValue(SheetList.First(Function(s) s.XL Is cell.Worksheet), cell)
                 Catch ex As Exception
                     v = cell.CachedValue
                 End Try
