@@ -402,7 +402,8 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property Text As Object
             Get
                 Try
-                    Return XLCell(Row, Column).GetFormattedString()
+                    Dim cell = XLCell(Row, Column)
+                    Return If(cell.HasFormula, FormulaText.WithResolvedCells(_ws.Parent, Function() cell.GetFormattedString()), cell.GetFormattedString())
                 Catch ex As Exception
                     Return CStr(If(ReadValue(Row, Column, False), ""))
                 End Try

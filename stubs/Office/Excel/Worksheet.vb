@@ -180,7 +180,8 @@ Namespace Microsoft.Office.Interop.Excel
                         x.BookPath = If(_wb.Path = "", "", _wb.Path & IO.Path.DirectorySeparatorChar)
                         Return FormulaText.WriteA1(x)
                     End Function)
-                cell.FormulaA1 = FormulaText.ToStored(f, copy.Parent).Substring(1)
+                Dim stored = FormulaText.ToStored(f, copy.Parent).Substring(1)
+                If stored <> cell.FormulaA1 Then cell.FormulaA1 = stored
             Next
         End Sub
 
