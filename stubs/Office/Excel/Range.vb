@@ -324,8 +324,7 @@ Namespace Microsoft.Office.Interop.Excel
         Private Function ReadValue(r As Integer, c As Integer, asDate As Boolean) As Object
             Dim cell = _ws.XL.Cell(r, c)
             Try
-                If cell.HasFormula AndAlso cell.FormulaA1.IndexOf("GETPIVOTDATA", StringComparison.OrdinalIgnoreCase) >= 0 Then Return FormulaText.Evaluate(_ws, cell.FormulaA1)
-                Return ToObject(cell.Value, asDate)
+                Return ToObject(FormulaText.CellValue(_ws, cell), asDate)
             Catch ex As Exception
                 Return ErrorCode(XLError.NameNotRecognized)
             End Try
@@ -403,7 +402,8 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property Text As Object
             Get
                 Try
-                    Return XLCell(Row, Column).GetFormattedString()
+                    Dim cell = XLCell(Row, Column)
+                    Return If(cell.HasFormula, FormulaText.WithResolvedCells(_ws.Parent, Function() cell.GetFormattedString()), cell.GetFormattedString())
                 Catch ex As Exception
                     Return CStr(If(ReadValue(Row, Column, False), ""))
                 End Try
