@@ -245,8 +245,8 @@ Module Z01_Functions_Checks
     Public Sub checkForUpdate(Optional periodicChk As Boolean = False)
         Try
 
-            ' Replace with your actual values
-            Dim connectionString As String = "DefaultEndpointsProtocol=https;AccountName=<storage-account-name>;AccountKey=<storage-account-key>;EndpointSuffix=core.windows.net"
+            ' The add-in's setting; its value in code is a placeholder, the add-in's .dll.config sets it.
+            Dim connectionString As String = My.Settings.UpdateConnectionString
 
             Dim blobServiceClient As New Azure.Storage.Blobs.BlobServiceClient(connectionString)
             Dim containerClient = blobServiceClient.GetBlobContainerClient("installer")

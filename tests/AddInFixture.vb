@@ -17,7 +17,7 @@ Public Class AddInFixture
     Public Host As ExcelHost.AddInHost
     ''' <summary>The host's window, created but not shown.</summary>
     Public Window As ExcelHost.MainWindow
-    ''' <summary>The dialogs start-up showed (the update check's), answered with OK.</summary>
+    ''' <summary>The dialogs start-up showed (the update check's, on a newer version or a failure), answered with OK.</summary>
     Public StartupDialogs As New List(Of String)
 
     Public Sub New()

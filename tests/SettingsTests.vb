@@ -342,21 +342,31 @@ Public Class SettingsTests
         End Try
     End Sub
 
+    ''' <summary>Puts version.txt, one version a line, on the update server the add-in's setting names.</summary>
+    Private Shared Sub ServeVersions(ParamArray versions As String())
+        Dim container As New Azure.Storage.Blobs.BlobContainerClient(Project_Sloth.My.MySettings.Default.UpdateConnectionString, "installer")
+        container.CreateIfNotExists()
+        container.GetBlobClient("version.txt").Upload(BinaryData.FromString(String.Join(Environment.NewLine, versions)), True)
+    End Sub
+
     <Fact>
-    Public Sub GuidanceLinksGoToTheUrlOpenerAndTheUpdateCheckReportsItsError()
+    Public Sub GuidanceLinksGoToTheUrlOpenerAndCheckForUpdatesAnswersFromTheServer()
         Dim seen As New List(Of String)
         F.WithDialogs(Sub(d)
                           Dim g = DirectCast(d, Guidance_WF)
-                          seen = F.WithDialogs(Answer(""), Sub()
-                                                               g.HomeButton.PerformClick()
-                                                               g.UpdateButton.PerformClick()
-                                                           End Sub)
+                          seen.AddRange(F.WithDialogs(Answer(""), Sub() g.HomeButton.PerformClick()))
+                          ServeVersions("0.9.0", "1.0.0", "1.2.0")
+                          seen.AddRange(F.WithDialogs(Answer("", "No"), Sub() g.UpdateButton.PerformClick()))
+                          ServeVersions("0.9.0", "1.0.0")
+                          seen.AddRange(F.WithDialogs(Answer(""), Sub() g.UpdateButton.PerformClick()))
                           g.cancel_Button.PerformClick()
                       End Sub, Sub() F.Ribbon.guidanceButton.PerformClick())
         ' Mono 6.8's Process.Start finds xdg-open but never runs it for a URL: it throws, and the
         ' link's own handler reports that the link could not be opened.
-        Assert.Contains(seen, Function(t) t.Contains("Unable to access link."))
-        Assert.Contains(seen, Function(t) t.Contains("Error"))
+        Assert.Equal(3, seen.Count)
+        Assert.Contains("Unable to access link.", seen(0))
+        Assert.Contains("A new version (1.2.0) of Accelerate is available.", seen(1))
+        Assert.Contains("You are running the latest version of Accelerate.", seen(2))
     End Sub
 
     <Fact>

@@ -31,9 +31,9 @@ Public Class StartTests
                    Assert.False(addIn.validLicense)
                    Assert.True(ribbon.CopyExactFormulaButton.Enabled)
 
-                   ' The update check ran (its placeholder connection string fails into the error
-                   ' box) and the date of the check was stored.
-                   Assert.Contains(F.StartupDialogs, Function(t) t.Contains("Error"))
+                   ' The update check ran against the update server (which holds no newer version):
+                   ' a periodic check shows no box, and the date of the check was stored.
+                   Assert.Empty(F.StartupDialogs)
                    Assert.True((Date.Now - Project_Sloth.My.MySettings.Default.LastCheckedDate).TotalHours < 1)
 
                    ' WorkbookBeforeClose is joined: closing a workbook closes the open forms.

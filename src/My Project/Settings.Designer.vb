@@ -51,6 +51,15 @@ Namespace My
                 Me("CustomFormatsUserprofilesJSON") = Value
             End Set
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("DefaultEndpointsProtocol=https;AccountName=<storage-account-name>;AccountKey=<storage-account-key>;EndpointSuffix=core.windows.net")>
+        Public ReadOnly Property UpdateConnectionString() As String
+            Get
+                Return CType(Me("UpdateConnectionString"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
