@@ -9,5 +9,5 @@ book=${1:+$(realpath "$1")}
 sh "$root/stubs/Native/build.sh"
 dotnet build "$root/stubs/ExcelHost/ExcelHost.vbproj" -c Release -nologo -v q -clp:ErrorsOnly
 server=$(bash "$root/stubs/UpdateServer/start.sh" ${VERSIONS:-1.0.0})
-trap 'kill "$server"' EXIT
+trap 'kill -KILL "$server"' EXIT   # Azurite closes on the first TERM but its process lingers
 MONO_IOMAP=all mono "$root/stubs/ExcelHost/bin/Release/net48/ExcelHost.exe" ${book:+"$book"}
