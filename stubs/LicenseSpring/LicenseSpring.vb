@@ -16,20 +16,9 @@ Namespace LicenseSpring
         Public Property CollectNetworkInfo As Boolean
     End Class
 
+    ''' <summary>The licensing settings; the stand-in reads none of them, as it refuses every licence.</summary>
     Public Class Configuration
-        Public ReadOnly Property ApiKey As String
-        Public ReadOnly Property SharedKey As String
-        Public ReadOnly Property ProductCode As String
-        Public ReadOnly Property AppName As String
-        Public ReadOnly Property AppVersion As String
-        Public ReadOnly Property ExtendedOptions As ExtendedOptions
         Public Sub New(apiKey As String, sharedKey As String, productCode As String, appName As String, appVersion As String, extendedOptions As ExtendedOptions)
-            Me.ApiKey = apiKey
-            Me.SharedKey = sharedKey
-            Me.ProductCode = productCode
-            Me.AppName = appName
-            Me.AppVersion = appVersion
-            Me.ExtendedOptions = extendedOptions
         End Sub
     End Class
 
