@@ -180,11 +180,15 @@ Public Class MainWindow
                 If ws Is Sheet Then _sheetTabs.SelectedIndex = _sheetTabs.TabPages.Count - 1
             Next
             Text = _host.Application.ActiveWorkbook.Name & " - Excel stand-in"
-            For r = 1 To GridRows
-                For c = 1 To GridCols
-                    _grid.Rows(r - 1).Cells(c - 1).Value = Sheet.Cells(r, c).Text
-                Next
-            Next
+            ' The cells the stand-in resolves are resolved once for the whole grid, not once a cell.
+            Excel.FormulaText.WithResolvedCells(Sheet.Parent, Function()
+                                                                  For r = 1 To GridRows
+                                                                      For c = 1 To GridCols
+                                                                          _grid.Rows(r - 1).Cells(c - 1).Value = Sheet.Cells(r, c).Text
+                                                                      Next
+                                                                  Next
+                                                                  Return True
+                                                              End Function)
         Finally
             _syncing = False
         End Try

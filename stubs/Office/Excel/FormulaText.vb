@@ -445,7 +445,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' GETPIVOTDATA, other books) hold the values Resolve gives them, so that ClosedXML's formulas
         ''' over them see those; their formulas are put back after. They are computed in sheet order.
         ''' </summary>
-        Friend Function WithResolvedCells(Of T)(wb As Workbook, read As Func(Of T)) As T
+        Public Function WithResolvedCells(Of T)(wb As Workbook, read As Func(Of T)) As T
             If Resolving.Contains(wb) Then Return read()
             Dim cells = (From s In wb.SheetList From c In s.XL.CellsUsed(XLCellsUsedOptions.Contents)
                          Where c.HasFormula AndAlso ResolvePattern.IsMatch(c.FormulaA1) Select s, c, f = c.FormulaA1).ToList()

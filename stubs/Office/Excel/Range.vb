@@ -330,9 +330,16 @@ Namespace Microsoft.Office.Interop.Excel
             End Try
         End Function
 
+        ''' <summary>Value/Value2: the cells the stand-in resolves are resolved once for the whole range, not once a cell.</summary>
+        Private Function ReadValues(asDate As Boolean) As Object
+            Dim a = First
+            If a.Rows = 1 AndAlso a.Cols = 1 Then Return ReadValue(a.Row1, a.Col1, asDate)
+            Return FormulaText.WithResolvedCells(_ws.Parent, Function() ReadGrid(Function(r, c) ReadValue(r, c, asDate)))
+        End Function
+
         Public Property Value(Optional RangeValueDataType As Object = Nothing) As Object
             Get
-                Return ReadGrid(Function(r, c) ReadValue(r, c, True))
+                Return ReadValues(True)
             End Get
             Set(v As Object)
                 WriteGrid(v, Sub(r, c, x) SetCellText(r, c, x))
@@ -341,7 +348,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Property Value2 As Object
             Get
-                Return ReadGrid(Function(r, c) ReadValue(r, c, False))
+                Return ReadValues(False)
             End Get
             Set(v As Object)
                 WriteGrid(v, Sub(r, c, x) SetCellText(r, c, x))
