@@ -409,6 +409,26 @@ Public Class SelectionTests
         Assert.Equal("0", after)
         Assert.Contains(seen, Function(t) t.Contains("3 items have been inserted"))
         Assert.Null(F.Ribbon.CompareColsCTRL)
+
+        ' Both lists in one column: Column B's range follows the cells inserted into Column A's list above it.
+        Dim label = ""
+        seen = WithPane(Sub()
+                            ws = F.NewSheet({"x"}, {"y"}, {"z"}, {Nothing}, {Nothing}, {"x"}, {"w"}, {"z"})
+                            F.Ribbon.CompareColsButton.PerformClick()
+                            Dim p = F.Ribbon.CompareColsCTRL
+                            Application.DoEvents()
+                            For Each it As ListViewItem In p.ListView1.Items
+                                it.Selected = True
+                            Next
+                            p.InsertButton.PerformClick()
+                            after = CStr(p.ListView1.Items.Count)
+                            label = p.Label1.Text
+                            p.CloseButton.PerformClick()
+                        End Sub, Typing("Sheet1!A1:A3", "Sheet1!A6:A8"))
+        Assert.Equal("x,y,w,z,,,x,y,w,z", String.Join(",", ws.Range("A1:A10").Cells.Cast(Of Excel.Range).Select(Function(c) CStr(c.Value2))))
+        Assert.Contains(seen, Function(t) t.Contains("2 items have been inserted"))
+        Assert.Equal("0", after)
+        Assert.EndsWith("Column B: 'Sheet1'!A7:A10", label)
     End Sub
     ' ---- J57 Clean workbook, J58 Add text to formula, J59 Period labels ----------------------
 

@@ -260,8 +260,8 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>
         ''' Inserts blank cells the size of each area, shifting the rest down (whole rows, or by default) or right
-        ''' (whole columns, or xlShiftToRight). Formulas follow the moved cells, and this range moves with its cells;
-        ''' for whole rows or columns every range held on the sheet moves (or grows across them), as in Excel.
+        ''' (whole columns, or xlShiftToRight). Formulas follow the moved cells, and every range held on the sheet moves
+        ''' with its cells (or grows across them), as in Excel.
         ''' </summary>
         Public Function Insert(Optional Shift As Object = Nothing, Optional CopyOrigin As Object = Nothing) As Object
             Dim xl = _ws.XL
@@ -271,10 +271,10 @@ Namespace Microsoft.Office.Interop.Excel
                             (Not a.IsWholeRows AndAlso Shift IsNot Nothing AndAlso CInt(Shift) = XlInsertShiftDirection.xlShiftToRight)
                 If right Then
                     If a.IsWholeColumns Then xl.Column(a.Col1).InsertColumnsBefore(a.Cols) Else xl.Range(a.Row1, a.Col1, a.Row2, a.Col2).InsertColumnsBefore(a.Cols)
-                    If a.IsWholeColumns Then _ws.MoveHeld(a.Col1, a.Cols, True) Else AreaList(i) = New RangeArea(a.Row1, a.Col1 + a.Cols, a.Row2, a.Col2 + a.Cols)
+                    If a.IsWholeColumns Then _ws.MoveHeld(a.Col1, a.Cols, True) Else _ws.MoveHeld(a.Col1, a.Cols, True, a.Row1, a.Row2)
                 Else
                     If a.IsWholeRows Then xl.Row(a.Row1).InsertRowsAbove(a.Rows) Else xl.Range(a.Row1, a.Col1, a.Row2, a.Col2).InsertRowsAbove(a.Rows)
-                    If a.IsWholeRows Then _ws.MoveHeld(a.Row1, a.Rows, False) Else AreaList(i) = New RangeArea(a.Row1 + a.Rows, a.Col1, a.Row2 + a.Rows, a.Col2)
+                    If a.IsWholeRows Then _ws.MoveHeld(a.Row1, a.Rows, False) Else _ws.MoveHeld(a.Row1, a.Rows, False, a.Col1, a.Col2)
                 End If
             Next
             Return True

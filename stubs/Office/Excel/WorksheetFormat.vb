@@ -53,14 +53,18 @@ Namespace Microsoft.Office.Interop.Excel
             _held.Add(New WeakReference(Of Range)(r))
         End Sub
 
-        ''' <summary>After n whole rows (columns) went in before row (column) at: each held area below (right of) it moves along, one across it grows.</summary>
-        Friend Sub MoveHeld(at As Integer, n As Integer, columns As Boolean)
+        ''' <summary>
+        ''' After n rows (columns) went in before row (column) at, across columns (rows) lo to hi: each held area within
+        ''' those that lies below (right of) it moves along, one across it grows.
+        ''' </summary>
+        Friend Sub MoveHeld(at As Integer, n As Integer, columns As Boolean, Optional lo As Integer = 1, Optional hi As Integer = Integer.MaxValue)
             Dim seen As New HashSet(Of List(Of RangeArea))
             For Each w In _held
                 Dim r As Range = Nothing
                 If Not w.TryGetTarget(r) OrElse Not seen.Add(r.AreaList) Then Continue For
                 For i = 0 To r.AreaList.Count - 1
                     Dim a = r.AreaList(i)
+                    If If(columns, a.Row1 < lo OrElse a.Row2 > hi, a.Col1 < lo OrElse a.Col2 > hi) Then Continue For
                     If columns AndAlso Not a.IsWholeRows Then
                         If a.Col1 >= at Then r.AreaList(i) = New RangeArea(a.Row1, a.Col1 + n, a.Row2, Math.Min(a.Col2 + n, RangeAddress.MaxColumns))
                         If a.Col1 < at AndAlso a.Col2 >= at Then r.AreaList(i) = New RangeArea(a.Row1, a.Col1, a.Row2, Math.Min(a.Col2 + n, RangeAddress.MaxColumns))
