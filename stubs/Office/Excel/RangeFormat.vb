@@ -271,10 +271,10 @@ Namespace Microsoft.Office.Interop.Excel
                             (Not a.IsWholeRows AndAlso Shift IsNot Nothing AndAlso CInt(Shift) = XlInsertShiftDirection.xlShiftToRight)
                 If right Then
                     If a.IsWholeColumns Then xl.Column(a.Col1).InsertColumnsBefore(a.Cols) Else xl.Range(a.Row1, a.Col1, a.Row2, a.Col2).InsertColumnsBefore(a.Cols)
-                    If a.IsWholeColumns Then _ws.MoveHeld(a.Col1, a.Cols, True) Else _ws.MoveHeld(a.Col1, a.Cols, True, a.Row1, a.Row2)
+                    _ws.MoveHeld(a.Col1, a.Cols, True, a.Row1, a.Row2)
                 Else
                     If a.IsWholeRows Then xl.Row(a.Row1).InsertRowsAbove(a.Rows) Else xl.Range(a.Row1, a.Col1, a.Row2, a.Col2).InsertRowsAbove(a.Rows)
-                    If a.IsWholeRows Then _ws.MoveHeld(a.Row1, a.Rows, False) Else _ws.MoveHeld(a.Row1, a.Rows, False, a.Col1, a.Col2)
+                    _ws.MoveHeld(a.Row1, a.Rows, False, a.Col1, a.Col2)
                 End If
             Next
             Return True

@@ -57,7 +57,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' After n rows (columns) went in before row (column) at, across columns (rows) lo to hi: each held area within
         ''' those that lies below (right of) it moves along, one across it grows.
         ''' </summary>
-        Friend Sub MoveHeld(at As Integer, n As Integer, columns As Boolean, Optional lo As Integer = 1, Optional hi As Integer = Integer.MaxValue)
+        Friend Sub MoveHeld(at As Integer, n As Integer, columns As Boolean, lo As Integer, hi As Integer)
             Dim seen As New HashSet(Of List(Of RangeArea))
             For Each w In _held
                 Dim r As Range = Nothing
