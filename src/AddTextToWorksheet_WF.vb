@@ -39,7 +39,11 @@ Public Class AddTextToWorksheet_WF
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
         ' ProcessCmdKey runs before the focused text box sees the key, and returning True consumes
-        ' it. Shift+1, Shift+2, Shift+H and Shift+X therefore never reach either text box.
+        ' it. While a text box has focus, keys are passed on so typed characters reach it.
+        If TypeOf Me.ActiveControl Is TextBox Then
+            Return MyBase.ProcessCmdKey(msg, keyData)
+        End If
+
         If keyData = (Keys.Shift Or Keys.D1) Then
             TextBox1.Focus()
             Return True
