@@ -126,6 +126,9 @@ Public Class AddToFormula
                     'save current address to list
                     failedAreas.Add(area.Address(0, 0))
 
+                    'release
+                    ReleaseComObjects(area)
+
                 End Try
 
                 'update progress form
