@@ -108,7 +108,7 @@ Public Class CleanWB
         excelApp = Globals.ThisAddIn.Application
 
         'SET OBJECT WORKBOOK
-        Dim activeSheet As Excel.Worksheet = excelApp.ActiveSheet
+        Dim activeSheet As Object = excelApp.ActiveSheet
         Dim ws As Excel.Sheets = Nothing
 
         'CREATE NEW PROGRESS BAR
@@ -141,10 +141,10 @@ Public Class CleanWB
             number = ws.Count
 
 
-            For Each sheet As Excel.Worksheet In ws
+            For Each sheet As Object In ws
                 ' 0 is xlSheetHidden. Such sheets are counted for progress but left unchanged.
-                If sheet.Visible <> 0 Then
-                    UpdateSheet(sheet, changeRows, expandRows, changeCols, expandCols, selectA1, zoom, zoomlevelvalue)
+                If TypeOf sheet Is Excel.Worksheet AndAlso CType(sheet, Excel.Worksheet).Visible <> 0 Then
+                    UpdateSheet(CType(sheet, Excel.Worksheet), changeRows, expandRows, changeCols, expandCols, selectA1, zoom, zoomlevelvalue)
                 End If
 
                 counter += 1
@@ -162,11 +162,11 @@ Public Class CleanWB
 
                 ' counter is not advanced here, so the bar stays at its final value while this
                 ' second pass runs.
-                For Each sheet As Excel.Worksheet In ws
+                For Each sheet As Object In ws
                     ' Excel raises an error when selecting a hidden sheet, so only fully visible
                     ' sheets are collected.
-                    If sheet.Visible = Excel.XlSheetVisibility.xlSheetVisible Then
-                        visibleSheets.Add(sheet.Index)
+                    If TypeOf sheet Is Excel.Worksheet AndAlso CType(sheet, Excel.Worksheet).Visible = Excel.XlSheetVisibility.xlSheetVisible Then
+                        visibleSheets.Add(CType(sheet, Excel.Worksheet).Index)
                     End If
                     If UpdateProgressBar(progressForm, stopwatch, counter, number, "Work in progress...") Then
                         Throw New OperationCanceledException
@@ -177,7 +177,7 @@ Public Class CleanWB
                 If visibleSheets.Count > 0 Then
                     ' With the sheets grouped, the window zoom set below applies to every selected
                     ' sheet.
-                    excelApp.ActiveWorkbook.Worksheets(visibleSheets.ToArray()).Select()
+                    excelApp.ActiveWorkbook.Sheets(visibleSheets.ToArray()).Select()
 
                     'set zoom level of active window
                     If zoom Then
@@ -191,7 +191,7 @@ Public Class CleanWB
 
                         For x = 0 To visibleSheets.Count - 1
                             'Reselect only visible sheets
-                            Dim sht As Excel.Worksheet = excelApp.ActiveWorkbook.Worksheets(visibleSheets(x))
+                            Dim sht As Excel.Worksheet = excelApp.ActiveWorkbook.Sheets(visibleSheets(x))
                             ' Scroll:=True also scrolls the window so A1 becomes the top-left
                             ' cell, not just the selection.
                             sht.Application.Goto(sht.Range("A1"), True)
