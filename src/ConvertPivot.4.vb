@@ -803,10 +803,9 @@ Partial Public Class ConvertPivot
                             Dim addressStringArr As String()
                             Dim hierarchyLevel = tmpEntry.Key
                             addressStringArr = MergeContiguousAddresses(tmpEntry.Value.ToArray)
-                            ' The total counts Length - 1 per level, so the percentage can pass
-                            ' 100, and a zero total gives infinity. Both are clamped before the
-                            ' bar is updated.
-                            totalAddressCt += addressStringArr.Length - 1
+                            ' The total counts every merged address per level, so the percentage
+                            ' reaches 100 with the last address.
+                            totalAddressCt += addressStringArr.Length
 
                         Next
 
