@@ -181,6 +181,10 @@ Public Class CopyPaste
                     resizedPasteRngList = AdjustRangeBelow(iCopRng, aSheet, pasteRng1)
                     NumbPasAreas = resizedPasteRngList.Count
                     useResizedRanges = True
+                Else
+                    For Each area In PasRng.Areas
+                        resizedPasteRngList.Add(area.address(0, 0))
+                    Next
                 End If
             Else
                 For Each area In PasRng.Areas
@@ -573,7 +577,9 @@ Public Class CopyPaste
         Dim i As Integer
 
 
+        Try
         For i = 1 To TrgtRowCtCp
+            If ct >= pasRngList.Count Then Exit For
             PasSht.Activate()
             'Establish the Various Ranges
             Dim tRng02 As Excel.Range = PasSheet.Range(AddressIntoFirstCellAddress(pasRngList(ct)))
@@ -599,12 +605,17 @@ Public Class CopyPaste
             ReleaseComObjects(tRng02)
             ReleaseComObjects(rng03)
         Next
+        Finally
 
-        ' Suppresses the delete confirmation. Alerts are turned back on afterwards.
-        aApp.DisplayAlerts = False
-        cws.Delete()
-        ReleaseComObjects(cws)
-        aApp.DisplayAlerts = True
+            ' Suppresses the delete confirmation. Alerts are turned back on afterwards.
+            aApp.DisplayAlerts = False
+            Try
+                cws.Delete()
+            Finally
+                aApp.DisplayAlerts = True
+            End Try
+            ReleaseComObjects(cws)
+        End Try
     End Sub
     ''' <summary>
     ''' Writes values, constant formulas or links as an array. If the target is an exact multiple of

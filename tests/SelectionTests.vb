@@ -552,9 +552,16 @@ Public Class SelectionTests
                                 p.consRowandColDistancesChk.Checked = True
                                 ws.Range("E1").Select()
                                 p.PasteButton.PerformClick()
+                                ' A cut onto one cell, answered No: only the first area moves.
+                                p.consRowandColDistancesChk.Checked = False
+                                p.cutChk.Checked = True
+                                ws.Range("C10").Select()
+                                p.PasteButton.PerformClick()
                                 p.CloseButton.PerformClick()
-                            End Sub)
+                            End Sub, Sub(d) AddInFixture.ClickButton(d, "No"))
         Assert.Equal("1,,|,,|,3,", Formulas(ws.Range("C5:E7")))
         Assert.Equal("1||3", Formulas(ws.Range("E1:E3")))
+        Assert.Equal("||3", Formulas(ws.Range("A1:A3")))
+        Assert.Equal("1", Formulas(ws.Range("C10")))
     End Sub
 End Class
