@@ -51,6 +51,9 @@ Public Class CustomChartFormat
         Title = New ChartTextElement(original.Title)
         ChartArea = New ChartAreaElement(original.ChartArea)
         PlotArea = New PlotAreaElement(original.PlotArea)
+        If original.MajorGrid IsNot Nothing Then
+            MajorGrid = New ChartLineElement(original.MajorGrid)
+        End If
         ChartLegend = New ChartLegendElement(original.ChartLegend)
 
         VerticalPrimaryAxis = New ChartAxis(original.VerticalPrimaryAxis)
