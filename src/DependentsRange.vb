@@ -304,6 +304,7 @@ Public Class DependentsRange
             End Try
             SelectRange2(myRange)
             OptimizedMode(False)
+            DisposeProgressform(ProgressForm, Nothing)
             GeneralErrorBox(ex)
             cancel_Button.PerformClick()
         Finally
