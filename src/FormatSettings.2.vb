@@ -421,7 +421,6 @@ Partial Public Class FormatSettings
             End If
             Me.FillColorCB.BackColor = ColorTranslator.FromOle(dx.Interior.Color)
             Me.FillPatternStyleCB.Text = patternStyles.FirstOrDefault(Function(x) x.Value = dx.Interior.Pattern).Key
-            Me.FillPatternColorCB.BackColor = ColorTranslator.FromOle(dx.Interior.PatternColor)
             Me.OutGroupsRowNB.Value = dx.EntireRow.OutlineLevel
             Me.OutGroupsColNB.Value = dx.EntireColumn.OutlineLevel
             Me.RowHeightNB.Value = dx.RowHeight
