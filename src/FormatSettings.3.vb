@@ -45,7 +45,7 @@ Partial Public Class FormatSettings
     End Sub
     Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles FillHasItemChk.CheckedChanged
 
-        If FillHasItemChk.Checked = True Then
+        If FillChangeChk.Checked = True OrElse FillHasItemChk.Checked = True Then
             TableLayoutPanel6.Visible = True
         Else
             TableLayoutPanel6.Visible = False
@@ -185,6 +185,7 @@ Partial Public Class FormatSettings
 
         NumberFormatChk.Checked = False
         AlignHChk.Checked = False
+        AlignIndChk.Checked = False
         AlignVChk.Checked = False
         AlignWTChk.Checked = False
         AlignShrinkToFitChk.Checked = False
@@ -369,6 +370,7 @@ Partial Public Class FormatSettings
         AlignWTYes.Checked = Globals.ThisAddIn.activeProfileCustomFormats(selInd).AlignSettings.WrapText
         Align_ShrinkToFit_Checkbox.Checked = Globals.ThisAddIn.activeProfileCustomFormats(selInd).AlignSettings.ShrinkToFit
         AlignOrientVerticalYes.Checked = Globals.ThisAddIn.activeProfileCustomFormats(selInd).AlignSettings.OrientationVertical
+        Align_Orient_NumericBox.Value = Globals.ThisAddIn.activeProfileCustomFormats(selInd).AlignSettings.OrientationDegrees
         fontNameCB.Text = Globals.ThisAddIn.activeProfileCustomFormats(selInd).FontSettings.FontName
         FontBoldYes.Checked = Globals.ThisAddIn.activeProfileCustomFormats(selInd).FontSettings.FontBold
         FontItalicYes.Checked = Globals.ThisAddIn.activeProfileCustomFormats(selInd).FontSettings.FontItalic
