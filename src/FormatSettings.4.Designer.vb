@@ -817,6 +817,7 @@ Partial Class FormatSettings
         'OutlineTopChangeChk
         '
         OutlineTopChangeChk.AutoSize = True
+        OutlineTopChangeChk.Checked = True
         OutlineTopChangeChk.Dock = System.Windows.Forms.DockStyle.Top
         OutlineTopChangeChk.Location = New System.Drawing.Point(30, 54)
         OutlineTopChangeChk.Name = "OutlineTopChangeChk"
