@@ -904,7 +904,7 @@ Partial Class FormatSettings
         Me.TableLayoutPanel32.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.TableLayoutPanel32.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.TableLayoutPanel32.Controls.Add(Me.RowHeightChkNS, 0, 0)
-        Me.TableLayoutPanel32.Controls.Add(Me.RowHeightNSNB, 2, 0)
+        Me.TableLayoutPanel32.Controls.Add(Me.RowHeightNSNB, 1, 0)
         Me.TableLayoutPanel32.Controls.Add(Me.ColWidthNSNB, 1, 1)
         Me.TableLayoutPanel32.Controls.Add(Me.ColWidthChkNS, 0, 1)
         Me.TableLayoutPanel32.Dock = System.Windows.Forms.DockStyle.Top
