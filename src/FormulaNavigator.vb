@@ -104,7 +104,7 @@ Public Class FormulaNavigator
         Dim formula As String = activeCell.Formula
         ' Line breaks are removed so the positions stored in the nodes match the single-line text
         ' shown in RichTextBox1.
-        formula = formula.Replace(Environment.NewLine, "")
+        formula = formula.Replace(Environment.NewLine, "").Replace(vbLf, "")
 
         If String.IsNullOrEmpty(formula) OrElse Not formula.StartsWith("=") OrElse formula.Length <= 1 Then
             ShowWarningBox("No formula to drill down further.", "Explore Formula", Nothing)
@@ -562,6 +562,9 @@ Public Class FormulaNavigator
                 Case ")"
                     If Array.IndexOf(blockedCharacters, i) = -1 Then
                         counter -= 1
+                        If counter = 0 AndAlso Not brIf AndAlso i < formula.TrimEnd().Length - 1 Then
+                            Return String.Empty
+                        End If
                     End If
                 Case """"
                     If Array.IndexOf(blockedCharacters, i) = -1 Then
@@ -823,10 +826,10 @@ Public Class FormulaNavigator
         Dim BlockedCharacters() As Integer = FindMatchedIndexes(formula)
 
 
-        Dim CalcSignEq() As Char = {"="c, "&"c}
+        Dim CalcSignEq() As Char = {"="c, "&"c, ">"c, "<"c}
         Dim CalcSignSum() As Char = {"+"c, "-"c}
         Dim CalcSignMulti() As Char = {"/"c, "*"c}
-        Dim CalcSignHigher() As Char = {"^"c, ">"c, "<"c, "<"c}
+        Dim CalcSignHigher() As Char = {"^"c}
 
 
         ' The delimiter sets are tried in order. A later set is used only when the earlier ones

@@ -112,7 +112,7 @@ Public Class NavigationTests
                               Dim tree = nav.MultiColumnTreeView1
                               ' Each part with its value and range (A1:A2 alone is left out: Excel evaluates it to an
                               ' array, which the stand-in's Evaluate does not give).
-                              Assert.Equal({"Initial selection: A3|60|A3", " SUM|60", "  SUM|3|A1:A2", "  Data!B3|20|'Data'!B3"}, Dump(tree.Nodes).Where(Function(l) Not l.StartsWith("   A1:A2|")))
+                              Assert.Equal({"Initial selection: A3|60|A3", " SUM(A1:A2)*Data!B3|60", "  SUM|3|A1:A2", "  Data!B3|20|'Data'!B3"}, Dump(tree.Nodes).Where(Function(l) Not l.StartsWith("   A1:A2|")))
                               tree.SelectedNode = tree.Nodes(0).Nodes(0).Nodes(1)
                               Assert.Equal("'[" & ws.Parent.Name & "]Data'!B3", Sel())
                               ' Right arrow on a part that references a cell drills into that cell's formula.
