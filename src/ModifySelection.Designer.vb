@@ -827,7 +827,7 @@ Partial Class ModifySelection
         Me.TableLayoutPanel9.Controls.Add(Me.ValuesOnlyButton, 1, 2)
         Me.TableLayoutPanel9.Controls.Add(Me.FormulasOnlyButton, 0, 2)
         Me.TableLayoutPanel9.Controls.Add(Me.NonVisibleCellsOnlyButton, 1, 0)
-        Me.TableLayoutPanel9.Controls.Add(Me.NonBlanksButton, 0, 1)
+        Me.TableLayoutPanel9.Controls.Add(Me.NonBlanksButton, 1, 1)
         Me.TableLayoutPanel9.Controls.Add(Me.blanksButton, 0, 1)
         Me.TableLayoutPanel9.Controls.Add(Me.visibleCellsOnlyButton, 0, 0)
         Me.TableLayoutPanel9.Controls.Add(Me.transposeButton, 0, 4)
