@@ -796,10 +796,10 @@ Public Class ModifySelection
                 Dim rng As Excel.Range = area
                 Dim VisSub As Excel.Range = Nothing
 
-                ' A single cell is judged by row height alone: a height of 0 means its row is
-                ' hidden. SpecialCells is not used for it.
+                ' A single cell is judged by row height and column width: a value of 0 means its
+                ' row or column is hidden. SpecialCells is not used for it.
                 If rng.Cells.Count = 1 Then
-                    If rng.RowHeight = 0 Then
+                    If rng.RowHeight = 0 OrElse rng.ColumnWidth = 0 Then
                         CellList.Add(rng)
                     Else
                         VisSub = Nothing

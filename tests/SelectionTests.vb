@@ -220,9 +220,14 @@ Public Class SelectionTests
                                     b.PerformClick()
                                     steps.Add(SelCells())
                                 Next
+                                ' A single cell in a hidden column is non-visible too.
+                                ws.Columns(4).Hidden = True
+                                ws.Range("A1,D1").Select()
+                                p.NonVisibleCellsOnlyButton.PerformClick()
+                                steps.Add(SelCells())
                                 p.CloseButton.PerformClick()
                             End Sub)
-        Assert.Equal({"A1,B1,A3,B3", "B1,A3", "A1,B1,A2,B2,A3,B3", "A2,B2", "A1,B1,A2,B2,A3,B3", "A1,A2,B2,B3", "A2", "A1,B1,A2,B2,A3,B3", "A1,B2,B3", "A1,B2,B3"}, steps)
+        Assert.Equal({"A1,B1,A3,B3", "B1,A3", "A1,B1,A2,B2,A3,B3", "A2,B2", "A1,B1,A2,B2,A3,B3", "A1,A2,B2,B3", "A2", "A1,B1,A2,B2,A3,B3", "A1,B2,B3", "A1,B2,B3", "D1"}, steps)
         ' Blanks of cells that hold no blank: the selection stays and the user is told.
         Assert.Contains(seen, Function(t) t.Contains("No blank cells found"))
     End Sub
