@@ -107,7 +107,7 @@ Public Class NameRanges
 
             ' If the counting pass is cancelled or fails, the dialog closes instead of showing
             ' partial counts.
-            cancel_Button.PerformClick()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 
         Catch ex As Exception
             '__________ Error Handling __________
@@ -121,7 +121,7 @@ Public Class NameRanges
             ' General Error Box
             Z10_Functions_FrontEnd_Messages.GeneralErrorBox(ex)
 
-            cancel_Button.PerformClick()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 
         End Try
 
