@@ -226,7 +226,7 @@ Public Class ObjectBrowser
         MultiColumnTreeView1.Columns(1).Visible = True
 
         ''''''SET CURRENT SHEET
-        Dim currentSheet As Excel.Worksheet = Globals.ThisAddIn.Application.ActiveSheet
+        Dim currentSheet As Object = Globals.ThisAddIn.Application.ActiveSheet
 
         ''''''DISABLE VIEW
         MultiColumnTreeView1.Enabled = False
@@ -764,6 +764,9 @@ Public Class ObjectBrowser
 
             End If
 
+            ''''''UPDATE LOOPCOUNTER
+            loopCt += 1
+
             ''''''UPDATE PROGRESS BAR
             If UpdateProgressBar(progressForm, stopwatch, loopCt, totalNumber, "Work in progress...") Then Throw New OperationCanceledException
 
@@ -902,18 +905,18 @@ Public Class ObjectBrowser
                             ''''''ADD CHILD NODE TO NODE
                             newSubNode.Nodes.Add(newChartSeriesNode)
 
-                            ''''''UPDATE LOOPCOUNTER
-                            loopCt += 1
-
-                            ''''''UPDATE PROGRESS BAR
-                            If UpdateProgressBar(progressForm, stopwatch, loopCt, totalNumber, "Work in progress...") Then Throw New OperationCanceledException
-
                         Next
 
                         ''''''ADD SUB NODE TO LIST
                         nodeList.Add(newSubNode)
 
                     End If
+
+                    ''''''UPDATE LOOPCOUNTER
+                    loopCt += 1
+
+                    ''''''UPDATE PROGRESS BAR
+                    If UpdateProgressBar(progressForm, stopwatch, loopCt, totalNumber, "Work in progress...") Then Throw New OperationCanceledException
 
                 Next
 
@@ -1719,6 +1722,7 @@ Public Class ObjectBrowser
                     ReleaseComObjects(comObject.WorkSheet)
 
                 Case NodeTagData.NodeType.Hyperlink
+                    ReleaseComObjects(comObject.WorkSheet)
                     ReleaseComObjects(comObject.Hyperlink)
 
                 Case NodeTagData.NodeType.ErrorCell
