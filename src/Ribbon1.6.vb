@@ -533,6 +533,7 @@ Partial Public Class Ribbon1
         ' OptimizedMode(True) and OptimizedMode(False) bracket the copy loop; the call at the end
         ' is the only place that switches it back off.
         OptimizedMode(True)
+        Try
 
         'Paste Formats of original cells
         For Each rng In tempRng.Areas
@@ -548,7 +549,9 @@ Partial Public Class Ribbon1
             Clipboard.Clear()
         Next
 
-        OptimizedMode(False)
+        Finally
+            OptimizedMode(False)
+        End Try
 
 
     End Sub
@@ -666,6 +669,7 @@ Partial Public Class Ribbon1
             ' ShowDialog is modal and blocks the ribbon until the dialog closes, unlike the
             ' modeless windows opened through ShowForm.
             rngNames.ShowDialog()
+            rngNames.Dispose()
         End If
     End Sub
 
