@@ -335,7 +335,7 @@ Partial Public Class Ribbon1
             "Tip 2: Pair with 'Modify Select' to copy-paste multiple non-contiguous ranges."
 
         subtotalFormulaButton.ScreenTip = "Add SUBTOTAL"
-        subtotalFormulaButton.SuperTip = "Add a SUBTOTAL function referencing the current selection." +
+        subtotalFormulaButton.SuperTip = "Add a SUBTOTAL function referencing the current selection." + Environment.NewLine +
                                         "The function will be added in the cell below the current selection." + Z10_Functions_FrontEnd_Messages.TwoLines +
                                         "Tip 1: Select multiple ranges in order to add multiple SUBTOTAL functions at once." + Z10_Functions_FrontEnd_Messages.TwoLines +
                                         "Tip 2: For quicker access, consider adding this tool to Excel's Quick Access Toolbar."
