@@ -62,8 +62,9 @@ Public Class SheetD
 
         If info IsNot Nothing Then
             Dim wb As Microsoft.Office.Interop.Excel.Worksheet
-            ' Application.Worksheets looks up the sheet in Excel's active workbook, not in awb.
-            wb = CType(Globals.ThisAddIn.Application.Worksheets(info.SheetName), Microsoft.Office.Interop.Excel.Worksheet)
+            ' The sheet is looked up in awb, the workbook the panel was opened for.
+            wb = CType(awb.Worksheets(info.SheetName), Microsoft.Office.Interop.Excel.Worksheet)
+            awb.Activate()
             wb.Activate()
 
             ' Option Compare Text makes these Type matches case-insensitive, so "chart" also
@@ -86,7 +87,8 @@ Public Class SheetD
             ' Check if the name corresponds to a worksheet
             Try
                 Dim wb As Microsoft.Office.Interop.Excel.Worksheet
-                wb = CType(Globals.ThisAddIn.Application.Worksheets(name), Microsoft.Office.Interop.Excel.Worksheet)
+                wb = CType(awb.Worksheets(name), Microsoft.Office.Interop.Excel.Worksheet)
+                awb.Activate()
                 wb.Activate()
                 Return
 
