@@ -73,6 +73,8 @@ Public Class SheetLinks
             Catch ex As Exception
                 removeList.Add(sheetList.Item(i))
                 sheetList.RemoveAt(i)
+                rangeAddresses.RemoveAt(i)
+                If i < ListView1.Items.Count Then ListView1.Items.RemoveAt(i)
             End Try
         Next
 
@@ -166,7 +168,7 @@ Public Class SheetLinks
 
         ' Row and column arguments of 0 give relative addresses without dollar signs, e.g.
         ' "B2:C4".
-        Dim sheetrange As String = RNG.AddressLocal(0, 0, XlReferenceStyle.xlA1)
+        Dim sheetrange As String = RNG.Address(0, 0, XlReferenceStyle.xlA1)
 
         For Each sheet As Worksheet In WB.SelectedSheets
             ' Check if the sheet already exists in the sheetList
@@ -237,10 +239,10 @@ Public Class SheetLinks
                 SelectRange2(currentRange)
 
             Catch ex As Exception
-
+                MessageBox.Show(String.Format("Error selecting range: {0}", ex.Message), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 ReleaseComObjects(currentRange)
-                ReleaseComObjects(currentWS)
+                currentWS = Nothing
 
 
             End Try
@@ -305,7 +307,7 @@ Public Class SheetLinks
                         Catch ex As Exception
                             ' Handle exceptions that occur while processing a specific sheet
                             MessageBox.Show(String.Format("Error processing sheet {0}: {1}",
-                                sheetList(i).Name, ex.Message), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                i + 1, ex.Message), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
                     Next
 
