@@ -215,9 +215,9 @@ Public Class SortRows : Implements Ribbon1.ICloseRequestable
         Dim colRng As Object = Globals.ThisAddIn.Application.InputBox("Select column with the values to sort the rows by.", "Input: Sort Column", Rng.Address, , , , , 8)
         If Not TypeOf colRng Is Boolean Then
 
-            ' The chosen column must start inside aSel's columns. For aSel starting at column 3
+            ' The chosen column must start inside firstArea's columns. For firstArea starting at column 3
             ' and 4 columns wide, columns 3 to 6 are accepted.
-            If colRng.column >= aSel.Column AndAlso colRng.columns.count <= aSel.Columns.Count AndAlso colRng.column < aSel.Columns.Count + aSel.Column Then
+            If colRng.column >= firstArea.Column AndAlso colRng.columns.count <= firstArea.Columns.Count AndAlso colRng.column < firstArea.Columns.Count + firstArea.Column Then
                 Rng = colRng
                 sortCol = Rng.Column
             Else
