@@ -68,7 +68,7 @@ Module SumIfsToDirectLink
             If TypeOf val Is Excel.Range Then
 
                 If TypeOf val.value Is Object(,) Then
-                    newRangeList = "SUMIFS(" & formula & ")"
+                    Return "SUMIFS(" & formula & ")"
                 Else
                     valueStr = val.value
                 End If
@@ -124,11 +124,11 @@ Module SumIfsToDirectLink
         'used range if it is, expand if the sumrange is a row range, something like B2, instead of a value one like B2:F5
         'we expand to the used range
         Dim sumRangeUsedRows As Integer = 2
-        ' A range at least as tall as it is wide is handled as a column. The resized height is
-        ' the row number of the last cell with a value, and 2 if none is found.
+        ' A range at least as tall as it is wide is handled as a column. The resized height runs
+        ' from its first row to the last cell with a value, and is 2 if none is found.
         If sumRange.Rows.Count >= sumRange.Columns.Count Then 'Rows
             Dim tempRange As Excel.Range = FindLastCellWithValue(sumRange, "*")
-            If Not tempRange Is Nothing Then sumRangeUsedRows = tempRange.Row
+            If Not tempRange Is Nothing Then sumRangeUsedRows = tempRange.Row - sumRange.Row + 1
             sumRange = sumRange.Resize(sumRangeUsedRows, 1)
             For rngDex As Integer = 0 To critRanges.Count - 1
                 ' Criteria ranges get the same size as the sum range, so the arrays line up by
@@ -137,7 +137,7 @@ Module SumIfsToDirectLink
             Next
         Else 'Columns
             Dim tempRange As Excel.Range = FindLastCellWithValue(sumRange, "*")
-            If Not tempRange Is Nothing Then sumRangeUsedRows = tempRange.Column
+            If Not tempRange Is Nothing Then sumRangeUsedRows = tempRange.Column - sumRange.Column + 1
             sumRange = sumRange.Resize(1, sumRangeUsedRows)
             For rngDex As Integer = 0 To critRanges.Count - 1
                 critRanges(rngDex) = critRanges(rngDex).Resize(1, sumRangeUsedRows)
@@ -195,11 +195,12 @@ Module SumIfsToDirectLink
         If a.Contains("SUMIFS(") Then
             ' The loop runs a few more times than there are SUMIFS. Once none are left,
             ' IndexOf returns -1, h becomes 0 and the pass is skipped.
+            Dim startIdx As Integer = 0
             For k As Long = 0 To CStr(a.Split(New String() {"SUMIFS"}, StringSplitOptions.None).Length - 1)
 
                 Dim mystr As String = a
 
-                Dim h As Integer = mystr.IndexOf("SUMIFS", 0)
+                Dim h As Integer = mystr.IndexOf("SUMIFS", startIdx)
 
                 h += 1
 
@@ -236,6 +237,7 @@ Module SumIfsToDirectLink
                     newstr & mystr.Substring(h + ct2 + 6 - 1)
 
                     a = mystr
+                    startIdx = h - 1 + newstr.Length
 
                     ' 8192 characters is Excel's formula length limit. A longer result still
                     ' feeds the next pass through a but is not written back.

@@ -173,13 +173,15 @@ Public Class FormulaAndFormatTests
     Public Sub SumIfsToReferencesReplacesTheSumIfsByTheMatchingCells()
         Run(Sub()
                 Dim ws = F.NewSheet({"North", 10, Nothing, "=SUMIFS($B$1:$B$4,$A$1:$A$4,""North"")+1"},
-                                    {"South", 20},
+                                    {"South", 20, Nothing, "=SUMIFS($B$2:$B$3,$A$2:$A$3,""South"")"},
                                     {"North", 30},
                                     {"South", 40})
-                ws.Range("D1").Select()
+                ws.Range("D1:D2").Select()
                 TransformSumIfsToDirectLink()
                 Assert.Equal("=SUM(B1,B3)+1", CStr(ws.Range("D1").Formula).ToUpper())
                 Assert.Equal(41.0, CDbl(ws.Range("D1").Value))
+                ' A sum range starting below row 1 keeps its own height: B4 lies outside B2:B3.
+                Assert.Equal("=B2", CStr(ws.Range("D2").Formula).ToUpper())
             End Sub)
     End Sub
 
@@ -191,8 +193,9 @@ Public Class FormulaAndFormatTests
                                     {"North", "y", 30, Nothing, "=SUMIFS(C1:C4,A1:A4,""North"",B1:B4,""y"")"},
                                     {"East", "y", 40, Nothing, "=SUMIFS(C1:C4,A1:A4,""Nowhere"")"},
                                     {Nothing, Nothing, Nothing, Nothing, "=SUMIFS(C1:C4,A1:A4,""North"",C1:C4,"">15"")"},
-                                    {Nothing, Nothing, Nothing, Nothing, "=SUMIFS(C1:C4,C1:C4,"">5"")"})
-                ws.Range("E1:E6").Select()
+                                    {Nothing, Nothing, Nothing, Nothing, "=SUMIFS(C1:C4,C1:C4,"">5"")"},
+                                    {Nothing, Nothing, Nothing, Nothing, "=SUMIFS(C1:C4,A1:A4,""Nowhere"")+SUMIFS(C1:C4,A1:A4,""North"")"})
+                ws.Range("E1:E7").Select()
                 TransformSumIfsToDirectLink()
                 Assert.Equal("=SUM(C2,C4)", CStr(ws.Range("E1").Formula).ToUpper())
                 Assert.Equal("=C2", CStr(ws.Range("E2").Formula).ToUpper())
@@ -202,6 +205,8 @@ Public Class FormulaAndFormatTests
                 ' Each criterion keeps its own operator; numbers are compared as numbers (10 > 5).
                 Assert.Equal("=C3", CStr(ws.Range("E5").Formula).ToUpper())
                 Assert.Equal("=SUM(C1:C4)", CStr(ws.Range("E6").Formula).ToUpper())
+                ' A SUMIFS that stays does not stop the next one in the formula.
+                Assert.Equal("=SUMIFS(C1:C4,A1:A4,""NOWHERE"")+SUM(C1,C3)", CStr(ws.Range("E7").Formula).ToUpper())
             End Sub)
     End Sub
 
