@@ -423,7 +423,7 @@ Partial Public Class SuperSelect
             Return True
 
         ElseIf keyData = Keys.Enter AndAlso searchValueTB.Focused = False
-            SelectButton.PerformClick()
+            If furtherOptions Then selectOtherButton.PerformClick() Else SelectButton.PerformClick()
             Return True
         ElseIf keyData = Keys.Enter AndAlso searchValueTB.Focused = True
             SelectButton.Focus()
