@@ -1064,7 +1064,7 @@ Partial Class SuperSelect
         Me.colNTLP.ColumnCount = 2
         Me.colNTLP.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.colNTLP.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
-        Me.colNTLP.Controls.Add(Me.colNNB, 0, 0)
+        Me.colNTLP.Controls.Add(Me.colNNB, 1, 0)
         Me.colNTLP.Controls.Add(Me.Label10, 0, 0)
         Me.colNTLP.Dock = System.Windows.Forms.DockStyle.Fill
         Me.colNTLP.Location = New System.Drawing.Point(188, 49)
