@@ -103,7 +103,11 @@ Partial Public Class ThisAddIn
 
     Private Sub mywb_WorkbookClose(Wb As Microsoft.Office.Interop.Excel.Workbook, ByRef cancel As Boolean)
         Try
-            For Each form As Form In System.Windows.Forms.Application.OpenForms
+            Dim formsToClose As New List(Of Form)
+            For Each openForm As Form In System.Windows.Forms.Application.OpenForms
+                formsToClose.Add(openForm)
+            Next
+            For Each form As Form In formsToClose
                 form.Close()
             Next
         Catch ex As Exception
