@@ -437,6 +437,7 @@ Module ToolboxB
                 RemoveAllBorders(expandedRange)
 
                 ReleaseComObjects(expandedRange)
+                ReleaseComObjects(singleRange)
 
                 progress += 1
 
