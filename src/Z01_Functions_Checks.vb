@@ -43,14 +43,16 @@ Module Z01_Functions_Checks
                 If Not rowsDict.ContainsKey(row) Then
                     rowsDict.Add(row, row)
                 End If
+                ReleaseComObjects(rr)
             Next
             For Each cr As Range In r.Columns
                 Dim col As Integer = cr.Column
                 If Not colsDict.ContainsKey(col) Then
                     colsDict.Add(col, col)
                 End If
-                ReleaseComObjects(r)
+                ReleaseComObjects(cr)
             Next
+            ReleaseComObjects(r)
         Next
         If rowsDict.Count > colsDict.Count Then
             Return False
@@ -270,8 +272,8 @@ Module Z01_Functions_Checks
                 ' unparsable line throws and lands in the outer Catch.
                 Dim versions As String() = streamReader.ReadToEnd.Trim().Split(New String() {Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
                 For Each version In versions
-                    hasNewerVersion = IsVersionNewer(currentVersion, version)
-                    If hasNewerVersion Then
+                    If IsVersionNewer(currentVersion, version) AndAlso IsVersionNewer(newVersion, version) Then
+                        hasNewerVersion = True
                         newVersion = version
                     End If
                 Next

@@ -397,14 +397,18 @@ Public Class SettingsTests
                           seen.AddRange(F.WithDialogs(Answer("", "No"), Sub() g.UpdateButton.PerformClick()))
                           ServeVersions("0.9.0", "1.0.0")
                           seen.AddRange(F.WithDialogs(Answer(""), Sub() g.UpdateButton.PerformClick()))
+                          ' A newer version is found wherever it stands in the list.
+                          ServeVersions("1.2.0", "1.0.0")
+                          seen.AddRange(F.WithDialogs(Answer("", "No"), Sub() g.UpdateButton.PerformClick()))
                           g.cancel_Button.PerformClick()
                       End Sub, Sub() F.Ribbon.guidanceButton.PerformClick())
         ' Mono 6.8's Process.Start finds xdg-open but never runs it for a URL: it throws, and the
         ' link's own handler reports that the link could not be opened.
-        Assert.Equal(3, seen.Count)
+        Assert.Equal(4, seen.Count)
         Assert.Contains("Unable to access link.", seen(0))
         Assert.Contains("A new version (1.2.0) of Accelerate is available.", seen(1))
         Assert.Contains("You are running the latest version of Accelerate.", seen(2))
+        Assert.Contains("A new version (1.2.0) of Accelerate is available.", seen(3))
     End Sub
 
     <Fact>
