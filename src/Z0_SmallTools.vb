@@ -226,7 +226,8 @@ Module Z0_SmallTools
     'provided worksheet and converts a table to a range. It releases
     'the ListObject after processing, ensuring proper memory management.
     Public Sub ConvertTablesToValues(sheet As Excel.Worksheet)
-        For Each obj As Excel.ListObject In sheet.ListObjects
+        For i As Integer = sheet.ListObjects.Count To 1 Step -1
+            Dim obj As Excel.ListObject = sheet.ListObjects(i)
             ' Unlist keeps the data and formatting but removes the table object.
             obj.Unlist()
             ReleaseComObjects(obj)
@@ -237,7 +238,8 @@ Module Z0_SmallTools
     'worksheet to values. It iterates through each PivotTable, copies the table range, 
     'pastes the values, and releases the associated COM objects for proper memory management.
     Public Sub ConvertPivotTablesToValues(sheet As Excel.Worksheet)
-        For Each obj As Excel.PivotTable In sheet.PivotTables
+        For i As Integer = sheet.PivotTables.Count To 1 Step -1
+            Dim obj As Excel.PivotTable = sheet.PivotTables(i)
             ' TableRange2 includes the page fields, so pasting values over it leaves no pivot
             ' table behind.
             Dim myRng As Excel.Range = obj.TableRange2
@@ -286,7 +288,11 @@ Module Z0_SmallTools
                 If lastIndex <> -1 Then
                     sourceWorkbookName = sLink.Substring(lastIndex + 1)
                 End If
-                sourceWb.BreakLink(sLink, XlLinkType.xlLinkTypeExcelLinks)
+                Try
+                    sourceWb.BreakLink(sLink, XlLinkType.xlLinkTypeExcelLinks)
+                Catch ex As Exception
+                    'The link may already have been replaced by ChangeLink.
+                End Try
             Next
         End If
     End Sub
