@@ -112,9 +112,11 @@ Module Z10_Functions_FrontEnd_Messages
                           Optional owner As Object = Nothing)
 
         ' Temporarily disable TopMost for all forms
+        Dim topMostForms As New System.Collections.Generic.List(Of Form)
         For Each openForm As Form In Application.OpenForms
             ' Without this, a topmost form could cover the message box.
             If openForm.TopMost Then
+                topMostForms.Add(openForm)
                 openForm.TopMost = False
             End If
         Next
@@ -132,10 +134,12 @@ Module Z10_Functions_FrontEnd_Messages
                         MessageBoxIcon.Warning)
         End If
 
-        ' Re-enable TopMost for all forms
-        For Each openForm As Form In Application.OpenForms
-            ' After the box closes, every open form is TopMost, whatever its state was before.
-            openForm.TopMost = True
+        ' Re-enable TopMost for the forms that had it
+        For Each openForm As Form In topMostForms
+            ' After the box closes, only the forms that were TopMost before become TopMost again.
+            If Not openForm.IsDisposed Then
+                openForm.TopMost = True
+            End If
         Next
     End Sub
 
