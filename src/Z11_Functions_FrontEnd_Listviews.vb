@@ -148,7 +148,7 @@ Module Z11_Functions_FrontEnd_Listviews
                 dummyColumn = lv.Columns.Add("Temp")
             End If
 
-            headerHeight = lv.Top
+            headerHeight = lv.TopItem.Bounds.Top
 
             If dummyColumn IsNot Nothing Then
                 ' If a dummy column was added, remove it to restore the original state
