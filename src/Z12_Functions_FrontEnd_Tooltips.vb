@@ -125,7 +125,7 @@ Module Z12_Functions_FrontEnd_Tooltips
 
         While i < text.Length
             ' If the rest of the text fits within the limit, append it and break
-            If i + breakAt > text.Length Then
+            If i + breakAt >= text.Length Then
                 result.Append(text.Substring(i))
                 Exit While
             End If
