@@ -31,7 +31,7 @@ Module Z13_Functions_FrontEnd_Other
     Public Function GetArrowImage(Type as boolean) As Image
         Dim bmp As New Bitmap(16, 16)
         Using g As Graphics = Graphics.FromImage(bmp)
-            Dim p As New Pen(Color.Black, 2)
+            Using p As New Pen(Color.Black, 2)
             If Type = FALSE THEN
                 g.DrawLine(p, 2, 6, 8, 12)
                 g.DrawLine(p, 8, 12, 14, 6)
@@ -39,6 +39,7 @@ Module Z13_Functions_FrontEnd_Other
                 g.DrawLine(p, 2, 12, 8, 6)
                 g.DrawLine(p, 8, 6, 14, 12)
             end if
+            End Using
         End Using
         Return bmp
     End Function
@@ -138,12 +139,16 @@ Module Z13_Functions_FrontEnd_Other
             Dim rightBoundary As Integer = Math.Min(rightColumn + 100, totalColumns)
             Dim leftBoundary As Integer = Math.Max(1, leftColumn - 100)
 
-            Dim rngTopWithMargin As Excel.Range = worksheet.Range(worksheet.Cells(topBoundary, leftColumn), worksheet.Cells(topRow - 1, rightColumn))
-            Dim rngBottomWithMargin As Excel.Range = worksheet.Range(worksheet.Cells(bottomRow + 1, leftColumn), worksheet.Cells(bottomBoundary, rightColumn))
-            Dim rngLeftWithMargin As Excel.Range = worksheet.Range(worksheet.Cells(topRow, leftBoundary), worksheet.Cells(bottomRow, leftColumn - 1))
-            Dim rngRightWithMargin As Excel.Range = worksheet.Range(worksheet.Cells(topRow, rightColumn + 1), worksheet.Cells(bottomRow, rightBoundary))
+            Dim rngTopWithMargin As Excel.Range = If(topRow > 1, worksheet.Range(worksheet.Cells(topBoundary, leftColumn), worksheet.Cells(topRow - 1, rightColumn)), Nothing)
+            Dim rngBottomWithMargin As Excel.Range = If(bottomRow < totalRows, worksheet.Range(worksheet.Cells(bottomRow + 1, leftColumn), worksheet.Cells(bottomBoundary, rightColumn)), Nothing)
+            Dim rngLeftWithMargin As Excel.Range = If(leftColumn > 1, worksheet.Range(worksheet.Cells(topRow, leftBoundary), worksheet.Cells(bottomRow, leftColumn - 1)), Nothing)
+            Dim rngRightWithMargin As Excel.Range = If(rightColumn < totalColumns, worksheet.Range(worksheet.Cells(topRow, rightColumn + 1), worksheet.Cells(bottomRow, rightBoundary)), Nothing)
 
-            excelApp.Union(rngTopWithMargin, rngBottomWithMargin, rngLeftWithMargin, rngRightWithMargin).Select()
+            Dim combined As Excel.Range = Nothing
+            For Each band As Excel.Range In New Excel.Range() {rngTopWithMargin, rngBottomWithMargin, rngLeftWithMargin, rngRightWithMargin}
+                If band IsNot Nothing Then combined = If(combined Is Nothing, band, excelApp.Union(combined, band))
+            Next
+            If combined IsNot Nothing Then combined.Select()
         End If
     End Sub
 

@@ -146,6 +146,9 @@ Public Class ToolboxTests
         seen = Run(Sub() AddDiffColumns(), {"C5:D6", "F9"}, "Yes")
         Assert.Contains(seen, Function(t) t.Contains("not permitted"))
         Assert.Equal("C1:D4,C7:D106,A5:B6,E5:CZ6", F.OnUi(Function() CStr(DirectCast(F.App.Selection, Excel.Range).Address(False, False))))
+        ' At the sheet's edge only the bands that exist are offered.
+        Run(Sub() AddDiffColumns(), {"A1:B2", "D4"}, "Yes")
+        Assert.Equal("A3:B102,C1:CX2", F.OnUi(Function() CStr(DirectCast(F.App.Selection, Excel.Range).Address(False, False))))
     End Sub
 
     ' ---- J9 CAGR
