@@ -102,7 +102,7 @@ Module Z6_ProgessForm_Functions
         System.Windows.Forms.Application.DoEvents()
 
         ' Calculate the percentage completion
-        Dim percentComplete As Integer = CInt((loopCt / totalNumber) * 100)
+        Dim percentComplete As Integer = If(totalNumber > 0, CInt(Math.Min(loopCt / totalNumber, 1.0) * 100), 0)
 
         ' Update the ProgressBar
         progressForm.ProgressBar1.Value = percentComplete
