@@ -1,5 +1,6 @@
 Option Compare Text
 
+Imports System.Text.RegularExpressions
 Imports System.Windows.Forms
 Imports Microsoft.Office.Interop.Excel
 
@@ -23,11 +24,16 @@ Public Class _4_SheetD_Pre
     Private Sub DetermineCountsForProgress()
         'No need to loop the queries here, just to check the total count
 
-        'Add in all of the Charts
+        'Add in the hyperlinks that advance progress
+        Dim activeSheetName As String = CType(Globals.ThisAddIn.Application.ActiveSheet, Worksheet).Name
         For Each sheet As Worksheet In Globals.ThisAddIn.Application.Worksheets
-            ' One progress step per chart object and hyperlink on every sheet, the active one
-            ' included; e.g. 3 sheets holding 2 charts and 4 hyperlinks give 2 + 4 + 3 = 9.
-            totalNumber = sheet.ChartObjects.count + sheet.Hyperlinks.Count + totalNumber
+            ' One progress step per hyperlink with a valid sub-address on every sheet except the
+            ' active one; chart checks do not advance progress, so charts are not counted.
+            If sheet.Name <> activeSheetName Then
+                For Each hyperlink As Hyperlink In sheet.Hyperlinks
+                    If HyperlinkHasValidSubAddress(hyperlink.SubAddress) Then totalNumber += 1
+                Next
+            End If
         Next
 
         'Add in all of the components to check a cell formula on each sheet
@@ -184,6 +190,11 @@ Public Class _4_SheetD_Pre
                                        LookIn:=XlFindLookIn.xlFormulas,
                                        LookAt:=XlLookAt.xlPart,
                                        SearchDirection:=XlSearchDirection.xlNext)
+        Dim firstAddress As String = If(rangeFound Is Nothing, "", CStr(rangeFound.Address))
+        Do While rangeFound IsNot Nothing AndAlso Not ReferencesSheet(CStr(rangeFound.Formula), activeSheetName)
+            rangeFound = usedRange.FindNext(rangeFound)
+            If rangeFound IsNot Nothing AndAlso CStr(rangeFound.Address) = firstAddress Then rangeFound = Nothing
+        Loop
 
         Dim rangeFound_Apostrophes As Range = usedRange.Find(What:=sheetNameRef_Apostrophes,
                                        LookIn:=XlFindLookIn.xlFormulas,
@@ -210,10 +221,10 @@ Public Class _4_SheetD_Pre
                 ' SeriesCollection is 1-based.
                 For i As Integer = 1 To chart.SeriesCollection.count
                     Dim parts As Tuple(Of String, String, String) = ProcessChartFormula(chart, i)
-                    Dim seriesFormula As String = $"{parts.Item1}{parts.Item2}{parts.Item3}"
+                    Dim seriesFormula As String = $"{parts.Item1},{parts.Item2},{parts.Item3}"
 
                     'Check if any seriesFormulas reference the activeSheet
-                    If Not String.IsNullOrEmpty(seriesFormula) AndAlso seriesFormula.Contains(activeSheetName) Then
+                    If Not String.IsNullOrEmpty(seriesFormula) AndAlso ReferencesSheet(seriesFormula, activeSheetName) Then
                         Dim node As New TreeNode(Chartobj.Name)
                         Dim dependencyInfo As New DependencyInfo With {
                             .Type = "Chart",
@@ -256,7 +267,7 @@ Public Class _4_SheetD_Pre
 
                 ' A match in either the external Address or the SubAddress counts.
                 If (Not String.IsNullOrEmpty(address) AndAlso address.Contains(activeSheetName)) Or
-                    (Not String.IsNullOrEmpty(sheetSubAddress) AndAlso sheetSubAddress.Contains(activeSheetName)) Then
+                    (Not String.IsNullOrEmpty(sheetSubAddress) AndAlso ReferencesSheet(sheetSubAddress, activeSheetName)) Then
                     If sheetNode Is Nothing Then
                         sheetNode = New TreeNode(sheet.Name)
                         Dim dependencyInfo_Main = New DependencyInfo With {
@@ -291,6 +302,11 @@ Public Class _4_SheetD_Pre
         Next
 
         Return allHyperlinkParentNodes
+    End Function
+
+    Private Shared Function ReferencesSheet(text As String, sheetName As String) As Boolean
+        Return Regex.IsMatch(text, "(?<![\w.])" & Regex.Escape(sheetName) & "!") OrElse
+            text.Contains("'" & sheetName.Replace("'", "''") & "'!")
     End Function
 
 End Class

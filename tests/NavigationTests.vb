@@ -201,6 +201,11 @@ Public Class NavigationTests
     Public Sub SheetDependentsListSheetsChartsAndHyperlinksAndGoThere()
         WithPane(Sub()
                      Dim ws = NewBook()
+                     ' A sheet whose name ends in the active one's refers only to itself: no dependent.
+                     Dim other = DirectCast(ws.Parent.Worksheets.Add(After:=ws.Parent.Worksheets("Data")), Excel.Worksheet)
+                     other.Name = "XSheet1"
+                     other.Range("A2").Formula = "=XSheet1!A1"
+                     ws.Activate()
                      CallRibbon("InitialiseSheetDep")
                      Dim sd = F.Ribbon.sheetDependentsCTRL
                      Try
@@ -213,7 +218,8 @@ Public Class NavigationTests
                      Finally
                          sd.CloseButton.PerformClick()
                      End Try
-                     ' From Data, the chart on Sheet1 depends on it.
+                     ' From Data, the chart on Sheet1 depends on it, its categories on Sheet1 too.
+                     DirectCast(ws.ChartObjects(1), Excel.ChartObject).Chart.SeriesCollection(1).XValues = ws.Range("A1:A2")
                      ws.Parent.Worksheets("Data").Activate()
                      CallRibbon("InitialiseSheetDep")
                      sd = F.Ribbon.sheetDependentsCTRL
