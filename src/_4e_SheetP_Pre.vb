@@ -190,6 +190,11 @@ Public Class _4e_SheetP_Pre
 
         Dim searchRange = sheet.UsedRange
         Dim found3 = searchRange.Find(What:=sheetName3, LookIn:=XlFindLookIn.xlFormulas, LookAt:=XlLookAt.xlPart)
+        Dim firstAddress3 As String = If(found3 Is Nothing, "", CStr(found3.Address))
+        Do While found3 IsNot Nothing AndAlso Not IsWholeSheetReference(CStr(found3.Formula), sheetName3)
+            found3 = searchRange.FindNext(found3)
+            If found3 IsNot Nothing AndAlso CStr(found3.Address) = firstAddress3 Then found3 = Nothing
+        Loop
 
         Dim found4 = searchRange.Find(What:=sheetName4, LookIn:=XlFindLookIn.xlFormulas, LookAt:=XlLookAt.xlPart)
 
@@ -198,6 +203,16 @@ Public Class _4e_SheetP_Pre
         End If
 
         Return results
+    End Function
+
+    Private Function IsWholeSheetReference(formula As String, sheetRef As String) As Boolean
+        ' True when sheetRef occurs in the formula with no name character or "]" just before it.
+        Dim pos As Integer = formula.IndexOf(sheetRef, StringComparison.OrdinalIgnoreCase)
+        Do While pos >= 0
+            If pos = 0 OrElse Not (Char.IsLetterOrDigit(formula(pos - 1)) OrElse "_.]".IndexOf(formula(pos - 1)) >= 0) Then Return True
+            pos = formula.IndexOf(sheetRef, pos + 1, StringComparison.OrdinalIgnoreCase)
+        Loop
+        Return False
     End Function
 
     Public Function CheckActiveSheetInCharts(xsheet As Worksheet) As List(Of TreeNode)
