@@ -17,6 +17,7 @@ Public Class _9ZZ_CustomSettings
         ' First set fields possibly used during deserialisation
         Me.subSumFlag = original.subSumFlag
         Me.ifErrorTerm = original.ifErrorTerm
+        Me.RibbonShortcut = original.RibbonShortcut
 
         ' Deep copy of sheet settings
         Me.sheetSettings = New SheetProperties(original.sheetSettings)
