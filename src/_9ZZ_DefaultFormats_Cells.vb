@@ -508,10 +508,10 @@ Module _9ZZ_DefaultFormats_Cells
             .AlignSettings.Vertical = "Bottom"
             .FontSettings.FontBold = True
 
-            .BorderSettingsTop.Color.R = 0
-            .BorderSettingsTop.Color.G = 0
-            .BorderSettingsTop.Color.B = 0
-            .BorderSettingsTop.Style = "Solid"
+            .BorderSettingsBottom.Color.R = 0
+            .BorderSettingsBottom.Color.G = 0
+            .BorderSettingsBottom.Color.B = 0
+            .BorderSettingsBottom.Style = "Solid"
 
         End With
 
@@ -547,10 +547,10 @@ Module _9ZZ_DefaultFormats_Cells
             .AlignSettings.Vertical = "Bottom"
             .FontSettings.FontBold = True
 
-            .BorderSettingsTop.Color.R = 0
-            .BorderSettingsTop.Color.G = 0
-            .BorderSettingsTop.Color.B = 0
-            .BorderSettingsTop.Style = "Dash"
+            .BorderSettingsBottom.Color.R = 0
+            .BorderSettingsBottom.Color.G = 0
+            .BorderSettingsBottom.Color.B = 0
+            .BorderSettingsBottom.Style = "Dash"
 
         End With
 
