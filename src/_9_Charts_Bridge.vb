@@ -129,8 +129,8 @@ Public Class _9_Charts_Bridge
 
         ' Option Compare Text makes this match case-insensitive, as Excel sheet names are. Names
         ' go BridgeChart, BridgeChart2, BridgeChart3, and so on.
-        While (From s As Excel.Worksheet In Globals.ThisAddIn.Application.Sheets
-               Where s.Name = ANewSheetName).Any
+        While (From s As Object In Globals.ThisAddIn.Application.Sheets
+               Where CStr(s.Name) = ANewSheetName).Any
 
             ANewSheetNameExt += 1
             ANewSheetName = "BridgeChart" & ANewSheetNameExt
@@ -202,13 +202,13 @@ Public Class _9_Charts_Bridge
             ''value and cum
             chartInputsArray(crossCondRow + firstRowInsideArray, CrossFromPosToNeg_NegArrayIdx) = "=IF($" & colNumbToLet(CrossFromPosToNeg_Pos) & firstRowInsideArrayToWs + crossCondRow & "="""","""",$" & colNumbToLet(CrossFromPosToNeg_Pos) & firstRowInsideArrayToWs + crossCondRow & "-$" & colNumbToLet(flowTempColToWs) & firstRowInsideArrayToWs + crossCondRow & ")"
 
-            chartInputsArray(crossCondRow + firstRowInsideArray, CrossFromPosToNeg_PosArrayIdx) = "=IF($" & colNumbToLet(totalCondTempColToWs) & firstRowInsideArrayToWs + crossCondRow & "=""Total"",""""," & " IF(SIGN($" & colNumbToLet(cumTempColToWs) & firstRow + firstRowInsideArray - 1 + crossCondRow & ")<>SIGN($" & colNumbToLet(cumTempColToWs) & firstRowInsideArrayToWs + crossCondRow & "),if($" & colNumbToLet(cumTempColToWs) & firstRowInsideArrayToWs + crossCondRow & "<0,$" & colNumbToLet(cumTempColToWs) & firstRowInsideArrayToWs + crossCondRow & ",""""),""""))"
+            chartInputsArray(crossCondRow + firstRowInsideArray, CrossFromPosToNeg_PosArrayIdx) = "=IF($" & colNumbToLet(totalCondTempColToWs) & firstRowInsideArrayToWs + crossCondRow & "=""Total"",""""," & " IF(SIGN($" & colNumbToLet(cumTempColToWs) & firstRow + firstRowInsideArray - 1 + crossCondRow & ")<>SIGN($" & colNumbToLet(cumTempColToWs) & firstRowInsideArrayToWs + crossCondRow & "),if($" & colNumbToLet(flowTempColToWs) & firstRowInsideArrayToWs + crossCondRow & "<0,$" & colNumbToLet(cumTempColToWs) & firstRowInsideArrayToWs + crossCondRow & ",""""),""""))"
 
             ' Also equals the previous Cumulative. Example: previous -20, flow +50 gives L = 30
             ' and M = -20.
             chartInputsArray(crossCondRow + firstRowInsideArray, CrossFromNegToPos_NegArrayIdx) = "=IF($" & colNumbToLet(CrossFromNegToPos_Pos) & firstRowInsideArrayToWs + crossCondRow & "="""","""",$" & colNumbToLet(cumTempColToWs) & firstRowInsideArrayToWs + crossCondRow & "-$" & colNumbToLet(flowTempColToWs) & firstRowInsideArrayToWs + crossCondRow & ")"
 
-            chartInputsArray(crossCondRow + firstRowInsideArray, CrossFromNegToPos_PosArrayIdx) = "=IF($" & colNumbToLet(totalCondTempColToWs) & firstRowInsideArrayToWs + crossCondRow & "=""Total"",""""," & " IF(SIGN($" & colNumbToLet(cumTempColToWs) & firstRow + firstRowInsideArray - 1 + crossCondRow & ")<>SIGN($" & colNumbToLet(cumTempColToWs) & firstRowInsideArrayToWs + crossCondRow & "), if($" & colNumbToLet(cumTempColToWs) & firstRowInsideArrayToWs + crossCondRow & ">=0,$" & colNumbToLet(cumTempColToWs) & firstRowInsideArrayToWs + crossCondRow & "," & """""" & "),""""))"
+            chartInputsArray(crossCondRow + firstRowInsideArray, CrossFromNegToPos_PosArrayIdx) = "=IF($" & colNumbToLet(totalCondTempColToWs) & firstRowInsideArrayToWs + crossCondRow & "=""Total"",""""," & " IF(SIGN($" & colNumbToLet(cumTempColToWs) & firstRow + firstRowInsideArray - 1 + crossCondRow & ")<>SIGN($" & colNumbToLet(cumTempColToWs) & firstRowInsideArrayToWs + crossCondRow & "), if($" & colNumbToLet(flowTempColToWs) & firstRowInsideArrayToWs + crossCondRow & ">=0,$" & colNumbToLet(cumTempColToWs) & firstRowInsideArrayToWs + crossCondRow & "," & """""" & "),""""))"
 
             ' The visible height of a non-crossing rise. When Cumulative is negative the sign is
             ' flipped, so the bar stacks downward below its negative base.
