@@ -220,7 +220,7 @@ Module summarizeCells
     Private Sub GenerateUniqueSheetName(ByRef summarySheetName As String)
         Dim sheetCounter As Integer = 1
         Dim uniqueName As String = summarySheetName
-        While Globals.ThisAddIn.Application.Sheets.Cast(Of Excel.Worksheet).Any(Function(s) s.Name = uniqueName)
+        While Globals.ThisAddIn.Application.Sheets.Cast(Of Object).Any(Function(s) s.Name = uniqueName)
             sheetCounter += 1
             uniqueName = "CellsSummary" & sheetCounter
         End While
