@@ -204,8 +204,11 @@ Public Class AddToFormula
 
     'SHORTHCUTS
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
-        ' ProcessCmdKey runs before the focused text box. Shift+1, Shift+2, Shift+H and Shift+X
-        ' are taken here, so they never type a character into either box.
+        ' ProcessCmdKey runs before the focused text box. While a text box has focus, keys are
+        ' passed on so typed characters reach it.
+        If TypeOf Me.ActiveControl Is TextBox Then
+            Return MyBase.ProcessCmdKey(msg, keyData)
+        End If
         If keyData = (Keys.D1 Or Keys.Shift) Then
 
             TextBox1.Focus()
