@@ -96,7 +96,8 @@ Public Class SheetP
                     If info.WorkbookName = "" Then
 
                         ' Activate Worksheet
-                        Dim Worksheet As Microsoft.Office.Interop.Excel.Worksheet = Globals.ThisAddIn.Application.Worksheets(info.SheetName)
+                        Dim Worksheet As Microsoft.Office.Interop.Excel.Worksheet = awb.Worksheets(info.SheetName)
+                        awb.Activate()
                         Worksheet.Activate()
 
                         ' Check if Object is Chart or else
