@@ -152,8 +152,8 @@ Public Class SortCols : Implements Ribbon1.ICloseRequestable
         ' Type 8 makes the input box return a Range; Cancel returns False.
         Dim rowRng As Object = Globals.ThisAddIn.Application.InputBox("Select row with the values to sort the columns by.", "Input: Sort Row", Rng.Address, , , , , 8)
         If Not TypeOf rowRng Is Boolean Then
-            ' The chosen row must lie inside aSel's rows.
-            If rowRng.row >= aSel.Row AndAlso rowRng.rows.count <= aSel.Rows.Count AndAlso rowRng.row < aSel.Rows.Count + aSel.Row Then
+            ' The chosen row must lie inside firstArea's rows.
+            If rowRng.row >= firstArea.Row AndAlso rowRng.rows.count <= firstArea.Rows.Count AndAlso rowRng.row < firstArea.Rows.Count + firstArea.Row Then
                 sortRow = rowRng.Row
             Else
                 ShowWarningBox("The row with the sort values must be within the sort range." & TwoLines() & "The last row of the selection will be used per default.", "Invalid Input")
