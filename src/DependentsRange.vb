@@ -295,8 +295,8 @@ Public Class DependentsRange
             OptimizedMode(False)
             DisposeProgressform(ProgressForm, Nothing)
             OperationCancelledMsg(Nothing)
-            ' Closes the form through the same path as the Cancel button.
-            cancel_Button.PerformClick()
+            ' Closes the form once Load is over, as the Cancel button does.
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         Catch ex As Exception
             Try
                 wsOrigin.ClearArrows()
@@ -306,7 +306,7 @@ Public Class DependentsRange
             OptimizedMode(False)
             DisposeProgressform(ProgressForm, Nothing)
             GeneralErrorBox(ex)
-            cancel_Button.PerformClick()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         Finally
             ' Runs on success, on cancel and on error.
             ReleaseComStuff()

@@ -267,13 +267,13 @@ Public Class PrecedentsRange
             DisposeProgressform(progressForm, Nothing)
             OptimizedMode(False)
             OperationCancelledMsg(Nothing)
-            Me.cancel_Button.PerformClick()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 
         Catch ex As System.Exception
             DisposeProgressform(progressForm, Nothing)
             OptimizedMode(False)
             GeneralErrorBox(ex)
-            Me.cancel_Button.PerformClick()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 
         Finally
             ' Runs on success, on cancel and on error.
