@@ -4,7 +4,7 @@ Imports Project_Sloth.Z01_Functions_Select
 Imports Project_Sloth.ZZ_ChartFormats_Apply
 Imports Syncfusion.Windows.Forms.Tools.MultiColumnTreeView
 
-''' <summary>J40 Explore chart, J64 custom chart formats, J65 copy chart colors, J66 bridge chart.</summary>
+''' <summary>Explore chart, custom chart formats, copy chart colors, bridge chart.</summary>
 <Collection("AddIn")>
 Public Class ChartTests
     Private ReadOnly F As AddInFixture

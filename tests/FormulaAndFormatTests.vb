@@ -1,7 +1,7 @@
 Imports Project_Sloth
 
 ''' <summary>
-''' Issue 6, second half (J21-J38): centre across selection, text transforms, the Formats menu,
+''' Centre across selection, text transforms, the Formats menu,
 ''' Check format, the Key Functions formulas (SUBTOTAL, SUM, SUMIFS, INDEX MATCH, INDIRECT and
 ''' their conversions), Copy Paste Σ, symbols, New sheet, Summarize cells and Back.
 ''' </summary>

@@ -2,8 +2,8 @@ Imports Project_Sloth
 Imports Syncfusion.Windows.Forms.Tools.MultiColumnTreeView
 
 ''' <summary>
-''' J39, J41 to J49: the navigation forms and panes, on a workbook with formulas across sheets, a
-''' chart and a hyperlink; J38's history as these forms fill it; the address rules they rest on.
+''' The navigation forms and panes, on a workbook with formulas across sheets, a
+''' chart and a hyperlink; the Back history as these forms fill it; the address rules they rest on.
 ''' </summary>
 <Collection("AddIn")>
 Public Class NavigationTests

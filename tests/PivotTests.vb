@@ -2,7 +2,7 @@ Imports Project_Sloth
 Imports Excel = Microsoft.Office.Interop.Excel
 
 ''' <summary>
-''' J60-J63, the PivotTable and data model tools: each from the pane, form or worker that the
+''' The PivotTable and data model tools: each from the pane, form or worker that the
 ''' ribbon handler opens or calls after the licence check, on a pivot table built here over its
 ''' own data (Region and Product on rows, Year on columns, Sum of Amount).
 ''' </summary>
@@ -82,7 +82,7 @@ Public Class PivotTests
         Return F.OnUi(Function() Cell(address).Value2)
     End Function
 
-    ' ---- J60 Convert PivotTable
+    ' ---- Convert PivotTable
 
     <Fact>
     Public Sub ConvertToValuesCopiesTheSheetWithSubtotalRowsAndFormats()
@@ -232,7 +232,7 @@ Public Class PivotTests
         Assert.Equal(2, sheets())
     End Sub
 
-    ' ---- J61 Format PivotTable
+    ' ---- Format PivotTable
 
     ''' <summary>Opens the Format PivotTable form as the ribbon does after the licence check, sets it up and clicks Apply.</summary>
     Private Function Format(setup As Action(Of FormatPivotTable)) As List(Of String)
@@ -275,7 +275,7 @@ Public Class PivotTests
         Assert.Equal(60.0, Value("E7"))
     End Sub
 
-    ' ---- J62 Extract sheets without data model
+    ' ---- Extract sheets without data model
 
     <Fact>
     Public Sub ExtractSheetsSavesTheChosenSheetAsValuesBesideTheSource()
@@ -321,7 +321,7 @@ Public Class PivotTests
         End Try
     End Sub
 
-    ' ---- J63 Cube formula tools
+    ' ---- Cube formula tools
 
     <Fact>
     Public Sub CubeFormulasToValuesKeepsOtherFormulas()

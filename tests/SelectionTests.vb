@@ -1,7 +1,7 @@
 Imports Project_Sloth
 
 ''' <summary>
-''' J50 to J59: the selection, copy and paste, sort, group, compare and tidy panes and forms, each
+''' The selection, copy and paste, sort, group, compare and tidy panes and forms, each
 ''' opened as its ribbon handler opens it (behind the licence check), on a workbook the test builds;
 ''' then the rules they rest on.
 ''' </summary>
@@ -59,7 +59,7 @@ Public Class SelectionTests
         F.Ribbon.InitializeAndShowTaskPane(Of SuperSelect)(F.Ribbon.superSelectCTRL, F.Ribbon.superSelectTaskpane, "Super Select", Handler("SuperSelect_RequestClose"), Handler("SuperSelect_VisibleChanged"), True)
     End Sub
 
-    ' ---- J50 Super Select -------------------------------------------------------------------
+    ' ---- Super Select -------------------------------------------------------------------
 
     <Fact>
     Public Sub SuperSelectTextSearchSelectsMatchesOrTheOthers()
@@ -146,7 +146,7 @@ Public Class SelectionTests
                  End Sub)
         Assert.Equal({"A1,B1,C1,A3,B3,C3,A5,B5,C5", "B2,C4", "A3", "A5", "A4,B4,C4", "A2,B2,C2,A3,B3,C3", "A1,B1,C1,A4,B4,C4,A5,B5,C5"}, found)
     End Sub
-    ' ---- J51 Modify Selection ----------------------------------------------------------------
+    ' ---- Modify Selection ----------------------------------------------------------------
 
     Private Sub OpenModifySelection()
         F.Ribbon.InitializeAndShowTaskPane(Of ModifySelection)(F.Ribbon.modifySelectCTRL, F.Ribbon.modifySelectTaskpane, "Modify Selection", Handler("ModifySelect_RequestClose"), Handler("ModifySelect_VisibleChanged"), True)
@@ -231,7 +231,7 @@ Public Class SelectionTests
         ' Blanks of cells that hold no blank: the selection stays and the user is told.
         Assert.Contains(seen, Function(t) t.Contains("No blank cells found"))
     End Sub
-    ' ---- J52 Copy & Paste ---------------------------------------------------------------------
+    ' ---- Copy & Paste ---------------------------------------------------------------------
 
     Private Sub OpenCopyPaste()
         F.Ribbon.InitializeAndShowTaskPane(Of CopyPaste)(F.Ribbon.copyPasteCTRL, F.Ribbon.copyPasteTaskpane, "Copy && Paste", Handler("copyPaste_RequestClose"), Handler("copyPaste_VisibleChanged"), True)
@@ -298,7 +298,7 @@ Public Class SelectionTests
         Assert.Equal("1,=G1*2|3,=G2*2", Formulas(ws.Range("G1:H2")))
         Assert.Equal(",|,", Formulas(ws.Range("A1:B2")))
     End Sub
-    ' ---- J53 Sort rows, J54 Sort columns -----------------------------------------------------
+    ' ---- Sort rows, Sort columns -----------------------------------------------------
 
     ''' <summary>Answers each InputBox with the next address of the queue, any other dialog with OK.</summary>
     Private Shared Function Typing(ParamArray addresses As String()) As Action(Of Form)
@@ -351,7 +351,7 @@ Public Class SelectionTests
         Assert.Equal("2,1,3,,4,5|-9,5,7,,1,2", Formulas(ws.Range("A1:F2")))
         Assert.Null(F.Ribbon.SortColumnsCTRL)
     End Sub
-    ' ---- J55 Group similar data --------------------------------------------------------------
+    ' ---- Group similar data --------------------------------------------------------------
 
     <Fact>
     Public Sub GroupDataAddsSummarizingRowsAndOutlinesEachGroup()
@@ -373,7 +373,7 @@ Public Class SelectionTests
         Assert.Contains(seen, Function(t) t.Contains("5 summarizing rows have been added"))
         Assert.Null(F.Ribbon.AddSimilarItemsCTRL)
     End Sub
-    ' ---- J56 Compare columns -----------------------------------------------------------------
+    ' ---- Compare columns -----------------------------------------------------------------
 
     ''' <summary>Lets the UI thread run for a while (timers tick).</summary>
     Private Shared Sub Pump(ms As Integer)
@@ -435,7 +435,7 @@ Public Class SelectionTests
         Assert.Equal("0", after)
         Assert.EndsWith("Column B: 'Sheet1'!A7:A10", label)
     End Sub
-    ' ---- J57 Clean workbook, J58 Add text to formula, J59 Period labels ----------------------
+    ' ---- Clean workbook, Add text to formula, Period labels ----------------------
 
     ''' <summary>Opens a form the way the ribbon's ShowForm does, after the licence check.</summary>
     Private Function ShowRibbonForm(Of T As Form)() As T

@@ -1,8 +1,8 @@
 Imports Project_Sloth
 
 ''' <summary>
-''' J67 Settings (FormatSettings, opened as the Settings button opens it after the licence check),
-''' J68 Guidance and J69 License form, through the forms' own controls.
+''' Settings (FormatSettings, opened as the Settings button opens it after the licence check),
+''' Guidance and the License form, through the forms' own controls.
 ''' </summary>
 <Collection("AddIn")>
 Public Class SettingsTests

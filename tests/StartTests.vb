@@ -1,6 +1,6 @@
 Imports Project_Sloth
 
-''' <summary>J1 start-up and J2 the licence gate, through the host's own start.</summary>
+''' <summary>Start-up and the licence gate, through the host's own start.</summary>
 <Collection("AddIn")>
 Public Class StartTests
     Private ReadOnly F As AddInFixture

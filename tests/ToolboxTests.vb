@@ -2,7 +2,7 @@ Imports Project_Sloth
 Imports System.Drawing
 
 ''' <summary>
-''' J3-J20, the formula and structure tools of the ribbon: each from the worker its ribbon handler
+''' The formula and structure tools of the ribbon: each from the worker its ribbon handler
 ''' calls after the licence check (Fill with zero from its button), on a workbook built here.
 ''' </summary>
 <Collection("AddIn")>
@@ -45,7 +45,7 @@ Public Class ToolboxTests
         Return CInt(ws.Range(address).Interior.Color) = ColorTranslator.ToOle(Color.FromArgb(255, 199, 206))
     End Function
 
-    ' ---- J3 Copy exact formula
+    ' ---- Copy exact formula
 
     <Fact>
     Public Sub CopyExactFormulaPutsTheFormulasOnTheClipboard()
@@ -55,7 +55,7 @@ Public Class ToolboxTests
         Assert.Equal("=B1*2" & vbTab & "5" & Environment.NewLine & "x" & vbTab & "=SUM(A1:B1)", F.OnUi(Function() Clipboard.GetText()))
     End Sub
 
-    ' ---- J4 Fix / unfix formula references
+    ' ---- Fix / unfix formula references
 
     <Fact>
     Public Sub FixAndUnfixFormulasMakeEveryReferenceAbsoluteOrRelativeMixedOnesIncluded()
@@ -68,7 +68,7 @@ Public Class ToolboxTests
         Assert.Equal("=B1+C1+D1+SUM(E1:F2)", Formula(ws, "A1"))
     End Sub
 
-    ' ---- J5 Add / remove IFERROR
+    ' ---- Add / remove IFERROR
 
     <Fact>
     Public Sub AddIfErrorWrapsFormulasOnceAndRemoveIfErrorUnwrapsThem()
@@ -93,7 +93,7 @@ Public Class ToolboxTests
         End Try
     End Sub
 
-    ' ---- J6 Multiply / divide
+    ' ---- Multiply / divide
 
     <Fact>
     Public Sub MultiplyAndDivideApplyTheEnteredValueToEachCell()
@@ -108,7 +108,7 @@ Public Class ToolboxTests
         Assert.Equal("", Formula(ws, "C3"))
     End Sub
 
-    ' ---- J7 Percentage of total
+    ' ---- Percentage of total
 
     <Fact>
     Public Sub AddPercentTotalDividesEachCellByItsTotalRow()
@@ -119,7 +119,7 @@ Public Class ToolboxTests
         Assert.Equal("=B2/B$3", Formula(ws, "E2"))
     End Sub
 
-    ' ---- J8 Difference
+    ' ---- Difference
 
     <Fact>
     Public Sub AddDiffColumnsSubtractsColumnsOrRowsByWhereTheOutputLies()
@@ -151,7 +151,7 @@ Public Class ToolboxTests
         Assert.Equal("A3:B102,C1:CX2", F.OnUi(Function() CStr(DirectCast(F.App.Selection, Excel.Range).Address(False, False))))
     End Sub
 
-    ' ---- J9 CAGR
+    ' ---- CAGR
 
     <Fact>
     Public Sub AddCAGRWritesTheGrowthRateOfTheFirstAndLastColumn()
@@ -179,7 +179,7 @@ Public Class ToolboxTests
         Assert.Contains(seen, Function(t) t.Contains("two non-contiguous cells or a single range"))
     End Sub
 
-    ' ---- J10 Swap
+    ' ---- Swap
 
     <Fact>
     Public Sub SwapRangesSwapsTwoAreasTransposingWhenNeeded()
@@ -199,7 +199,7 @@ Public Class ToolboxTests
         Assert.Equal({"a", "=A1*10", "b", "4"}, {"D1", "E1", "D2", "E2"}.Select(Function(a) Formula(ws, a)).ToArray())
     End Sub
 
-    ' ---- J11 Hyperlink
+    ' ---- Hyperlink
 
     <Fact>
     Public Sub CreateHyperlinkLinksEachFormulaCellToItsFirstReference()
@@ -214,7 +214,7 @@ Public Class ToolboxTests
                End Sub)
     End Sub
 
-    ' ---- J12 Bring forward / send backward
+    ' ---- Bring forward / send backward
 
     <Fact>
     Public Sub BringFormulaForwardInlinesAndSendBackwardMovesTheFormula()
@@ -230,7 +230,7 @@ Public Class ToolboxTests
         Assert.Equal("=SUM(X1:X3)", Formula(ws, "D5"))
     End Sub
 
-    ' ---- J13 Fill with zero (ungated)
+    ' ---- Fill with zero (ungated)
 
     <Fact>
     Public Sub FillWithZerosButtonFillsTheEmptyCells()
@@ -248,7 +248,7 @@ Public Class ToolboxTests
         Assert.Contains(seen, Function(t) t.Contains("Please select a cell."))
     End Sub
 
-    ' ---- J14 AutoFill
+    ' ---- AutoFill
 
     <Fact>
     Public Sub FillCellsFillsBlanksFromEachSide()
@@ -268,7 +268,7 @@ Public Class ToolboxTests
         Assert.Equal("d", Formula(ws, "A3"))
     End Sub
 
-    ' ---- J15 / J16 Duplicates and differences
+    ' ---- Duplicates and differences
 
     <Fact>
     Public Sub CheckDupHighlightsRepeatedValues()
@@ -296,7 +296,7 @@ Public Class ToolboxTests
                End Sub)
     End Sub
 
-    ' ---- J17 Insert rows / columns
+    ' ---- Insert rows / columns
 
     <Fact>
     Public Sub HandleExcelOperationInsertsAfterTheTargetOrAfterEachArea()
@@ -311,7 +311,7 @@ Public Class ToolboxTests
         Assert.Equal("3", Formula(ws, "G1"))
     End Sub
 
-    ' ---- J18 Groups from indentation and back
+    ' ---- Groups from indentation and back
 
     <Fact>
     Public Sub IndentBasedonGroupOutlineTurnsIndentsIntoRowGroupsAndBack()
@@ -338,7 +338,7 @@ Public Class ToolboxTests
         Assert.Equal({0, 0, 1, 0}, F.OnUi(indents))
     End Sub
 
-    ' ---- J19 Groups from SUM/SUBTOTAL
+    ' ---- Groups from SUM/SUBTOTAL
 
     <Fact>
     Public Sub GetHierarchyFromSummationGroupsAndIndentsTheSummedRows()
@@ -353,7 +353,7 @@ Public Class ToolboxTests
                End Sub)
     End Sub
 
-    ' ---- J20 Subtotal lines
+    ' ---- Subtotal lines
 
     <Fact>
     Public Sub AddAndRemoveSubLinesFormatTheLastRowOfEachGroup()
