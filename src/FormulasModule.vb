@@ -432,16 +432,16 @@ Module FormulasModule
 
             For i = 0 To originalrngs.Count - 1
 
-                Dim Sheet As String = String.Empty
-                Dim Workb As String = String.Empty
+                Dim bookName As String = String.Empty
+                Dim sheetName As String = String.Empty
                 Dim rng As String = String.Empty
-                SplitCellAddress(originalrngs(i), Sheet, Workb, rng)
+                SplitCellAddress(originalrngs(i), bookName, sheetName, rng)
 
-                ' The keys are the distinct Workb values that differ from the active sheet's
-                ' name, taken only where Sheet equals the active workbook's name. Each value
-                ' is the index of the first reference that produced the key.
-                If Not processedRngs.ContainsKey(Workb) AndAlso Workb <> activeWorksheet.Name AndAlso aApp.ActiveWorkbook.Name = Sheet Then
-                    processedRngs.Add(Workb, i)
+                ' The keys are the distinct sheet names that differ from the active sheet's
+                ' name, taken only where the book is the active workbook. Each value is the
+                ' index of the first reference that produced the key.
+                If Not processedRngs.ContainsKey(sheetName) AndAlso sheetName <> activeWorksheet.Name AndAlso aApp.ActiveWorkbook.Name = bookName Then
+                    processedRngs.Add(sheetName, i)
                 End If
             Next
 

@@ -66,11 +66,11 @@ Module Z01_Functions_Checks
         ' Returns True at the first reference whose lookup finds no open workbook. A formula with
         ' no references returns False.
         For i As Integer = 0 To cellReferences.Count - 1
-            Dim workSheetName = String.Empty
-            Dim targetRangeAddress = String.Empty
-            Dim wbName = String.Empty
-            SplitCellAddress(cellReferences(i), workSheetName, targetRangeAddress, wbName)
-            If TestAndProvideWB(workSheetName) Is Nothing Then Return True
+            Dim bookName = String.Empty
+            Dim sheetName = String.Empty
+            Dim address = String.Empty
+            SplitCellAddress(cellReferences(i), bookName, sheetName, address)
+            If TestAndProvideWB(bookName) Is Nothing Then Return True
         Next
         Return False
     End Function
