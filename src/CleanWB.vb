@@ -142,8 +142,8 @@ Public Class CleanWB
 
 
             For Each sheet As Object In ws
-                ' 0 is xlSheetHidden. Such sheets are counted for progress but left unchanged.
-                If TypeOf sheet Is Excel.Worksheet AndAlso CType(sheet, Excel.Worksheet).Visible <> 0 Then
+                ' Hidden sheets are counted for progress but left unchanged.
+                If TypeOf sheet Is Excel.Worksheet AndAlso CType(sheet, Excel.Worksheet).Visible <> Excel.XlSheetVisibility.xlSheetHidden Then
                     UpdateSheet(CType(sheet, Excel.Worksheet), changeRows, expandRows, changeCols, expandCols, selectA1, zoom, zoomlevelvalue)
                 End If
 
