@@ -181,19 +181,19 @@ Partial Public Class ConvertPivot
         Next
         ' stopBool ends True only when SUMIFS is chosen and a base field behind a generated field
         ' is absent from fieldList. Otherwise it ends False and no warning is shown.
-        Dim stopBool2 As Boolean = True
+        Dim allBaseFieldsPresent As Boolean = True
 
         ' Check if any fields in fieldNamesDict are missing from fieldList
         If SUMIFSBool AndAlso fieldNamesDict.Keys.Count > 0 Then
             For Each fieldName As String In fieldNamesDict.Keys
                 If Not fieldList.Contains(fieldName) Then
-                    stopBool2 = False
+                    allBaseFieldsPresent = False
                     Exit For
                 End If
             Next
         End If
 
-        If stopBool2 = True Then
+        If allBaseFieldsPresent = True Then
             stopBool = False
             Return
         Else

@@ -436,8 +436,8 @@ Partial Public Class Ribbon1
 	Private Sub RemoveDataModelSub()
 		' ObjectsCheck gates this action instead of RangeCheck, and the form does the removal.
 		If ChkIfLicenseValid() AndAlso ObjectsCheck() Then
-			Dim testForm As New _8b_RemoveDatamodel_WF
-			testForm.ShowDialog()
+			Dim removeDataModelForm As New _8b_RemoveDatamodel_WF
+			removeDataModelForm.ShowDialog()
 		End If
 	End Sub
 	Private Sub Button5_Click_3(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles RemoveDataModelButton.Click

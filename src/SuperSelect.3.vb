@@ -399,7 +399,7 @@ Partial Public Class SuperSelect
 
         Try
 
-            Dim formatbool As Boolean = FontColorChk.Checked
+            Dim fontColorBool As Boolean = FontColorChk.Checked
             Dim cellColorBool As Boolean = cellColorChk.Checked
             Dim indentBool As Boolean = indentationChk.Checked
 
@@ -418,8 +418,8 @@ Partial Public Class SuperSelect
 
                 ' Format checks run first. The nth-row and nth-column steps only ever clear flags,
                 ' so they narrow whatever the earlier steps have marked.
-                If formatbool = True OrElse cellColorBool = True OrElse indentBool = True Then
-                    Dim selectedSearchType As SearchType = DetermineSearchType(formatbool, cellColorBool, indentBool)
+                If fontColorBool = True OrElse cellColorBool = True OrElse indentBool = True Then
+                    Dim selectedSearchType As SearchType = DetermineSearchType(fontColorBool, cellColorBool, indentBool)
                     ProcessCellFormats(areaRange, boolarray, selectedSearchType)
                 End If
 
