@@ -262,6 +262,7 @@ Public Class NavigationTests
 
     <Fact>
     Public Sub SheetsPaneNavigatesMovesRenamesListsAndDeletesSheets()
+        Dim shiftXTaken As Object = Nothing
         Dim seen = WithPane(Sub()
                                 Dim ws = NewBook()
                                 Dim wb As Excel.Workbook = ws.Parent
@@ -306,6 +307,9 @@ Public Class NavigationTests
                                 Dim rename = TryCast(d, AddTextToWorksheet_WF)
                                 Dim list = TryCast(d, CreateLinksToSheetsForm)
                                 If rename IsNot Nothing Then
+                                    ' In a text box Shift+X types an X, it is no shortcut there.
+                                    rename.TextBox1.Select()
+                                    shiftXTaken = GetType(AddTextToWorksheet_WF).GetMethod("ProcessCmdKey", Flags).Invoke(rename, New Object() {New Message(), Keys.Shift Or Keys.X})
                                     rename.TextBox1.Text = "X_"
                                     rename.Button1.PerformClick()
                                 ElseIf list IsNot Nothing Then
@@ -316,6 +320,7 @@ Public Class NavigationTests
                                 End If
                             End Sub)
         Assert.Contains(seen, Function(t) t.Contains("Completed! 1 sheet has been deleted."))
+        Assert.False(CBool(shiftXTaken))
     End Sub
 
     <Fact>
