@@ -143,8 +143,8 @@ Public Class CleanWB
 
             For Each sheet As Object In ws
                 ' Hidden sheets are counted for progress but left unchanged.
-                If TypeOf sheet Is Excel.Worksheet AndAlso CType(sheet, Excel.Worksheet).Visible <> Excel.XlSheetVisibility.xlSheetHidden Then
-                    UpdateSheet(CType(sheet, Excel.Worksheet), changeRows, expandRows, changeCols, expandCols, selectA1, zoom, zoomlevelvalue)
+                If TypeOf sheet Is Excel.Worksheet AndAlso sheet.Visible <> Excel.XlSheetVisibility.xlSheetHidden Then
+                    UpdateSheet(sheet, changeRows, expandRows, changeCols, expandCols, selectA1, zoom, zoomlevelvalue)
                 End If
 
                 counter += 1
@@ -165,8 +165,8 @@ Public Class CleanWB
                 For Each sheet As Object In ws
                     ' Excel raises an error when selecting a hidden sheet, so only fully visible
                     ' sheets are collected.
-                    If TypeOf sheet Is Excel.Worksheet AndAlso CType(sheet, Excel.Worksheet).Visible = Excel.XlSheetVisibility.xlSheetVisible Then
-                        visibleSheets.Add(CType(sheet, Excel.Worksheet).Index)
+                    If TypeOf sheet Is Excel.Worksheet AndAlso sheet.Visible = Excel.XlSheetVisibility.xlSheetVisible Then
+                        visibleSheets.Add(sheet.Index)
                     End If
                     If UpdateProgressBar(progressForm, stopwatch, counter, number, "Work in progress...") Then
                         Throw New OperationCanceledException

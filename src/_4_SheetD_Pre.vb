@@ -25,7 +25,7 @@ Public Class _4_SheetD_Pre
         'No need to loop the queries here, just to check the total count
 
         'Add in the hyperlinks that advance progress
-        Dim activeSheetName As String = CType(Globals.ThisAddIn.Application.ActiveSheet, Worksheet).Name
+        Dim activeSheetName As String = Globals.ThisAddIn.Application.ActiveSheet.Name
         For Each sheet As Worksheet In Globals.ThisAddIn.Application.Worksheets
             ' One progress step per hyperlink with a valid sub-address on every sheet except the
             ' active one; chart checks do not advance progress, so charts are not counted.
