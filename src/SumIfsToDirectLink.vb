@@ -125,7 +125,8 @@ Module SumIfsToDirectLink
         'we expand to the used range
         Dim sumRangeUsedRows As Integer = 2
         ' A range at least as tall as it is wide is handled as a column. The resized height runs
-        ' from its first row to the last cell with a value, and is 2 if none is found.
+        ' from its first row to the last cell with a value; with no value, FindLastCellWithValue
+        ' gives the first cell, so the height is 1.
         If sumRange.Rows.Count >= sumRange.Columns.Count Then 'Rows
             Dim tempRange As Excel.Range = FindLastCellWithValue(sumRange, "*")
             If Not tempRange Is Nothing Then sumRangeUsedRows = tempRange.Row - sumRange.Row + 1
