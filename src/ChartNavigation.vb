@@ -640,7 +640,7 @@ Public Class ChartNavigation
         Dim newSeries As Series = aCht.SeriesCollection.NewSeries()
         newSeries.Name = "=" & newSeriesNameAddress
         newSeries.Values = "=" & newSeriesValueAddress
-        newSeries.XValues = "=" & xValuesAddress
+        If xValuesAddress <> String.Empty Then newSeries.XValues = "=" & xValuesAddress
 
         ' Set chart type and axis group if applicable
         If seriesInfo.Item1 Then
@@ -1114,6 +1114,8 @@ Public Class ChartNavigation
             End If
         Next
 
+        ' Deleted from the highest number down, so the numbers still to delete keep their series.
+        seriesList.Sort()
         For i As Integer = seriesList.Count - 1 To 0 Step -1
             aCht.SeriesCollection(seriesList(i)).Delete()
         Next

@@ -195,7 +195,7 @@ Partial Public Class ConvertPivot
 
             ' Keeps the selection inside the shortened list; for example, with entries 0 to 3 a
             ' selected 3 becomes 2.
-            If vSubtotalLevel <> verticalCB.Items.Count - 1 AndAlso vSubtotalLevel > 0 Then
+            If vSubtotalLevel > verticalCB.Items.Count - 1 AndAlso vSubtotalLevel > 0 Then
                 vSubtotalLevel -= 1
             End If
             verticalCB.SelectedIndex = vSubtotalLevel

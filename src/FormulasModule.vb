@@ -96,7 +96,10 @@ Module FormulasModule
                                 result = evalResult
                             End If
                         Catch ex As Exception
-
+                            ' A call that can't be evaluated, e.g. INDIRECT over several cells,
+                            ' stays as it is; the passes left meet it again, so the calls after
+                            ' it in this formula stay too.
+                            Continue For
                         End Try
                         formulaStr = formulaStr.Substring(0, indirectStart) & result & formulaStr.Substring(indirectStart + indirectEnd + 10)
                         transformedct = transformedct + 1

@@ -157,7 +157,7 @@ Module Z04_Functions_Ranges
             rangeAddressList.Clear()
             For Each singlerng As Excel.Range In currng.Areas
                 If withValBool Then
-                    Dim withvalrng As Excel.Range = GetRangeWithValues(currng)
+                    Dim withvalrng As Excel.Range = GetRangeWithValues(singlerng)
                     rangeAddressList.Add(withvalrng.Address(0, 0)) 'works within Areas and with valuesonly
                 Else
                     rangeAddressList.Add(singlerng.Address(0, 0)) 'only works within Areas
@@ -436,7 +436,7 @@ Module Z04_Functions_Ranges
         Dim minRow As Integer = GetMinMaxOfNonContiguousRange(iRng, MinMaxCase.MinRow)
         ' Each case needs oRng's row or column to fall inside the span of iRng. The first matching
         ' case wins, so Case1 takes precedence. For example, with iRng B2:D5, F3 gives Case2.
-        Dim aresult As Boolean = col < maxCol AndAlso row <= maxRow AndAlso Not row < minRow
+        Dim aresult As Boolean = col < minCol AndAlso row <= maxRow AndAlso Not row < minRow
         Dim bresult As Boolean = col > maxCol AndAlso row <= maxRow AndAlso Not row < minRow
         Dim cresult As Boolean = row < minRow AndAlso col <= maxCol AndAlso Not col < minCol
         Dim dresult As Boolean = row > maxRow AndAlso col <= maxCol AndAlso Not col < minCol

@@ -315,7 +315,7 @@ Public Class FormulaAndFormatTests
     <Fact>
     Public Sub RemoveIndirectPutsTheReferenceBack()
         Dim seen = Run(Sub()
-                           Dim ws = F.NewSheet({"=INDIRECT(""'""&$C1&""'!B1"")*2", Nothing, "Jan"}, {"plain"})
+                           Dim ws = F.NewSheet({"=INDIRECT(""'""&$C1&""'!B1"")*2", Nothing, "Jan"}, {"plain"}, {"=SUM(INDIRECT(C1:C2))"})
                            Dim jan As Excel.Worksheet = ws.Parent.Worksheets.Add(After:=ws)
                            jan.Name = "Jan"
                            jan.Range("B1").Value = 5
@@ -326,8 +326,12 @@ Public Class FormulaAndFormatTests
                            Assert.Equal(10.0, CDbl(ws.Range("A1").Value))
                            ws.Range("A2").Select()
                            IndirectToNormal()
+                           ' INDIRECT over several cells can't be evaluated to one reference: it stays.
+                           ws.Range("A3").Select()
+                           IndirectToNormal()
+                           Assert.Equal("=SUM(INDIRECT(C1:C2))", CStr(ws.Range("A3").Formula).ToUpper())
                        End Sub)
-        Assert.Contains(seen, Function(t) t.Contains("No indirect references have been removed."))
+        Assert.Equal(2, seen.Where(Function(t) t.Contains("No indirect references have been removed.")).Count())
     End Sub
 
     <Fact>

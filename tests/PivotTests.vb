@@ -21,13 +21,13 @@ Public Class PivotTests
     ''' </summary>
     Private Function NewPivot(olap As Boolean, rows As String(), cols As String(), Optional pages As String() = Nothing,
                               Optional fn As Excel.XlConsolidationFunction = Excel.XlConsolidationFunction.xlSum) As Excel.PivotTable
-        Dim src = F.NewSheet({"Region", "Product", "Year", "Amount"},
-                             {"East", "Apple", "Y1", 10}, {"East", "Pear", "Y1", 20}, {"East", "Apple", "Y2", 30},
-                             {"West", "Apple", "Y1", 40}, {"West", "Pear", "Y2", 50}, {"West", "Plum", "Y2", 60})
+        Dim src = F.NewSheet({"Region", "Product", "Year", "Amount", "Size"},
+                             {"East", "Apple", "Y1", 10, "S"}, {"East", "Pear", "Y1", 20, "S"}, {"East", "Apple", "Y2", 30, "L"},
+                             {"West", "Apple", "Y1", 40, "S"}, {"West", "Pear", "Y2", 50, "L"}, {"West", "Plum", "Y2", 60, "L"})
         Dim wb = DirectCast(src.Parent, Excel.Workbook)
         Dim ws = DirectCast(wb.Worksheets.Add(After:=src), Excel.Worksheet)
         ws.Name = "Pivot"
-        Dim pc = wb.PivotCaches().Create(If(olap, Excel.XlPivotTableSourceType.xlExternal, Excel.XlPivotTableSourceType.xlDatabase), src.Range("A1:D7"))
+        Dim pc = wb.PivotCaches().Create(If(olap, Excel.XlPivotTableSourceType.xlExternal, Excel.XlPivotTableSourceType.xlDatabase), src.Range("A1:E7"))
         Dim pt = pc.CreatePivotTable(ws.Range("A3"))
         For Each n In rows
             pt.PivotFields(n).Orientation = Excel.XlPivotFieldOrientation.xlRowField
@@ -127,6 +127,15 @@ Public Class PivotTests
         Assert.Equal(1, F.OnUi(Function() CInt(Cell("A5").IndentLevel)))
         Assert.Equal(2, F.OnUi(Function() CInt(Cell("A5").EntireRow.OutlineLevel)))
         Assert.Equal(1, F.OnUi(Function() CInt(Cell("A7").EntireRow.OutlineLevel)))
+        ' With four row fields the ID column removes level 3 only: level 1 stays chosen.
+        Dim level As Integer
+        Convert(Function() NewPivot(False, {"Region", "Product", "Year", "Size"}, {}),
+                Sub(cp)
+                    cp.verticalCB.SelectedIndex = 1
+                    cp.idChk.Checked = True
+                    level = cp.verticalCB.SelectedIndex
+                End Sub)
+        Assert.Equal(1, level)
     End Sub
 
     <Fact>

@@ -117,6 +117,9 @@ Public Class ToolboxTests
         Run(Sub() AddPercentTotal(), {"A1:B2", "A3:B3", "D1"})
         Assert.Equal("=A1/A$3", Formula(ws, "D1"))
         Assert.Equal("=B2/B$3", Formula(ws, "E2"))
+        ' An output cell inside the input's columns and rows: no case, nothing overwritten.
+        Run(Sub() AddPercentTotal(), {"A1:B2", "A3:B3", "A2"}, "No")
+        Assert.Equal("3", Formula(ws, "A2"))
     End Sub
 
     ' ---- Difference
